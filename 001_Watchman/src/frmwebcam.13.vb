@@ -1,0 +1,180 @@
+Imports System.IO
+
+Partial Public Class frmwebcam
+    Inherits System.Windows.Forms.Form
+
+    Private Sub flusholderdata()
+        ' When dmv is False, cleanup is handed to Flushdata.exe and this method returns. The
+        ' inline cleanup below runs only if that launch throws.
+        If dmv = False Then
+            Try
+                ' Mid is 1-based and LastIndexOf is 0-based, so +2 takes the text after the last
+                ' backslash.
+                Process.Start(Application.StartupPath & "\Flushdata.exe")
+                Exit Sub
+            Catch ex As Exception
+            End Try
+        End If
+
+        todayvidnm = Date.Today
+        If Len(Date.Today.Day.ToString) = 1 Then
+            todayvidnm = "0" & Date.Today.Day
+        Else
+            todayvidnm = Date.Today.Day
+        End If
+        If Len(Date.Today.Month.ToString) = 1 Then
+            todayvidnm = todayvidnm & "-0" & Date.Today.Month
+        Else
+            todayvidnm = todayvidnm & "-" & Date.Today.Month
+        End If
+        todayvidnm = todayvidnm & "-" & Date.Today.Year
+        todayvidnm = todayvidnm.Replace("/", "-")
+        If recordingpath = "" Then
+            recordingpath = Application.StartupPath & "\Watchmanoutput"
+        End If
+        If Not Directory.Exists(recordingpath) Then
+            Try
+                Directory.CreateDirectory(recordingpath)
+            Catch exp As Exception
+                recordingpath = Application.StartupPath & "\Watchmanoutput"
+                t3c2.Text = recordingpath
+                Call Savedata()
+                Directory.CreateDirectory(recordingpath)
+            End Try
+        End If
+
+        Dim z As Integer = 0
+        Dim flusholdvalue As Integer
+        flusholdvalue = Val(t3c1.Value)
+        ' When dmv is True, the keep count is fixed at 3 whatever t3c1 holds.
+        If dmv = True Then
+            flusholdvalue = 3
+        End If
+
+        If Directory.Exists(recordingpath & "\audio") Then
+            Dim lst As List(Of Integer) = New List(Of Integer)()
+            For Each fileName In Directory.GetDirectories(recordingpath & "\audio")
+                ' The folder name with its dashes removed is converted to Integer, so a leading
+                ' zero is lost: "05-03-2024" becomes 5032024. A name that is not all digits and
+                ' dashes throws here.
+                lst.Add(Replace(Mid(fileName, fileName.LastIndexOf("\") + 2), "-", ""))
+            Next
+
+            lst.Sort()
+            i = lst.Count - 1
+
+            ' Walks from the largest number down. The first flusholdvalue entries are kept and
+            ' every smaller one is deleted. For example, with 5 folders and a keep count of 3, the
+            ' two smallest are removed. A keep count of 0 deletes them all.
+            While i >= 0
+                If z >= flusholdvalue Then
+                    For Each fileName In Directory.GetDirectories(recordingpath & "\audio")
+                        ' Every folder whose name maps to the same number is deleted with its
+                        ' contents. Two names that convert to the same Integer go together.
+                        If lst(i) = Replace(Mid(fileName, fileName.LastIndexOf("\") + 2), "-", "") Then
+                            Directory.Delete(recordingpath & "\audio" & "\" & Mid(fileName, fileName.LastIndexOf("\") + 2), True)
+                        End If
+                    Next
+                End If
+                z = z + 1
+                i = i - 1
+            End While
+        End If
+
+        If Directory.Exists(recordingpath & "\cam1") Then
+            Dim lst As List(Of Integer) = New List(Of Integer)()
+            For Each fileName In Directory.GetDirectories(recordingpath & "\cam1")
+                lst.Add(Replace(Mid(fileName, fileName.LastIndexOf("\") + 2), "-", ""))
+            Next
+
+            lst.Sort()
+            ' z restarts for each folder, so every one keeps its own newest flusholdvalue entries.
+            z = 0
+            i = lst.Count - 1
+
+            While i >= 0
+                If z >= flusholdvalue Then
+                    For Each fileName In Directory.GetDirectories(recordingpath & "\cam1")
+                        If lst(i) = Replace(Mid(fileName, fileName.LastIndexOf("\") + 2), "-", "") Then
+                            Directory.Delete(recordingpath & "\cam1" & "\" & Mid(fileName, fileName.LastIndexOf("\") + 2), True)
+                        End If
+                    Next
+                End If
+                z = z + 1
+                i = i - 1
+            End While
+        End If
+
+        If Directory.Exists(recordingpath & "\cam2") Then
+            Dim lst As List(Of Integer) = New List(Of Integer)()
+            For Each fileName In Directory.GetDirectories(recordingpath & "\cam2")
+                lst.Add(Replace(Mid(fileName, fileName.LastIndexOf("\") + 2), "-", ""))
+            Next
+
+            lst.Sort()
+            z = 0
+            i = lst.Count - 1
+            While i >= 0
+                If z >= flusholdvalue Then
+                    For Each fileName In Directory.GetDirectories(recordingpath & "\cam2")
+                        If lst(i) = Replace(Mid(fileName, fileName.LastIndexOf("\") + 2), "-", "") Then
+                            Directory.Delete(recordingpath & "\cam2" & "\" & Mid(fileName, fileName.LastIndexOf("\") + 2), True)
+                        End If
+                    Next
+                End If
+                z = z + 1
+                i = i - 1
+            End While
+        End If
+
+        If Directory.Exists(recordingpath & "\cam3") Then
+
+            Dim lst As List(Of Integer) = New List(Of Integer)()
+            For Each fileName In Directory.GetDirectories(recordingpath & "\cam3")
+                lst.Add(Replace(Mid(fileName, fileName.LastIndexOf("\") + 2), "-", ""))
+
+            Next
+
+            lst.Sort()
+            z = 0
+            i = lst.Count - 1
+            While i >= 0
+                If z >= flusholdvalue Then
+                    For Each fileName In Directory.GetDirectories(recordingpath & "\cam3")
+                        If lst(i) = Replace(Mid(fileName, fileName.LastIndexOf("\") + 2), "-", "") Then
+                            Directory.Delete(recordingpath & "\cam3" & "\" & Mid(fileName, fileName.LastIndexOf("\") + 2), True)
+                        End If
+                    Next
+                End If
+                z = z + 1
+                i = i - 1
+            End While
+        End If
+
+        If Directory.Exists(recordingpath & "\cam4") Then
+
+            Dim lst As List(Of Integer) = New List(Of Integer)()
+            For Each fileName In Directory.GetDirectories(recordingpath & "\cam4")
+                lst.Add(Replace(Mid(fileName, fileName.LastIndexOf("\") + 2), "-", ""))
+
+            Next
+
+            lst.Sort()
+            z = 0
+            i = lst.Count - 1
+            While i >= 0
+                If z >= flusholdvalue Then
+                    For Each fileName In Directory.GetDirectories(recordingpath & "\cam4")
+                        If lst(i) = Replace(Mid(fileName, fileName.LastIndexOf("\") + 2), "-", "") Then
+                            Directory.Delete(recordingpath & "\cam4" & "\" & Mid(fileName, fileName.LastIndexOf("\") + 2), True)
+                        End If
+                    Next
+                End If
+                z = z + 1
+                i = i - 1
+            End While
+        End If
+
+    End Sub
+
+End Class

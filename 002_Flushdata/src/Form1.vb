@@ -1,0 +1,353 @@
+Imports System.IO
+Imports System.IO.File
+
+
+Public Class Form1
+
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+        ' Any other running process with this executable's name counts as an instance, so a second
+        ' copy exits before touching the settings file or any folder.
+        If Diagnostics.Process.GetProcessesByName(Diagnostics.Process.GetCurrentProcess.ProcessName).Length > 1 Then End 'check for running instances
+        Me.Width = 0
+        Me.Height = 0
+
+        Dim speicher As String = ""
+
+        Dim i As Integer = 0
+
+        Dim day As String = Date.Today
+        If Len(Date.Today.Day.ToString) = 1 Then
+            day = "0" & Date.Today.Day
+        Else
+            day = Date.Today.Day
+        End If
+        If Len(Date.Today.Month.ToString) = 1 Then
+            day = day & "-0" & Date.Today.Month
+        Else
+            day = day & "-" & Date.Today.Month
+        End If
+        day = day & "-" & Date.Today.Year
+
+        day = day.Replace("/", "-")
+
+        If speicher = "" Then
+            speicher = Application.StartupPath & "\Watchmanoutput"
+        End If
+
+        ' The settings file is stored shifted and is decoded in place here. It is re-encoded only
+        ' after the reader is closed, because encrypt deletes and replaces the file.
+        decrypt(Application.StartupPath & "\settings.mul")
+        Dim SR As New System.IO.StreamReader(Application.StartupPath & "\settings.mul", False)
+
+        Dim sktarcse As String
+
+        Dim behavior As Integer
+
+
+        Try
+            sktarcse = SR.ReadLine
+            sktarcse = SR.ReadLine
+            sktarcse = SR.ReadLine
+            sktarcse = SR.ReadLine
+            sktarcse = SR.ReadLine
+            sktarcse = SR.ReadLine
+            sktarcse = SR.ReadLine
+            sktarcse = SR.ReadLine
+            sktarcse = SR.ReadLine
+            sktarcse = SR.ReadLine
+            sktarcse = SR.ReadLine
+            ' Implicit conversion of the text. Non-numeric or missing text throws, and the Catch
+            ' ends the program without deleting anything.
+            behavior = sktarcse
+            sktarcse = SR.ReadLine
+            speicher = sktarcse
+        Catch ex As Exception
+            SR.Close()
+            End
+        End Try
+        SR.Close()
+        encrypt(Application.StartupPath & "\settings.mul")
+
+        Dim speichervar1 As New List(Of Integer)
+        Dim speichervar2 As String
+        Dim speichervar3 As String
+        Dim speichervar4 As String
+        Dim speichervar5 As String
+
+        Dim speichervar6 As New List(Of Integer)
+
+        Dim speichervar7 As New List(Of String)
+        Dim speichervar8 As String
+        Dim speichervar9 As String
+
+
+        '##########################################################################
+        If Directory.Exists(speicher & "\audio") = True Then
+
+            Dim s As String
+
+            For Each s In Directory.GetDirectories(speicher & "\audio")
+                ' The folder name is taken without its path (LastIndexOf is zero-based, Mid is
+                ' one-based, so +2 skips the backslash) and its dashes are removed. Every folder
+                ' name must reduce to digits, or the Integer conversion in Add throws.
+                speichervar2 = Replace(Mid(s, s.LastIndexOf("\") + 2), "-", "")
+                ' Characters 3 to 4 of the dashless name are put in front as a sort prefix.
+                ' Example: "05-03-2024" gives "05032024", the prefix "03", and the key
+                ' "0305032024", stored as 305032024.
+                speichervar3 = Mid(speichervar2, 3, 2)
+                speichervar1.Add(speichervar3 & Replace(Mid(s, s.LastIndexOf("\") + 2), "-", ""))
+            Next
+
+            ' The keys are sorted numerically, so the prefix digits decide the order first.
+            speichervar1.Sort()
+
+
+            ' The loop walks from the highest key down. i counts the keys already passed, so the
+            ' first behavior keys are kept and all later ones are deleted. When behavior is 0,
+            ' every folder is deleted.
+            For i2 As Integer = speichervar1.Count - 1 To 0 Step -1
+
+                If i >= behavior Then
+
+                    For Each s In Directory.GetDirectories(speicher & "\audio")
+                        ' The last 8 characters of the key give back the dashless folder name,
+                        ' even after the Integer conversion has dropped a leading zero. Example:
+                        ' 305032024 gives "05032024".
+                        If Mid(speichervar1.Item(i2), Len(speichervar1.Item(i2).ToString) - 7) = Replace(Mid(s, s.LastIndexOf("\") + 2), "-", "") Then
+                            Try
+                                Directory.Delete(speicher & "\audio\" & Mid(s, s.LastIndexOf("\") + 2), True)
+                            Catch ex As Exception
+                            End Try
+                        End If
+                    Next
+
+                End If
+
+                i = i + 1
+
+            Next
+        End If
+        '##########################################################################
+
+
+        '##########################################################################
+        If Directory.Exists(speicher & "\cam1") = True Then
+
+            Dim s As String
+
+            ' A new list keeps keys from the previous channel out of this one.
+            speichervar6 = New List(Of Integer)
+
+            For Each s In Directory.GetDirectories(speicher & "\cam1")
+                speichervar5 = Replace(Mid(s, s.LastIndexOf("\") + 2), "-", "")
+                speichervar4 = Mid(speichervar5, 3, 2)
+                speichervar6.Add(speichervar4 & Replace(Mid(s, s.LastIndexOf("\") + 2), "-", ""))
+            Next
+
+            speichervar6.Sort()
+            ' i is reset because the previous channel's loop left it at that channel's folder
+            ' count.
+            i = 0
+
+            For i2 As Integer = speichervar6.Count - 1 To 0 Step -1
+
+                If i >= behavior Then
+
+                    For Each s In Directory.GetDirectories(speicher & "\cam1")
+                        If Mid(speichervar6.Item(i2), Len(speichervar6.Item(i2).ToString) - 7) = Replace(Mid(s, s.LastIndexOf("\") + 2), "-", "") Then
+                            Try
+                                Directory.Delete(speicher & "\cam1\" & Mid(s, s.LastIndexOf("\") + 2), True)
+                            Catch ex As Exception
+                            End Try
+                        End If
+                    Next
+
+                End If
+
+                i = i + 1
+
+            Next
+        End If
+        '##########################################################################
+
+
+        '##########################################################################
+        If Directory.Exists(speicher & "\cam2") = True Then
+
+            Dim s As String
+
+            speichervar6 = New List(Of Integer)
+
+            For Each s In Directory.GetDirectories(speicher & "\cam2")
+                speichervar5 = Replace(Mid(s, s.LastIndexOf("\") + 2), "-", "")
+                speichervar4 = Mid(speichervar5, 3, 2)
+                speichervar6.Add(speichervar4 & Replace(Mid(s, s.LastIndexOf("\") + 2), "-", ""))
+            Next
+
+            speichervar6.Sort()
+            i = 0
+
+            For i2 As Integer = speichervar6.Count - 1 To 0 Step -1
+
+                If i >= behavior Then
+
+                    For Each s In Directory.GetDirectories(speicher & "\cam2")
+                        If Mid(speichervar6.Item(i2), Len(speichervar6.Item(i2).ToString) - 7) = Replace(Mid(s, s.LastIndexOf("\") + 2), "-", "") Then
+                            Try
+                                Directory.Delete(speicher & "\cam2\" & Mid(s, s.LastIndexOf("\") + 2), True)
+                            Catch ex As Exception
+                            End Try
+                        End If
+                    Next
+                End If
+
+                i = i + 1
+
+            Next
+        End If
+        '##########################################################################
+
+
+        '##########################################################################
+        If Directory.Exists(speicher & "\cam3") = True Then
+
+            Dim s As String
+
+            For Each s In Directory.GetDirectories(speicher & "\cam3")
+                speichervar8 = Replace(Mid(s, s.LastIndexOf("\") + 2), "-", "")
+                speichervar9 = Mid(speichervar8, 3, 2)
+                ' This channel's keys are kept as strings and sorted by text. The leading zero
+                ' stays, and the order matches the numeric order while all keys have the same
+                ' length.
+                speichervar7.Add(speichervar9 & Replace(Mid(s, s.LastIndexOf("\") + 2), "-", ""))
+            Next
+
+            speichervar7.Sort()
+            i = 0
+
+            For i2 As Integer = speichervar7.Count - 1 To 0 Step -1
+
+                If i >= behavior Then
+
+                    For Each s In Directory.GetDirectories(speicher & "\cam3")
+                        If Mid(speichervar7.Item(i2), Len(speichervar7.Item(i2).ToString) - 7) = Replace(Mid(s, s.LastIndexOf("\") + 2), "-", "") Then
+                            Try
+                                Directory.Delete(speicher & "\cam3\" & Mid(s, s.LastIndexOf("\") + 2), True)
+                            Catch ex As Exception
+                            End Try
+                        End If
+                    Next
+                End If
+
+                i = i + 1
+
+            Next
+        End If
+        '##########################################################################
+
+
+        '##########################################################################
+        If Directory.Exists(speicher & "\cam4") = True Then
+
+            Dim s As String
+
+            speichervar6 = New List(Of Integer)
+
+            For Each s In Directory.GetDirectories(speicher & "\cam4")
+                speichervar5 = Replace(Mid(s, s.LastIndexOf("\") + 2), "-", "")
+                speichervar4 = Mid(speichervar5, 3, 2)
+                speichervar6.Add(speichervar4 & Replace(Mid(s, s.LastIndexOf("\") + 2), "-", ""))
+            Next
+
+            speichervar6.Sort()
+            i = 0
+
+            For i2 As Integer = speichervar6.Count - 1 To 0 Step -1
+
+                If i >= behavior Then
+
+                    For Each s In Directory.GetDirectories(speicher & "\cam4")
+                        If Mid(speichervar6.Item(i2), Len(speichervar6.Item(i2).ToString) - 7) = Replace(Mid(s, s.LastIndexOf("\") + 2), "-", "") Then
+                            Try
+                                Directory.Delete(speicher & "\cam4\" & Mid(s, s.LastIndexOf("\") + 2), True)
+                            Catch ex As Exception
+                            End Try
+                        End If
+                    Next
+                End If
+
+                i = i + 1
+
+            Next
+        End If
+        '##########################################################################
+
+        End
+
+    End Sub
+
+    Private Sub encrypt(ByVal fnm As String)
+        ' The result is written to a helper file named fnm & "1". That file then replaces the
+        ' original, and the helper is deleted.
+        Dim SW As New System.IO.StreamWriter(fnm & 1, False)
+        Dim SR As New System.IO.StreamReader(fnm, False)
+        Dim zline As String
+        Dim source_line As String
+        Dim char1 As String
+        Dim i As Integer
+        ' Any error jumps to exit1, and the helper file still replaces the original.
+        On Error GoTo exit1
+
+        Do Until SR.Peek = -1
+            source_line = SR.ReadLine
+            For i = 1 To Len(source_line) Step 1
+                char1 = Mid(source_line, i, 1) 'jeden Char holen
+                ' Each character code is raised by 25. decrypt lowers it by 25, so the two calls
+                ' must stay paired.
+                char1 = Asc(char1) + 25 'verschlüsseln
+                char1 = Chr(char1) 'neu aneinanderreihen
+                zline = zline & char1
+            Next i
+
+            SW.WriteLine(zline) 'Zeile in neuer Datei speichern
+            zline = ""
+        Loop
+exit1:
+        SW.Close()
+        SR.Close()
+        System.IO.File.Delete(fnm) 'bestehende Datei löschen
+        System.IO.File.Copy(fnm & 1, fnm) 'neue Datei mit dem namen der alten speichern
+        System.IO.File.Delete(fnm & 1) 'Hilfsdatei löschen
+    End Sub
+
+    Private Sub decrypt(ByVal fnm As String)
+        Dim SW As New System.IO.StreamWriter(fnm & 1, False)
+        Dim SR As New System.IO.StreamReader(fnm, False)
+        Dim zline As String
+        Dim source_line As String
+        Dim char1 As String
+        Dim i As Integer
+        On Error GoTo exit1
+
+        Do Until SR.Peek = -1
+            source_line = SR.ReadLine
+            For i = 1 To Len(source_line) Step 1
+                char1 = Mid(source_line, i, 1) 'jeden Char holen
+                ' This reverses encrypt's shift of +25.
+                char1 = Asc(char1) - 25 'entschlüsseln
+                char1 = Chr(char1) 'neu aneinanderreihen
+                zline = zline & char1
+            Next i
+            SW.WriteLine(zline) 'Zeile in neuer Datei speichern
+            zline = ""
+        Loop
+exit1:
+        SW.Close()
+        SR.Close()
+        System.IO.File.Delete(fnm) 'bestehende Datei löschen
+        System.IO.File.Copy(fnm & 1, fnm) 'neue Datei mit dem namen der alten speichern
+        System.IO.File.Delete(fnm & 1) 'Hilfsdatei löschen
+    End Sub
+
+End Class
