@@ -1,0 +1,19 @@
+#!/usr/bin/env bash
+# Builds everything, then runs every test project under Mono and Xvfb; last line: "N passed, N failed".
+cd "$(dirname "$0")"
+bash build.sh || { echo "0 passed, 1 failed"; exit 1; }
+for p in tests/*/*Tests.*proj; do
+  dotnet build -nologo -clp:ErrorsOnly "$p" || { echo "0 passed, 1 failed"; exit 1; }
+done
+cp -r ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/. testbin/
+passed=0; failed=0; rc=0
+for dll in testbin/*Tests.dll; do
+  MONO_IOMAP=all xvfb-run -a mono testbin/xunit.console.exe "$dll" -parallel none > "testbin/$(basename "$dll").log" 2>&1 || rc=1
+  cat "testbin/$(basename "$dll").log"
+  line=$(grep -E "Total: [0-9]+" "testbin/$(basename "$dll").log" | tail -1)
+  t=$(sed -E 's/.*Total: ([0-9]+).*/\1/' <<<"$line"); f=$(sed -E 's/.*Failed: ([0-9]+).*/\1/' <<<"$line"); e=$(sed -E 's/.*Errors: ([0-9]+).*/\1/' <<<"$line")
+  [ -n "$line" ] || { t=1; f=1; e=0; }
+  passed=$((passed + t - f)); failed=$((failed + f + e))
+done
+echo "$passed passed, $failed failed"
+[ "$rc" = 0 ] && [ "$failed" = 0 ]
