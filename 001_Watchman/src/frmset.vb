@@ -40,4 +40,29 @@ Partial Public Class frmset
     ''' </summary>
     Dim port1 As String
     Dim port2 As String
+
+    ''' <summary>
+    ''' The settings files are encoded as frmwebcam encodes them.
+    ''' </summary>
+    Private Sub encrypt(ByVal fnm$)
+        frmwebcam.encrypt(fnm)
+    End Sub
+    Private Sub decrypt(ByVal fnm$)
+        frmwebcam.decrypt(fnm)
+    End Sub
+    ''' <summary>
+    ''' Restores each tab's defaults through its reset handler, as frmwebcam.setalldefault does.
+    ''' </summary>
+    Private Sub setalldefault()
+        Dim e As EventArgs
+        Dim sender4 As Object
+        t1c7_Click(sender4, e)
+        t2c13_Click(sender4, e)
+        t3c5_Click(sender4, e)
+        t4c17_Click(sender4, e)
+        t5c3_Click(sender4, e)
+        t6c12_Click(sender4, e)
+        t7c4_Click(sender4, e)
+        t8c14_Click(sender4, e)
+    End Sub
 End Class

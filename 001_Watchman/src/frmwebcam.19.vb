@@ -10,7 +10,7 @@ Imports System.Net.NetworkInformation
 Partial Public Class frmwebcam
     Inherits System.Windows.Forms.Form
 
-    Private Sub encrypt(ByVal fnm$)
+    Friend Sub encrypt(ByVal fnm$)
         Dim tempstr$
         Dim reader As IO.StreamReader
         Dim writer As IO.StreamWriter
@@ -62,7 +62,7 @@ Loop2:
         Next
 L11:
     End Sub
-    Private Sub decrypt(ByVal fnm$)
+    Friend Sub decrypt(ByVal fnm$)
         Dim tempstr$
         Dim reader As IO.StreamReader
         Dim writer As IO.StreamWriter

@@ -6,7 +6,6 @@ Imports System.Data.OleDb
 Imports Microsoft.Win32
 Imports NAudio.Wave
 Imports System.Management
-Imports Interop
 Imports System.Net.NetworkInformation
 Imports System.Net.Mail
 Imports AForge.Video.FFMPEG

@@ -112,11 +112,24 @@ Partial Public Class frmwebcam
         End If
     End Sub
     ''' <summary>
+    ''' Switches broadcasting to the mobile server on and off, as bb1 and bb2 switch their jobs.
+    ''' </summary>
+    Private Sub bb3_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bb3.Click
+        brdon = Not brdon
+        brdtmr.Enabled = brdon
+        If brdon Then
+            bb3.Image = b3a.Image
+        Else
+            bb3.Image = b3.Image
+        End If
+        actions()
+    End Sub
+    ''' <summary>
     ''' Feeds the mobile server on every tick. It sends recorded footage when playbackpath is set
     ''' and live frames otherwise.
     ''' </summary>
     Private Sub brdtmr_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles brdtmr.Tick
-        mobileserver.totcam = ListBox4.Items.Count
+        mobileserver.totcam = ListBox1.Items.Count
 
         If playbackpath <> "" Then
             Dim bmppic As System.Drawing.Bitmap

@@ -8,7 +8,6 @@ Imports NAudio
 Imports NAudio.Wave
 Imports NAudio.CoreAudioApi
 Imports VoiceRecorder.Audio
-Imports Interop
 Imports System.ComponentModel.Design
 Imports Microsoft.Win32
 Imports System.Runtime.Serialization.Formatters.Binary

@@ -16,6 +16,8 @@ Partial Class frmwebcam
     Friend WithEvents drf As System.Windows.Forms.ComboBox
     Friend WithEvents procn As System.Windows.Forms.ListBox
     Friend WithEvents yg As System.Windows.Forms.ListBox
+    Friend WithEvents lb1 As New System.Windows.Forms.ListBox
+    Friend WithEvents lb2 As New System.Windows.Forms.ListBox
     Friend WithEvents l1 As System.Windows.Forms.Label
     Friend WithEvents Panel1 As System.Windows.Forms.PictureBox
     Friend WithEvents Panel4 As System.Windows.Forms.PictureBox

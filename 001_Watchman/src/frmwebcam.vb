@@ -9,7 +9,6 @@ Imports System.Threading.Thread
 Imports System.Net.Sockets
 Imports Microsoft.Win32
 Imports System.Management
-Imports Interop.UPNPLib
 Imports VoiceRecorder.Audio
 Imports System.Data.OleDb
 Imports System.Data.SqlClient

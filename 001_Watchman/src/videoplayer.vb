@@ -69,7 +69,7 @@ Public Class videoplayer
         End If
         Dim l As New List(Of Integer)
 
-        For Each dir In Directory.GetDirectories(p2)
+        For Each dir As String In Directory.GetDirectories(p2)
             ' Dashes are stripped so subfolder names sort numerically. A name that is not all
             ' digits after that throws.
             l.Add(CInt(Replace(Mid(dir, dir.LastIndexOf("\") + 2), "-", "")))
