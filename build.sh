@@ -7,3 +7,5 @@ for p in stubs/Stubs.vbproj stubs/NATUPNPLib/NATUPNPLib.csproj 001_Watchman/src/
   [ -f "$p" ] || continue
   dotnet build -nologo -clp:ErrorsOnly "$p"
 done
+mkdir -p install
+gcc -shared -fPIC -o install/libwinmm.so stubs/winmm/winmm.c
