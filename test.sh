@@ -15,5 +15,5 @@ for dll in testbin/*Tests.dll; do
   [ -n "$line" ] || { t=1; f=1; e=0; }
   passed=$((passed + t - f)); failed=$((failed + f + e))
 done
-echo "$passed passed, $failed failed"
+echo "$passed passed, $failed failed" | tee testbin/summary.txt
 [ "$rc" = 0 ] && [ "$failed" = 0 ]
