@@ -12,10 +12,16 @@ Public Class frmsendsms
             Me.Close()
             Exit Sub
         End If
+        ' settings.mul is the encoded file of the settings (see frmwebcam.getdefault): decoded in
+        ' place here and encoded again after reading. Lines 26 and 27 hold port and baud rate.
+        frmwebcam.decrypt(Application.StartupPath & "\settings.mul")
         Dim sr As New IO.StreamReader(Application.StartupPath & "\settings.mul", False)
-        ' Any read or conversion error, such as CBool on a missing last line, jumps to err_. Later
-        ' fields stay unset, but the reader is still closed and the messages still go out.
+        ' Any read error, such as a missing line, jumps to err_. Later fields stay unset, but the
+        ' reader is still closed and the messages still go out.
         On Error GoTo err_
+        For j = 1 To 25
+            sr.ReadLine()
+        Next j
         t1.Text = sr.ReadLine
         t2.Text = sr.ReadLine
         ' Each entry goes into the first still-empty box from t3 to t7. Blank entries left by save
@@ -35,24 +41,34 @@ Public Class frmsendsms
                 t7.Text = str(j)
             End If
         Next j
+        ' Lines 29 to 33 then hold the five boxes one by one, and line 34 the text.
+        t3.Text = sr.ReadLine
+        t4.Text = sr.ReadLine
+        t5.Text = sr.ReadLine
+        t6.Text = sr.ReadLine
+        t7.Text = sr.ReadLine
         t8.Text = sr.ReadLine
-        t11.Text = sr.ReadLine
-        ch1.Checked = CBool(sr.ReadLine)
 err_:
         sr.Close()
+        frmwebcam.encrypt(Application.StartupPath & "\settings.mul")
         b2_Click(sender, e)
     End Sub
 
     Private Sub save()
-        Dim sw As New IO.StreamWriter(Application.StartupPath & "\settings.mul", False)
-        sw.WriteLine(t1.Text)
-        sw.WriteLine(t2.Text)
-        ' The line order here must match the order Load reads back.
-        sw.WriteLine(t3.Text & "," & t4.Text & "," & t5.Text & "," & t6.Text & "," & t7.Text)
-        sw.WriteLine(t8.Text)
-        sw.WriteLine(t11.Text)
-        sw.WriteLine(ch1.Checked)
-        sw.Close()
+        ' Only the lines that Load reads (26 to 34) change; the other settings stay as they are.
+        frmwebcam.decrypt(Application.StartupPath & "\settings.mul")
+        Dim sw() As String = IO.File.ReadAllLines(Application.StartupPath & "\settings.mul")
+        sw(25) = t1.Text
+        sw(26) = t2.Text
+        sw(27) = t3.Text & "," & t4.Text & "," & t5.Text & "," & t6.Text & "," & t7.Text
+        sw(28) = t3.Text
+        sw(29) = t4.Text
+        sw(30) = t5.Text
+        sw(31) = t6.Text
+        sw(32) = t7.Text
+        sw(33) = t8.Text
+        IO.File.WriteAllLines(Application.StartupPath & "\settings.mul", sw)
+        frmwebcam.encrypt(Application.StartupPath & "\settings.mul")
         MsgBox("Settings saved successfully.", MsgBoxStyle.Information, "Save Settings")
     End Sub
     Private Sub b1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles b1.Click

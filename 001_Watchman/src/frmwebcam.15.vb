@@ -271,12 +271,12 @@ wqq:
             ' If FromFile fails, execution resumes with img1 still Nothing, so the check below
             ' ends the tick.
             On Error Resume Next
-            Dim img1 As Bitmap = System.Drawing.Bitmap.FromFile(Application.StartupPath & "\first.jpg")
+            Dim img1 As Bitmap = System.Drawing.Bitmap.FromFile(Replace(Application.StartupPath & "\first.jpg", "\", "/"))
             If img1 Is Nothing Then
                 Exit Sub
             End If
 
-            Dim img2 As Bitmap = System.Drawing.Bitmap.FromFile(Application.StartupPath & "\last.jpg")
+            Dim img2 As Bitmap = System.Drawing.Bitmap.FromFile(Replace(Application.StartupPath & "\last.jpg", "\", "/"))
             If img2 Is Nothing Then
                 If img1 IsNot Nothing Then
                     img1.Dispose()
@@ -306,12 +306,12 @@ wqq:
                         Exit Sub
                     End If
                     On Error Resume Next
-                    Dim img1 As Bitmap = System.Drawing.Bitmap.FromFile(Application.StartupPath & "\first" & i + 1 & ".jpg")
+                    Dim img1 As Bitmap = System.Drawing.Bitmap.FromFile(Replace(Application.StartupPath & "\first" & i + 1 & ".jpg", "\", "/"))
                     If img1 Is Nothing Then
                         Exit Sub
                     End If
 
-                    Dim img2 As Bitmap = System.Drawing.Bitmap.FromFile(Application.StartupPath & "\last" & i + 1 & ".jpg")
+                    Dim img2 As Bitmap = System.Drawing.Bitmap.FromFile(Replace(Application.StartupPath & "\last" & i + 1 & ".jpg", "\", "/"))
                     If img2 Is Nothing Then
                         If img1 IsNot Nothing Then
                             img1.Dispose()
@@ -355,12 +355,12 @@ wqq:
                         Exit Sub
                     End If
                     On Error Resume Next
-                    Dim img1 As Bitmap = System.Drawing.Bitmap.FromFile(Application.StartupPath & "\first" & i + 1 & ".jpg")
+                    Dim img1 As Bitmap = System.Drawing.Bitmap.FromFile(Replace(Application.StartupPath & "\first" & i + 1 & ".jpg", "\", "/"))
                     If img1 Is Nothing Then
                         Exit Sub
                     End If
 
-                    Dim img2 As Bitmap = System.Drawing.Bitmap.FromFile(Application.StartupPath & "\last" & i + 1 & ".jpg")
+                    Dim img2 As Bitmap = System.Drawing.Bitmap.FromFile(Replace(Application.StartupPath & "\last" & i + 1 & ".jpg", "\", "/"))
                     If img2 Is Nothing Then
                         If img1 IsNot Nothing Then
                             img1.Dispose()
@@ -545,13 +545,13 @@ dss:
         Try
 
             If cm = 0 Then
-                CamMonitor1.btmp.Save(Application.StartupPath & "\" & finalimgpath & ".jpg")
+                CamMonitor1.btmp.Save(Replace(Application.StartupPath & "\" & finalimgpath & ".jpg", "\", "/"))
             ElseIf cm = 1 Then
-                CamMonitor2.btmp.Save(Application.StartupPath & "\" & finalimgpath & ".jpg")
+                CamMonitor2.btmp.Save(Replace(Application.StartupPath & "\" & finalimgpath & ".jpg", "\", "/"))
             ElseIf cm = 2 Then
-                CamMonitor3.btmp.Save(Application.StartupPath & "\" & finalimgpath & ".jpg")
+                CamMonitor3.btmp.Save(Replace(Application.StartupPath & "\" & finalimgpath & ".jpg", "\", "/"))
             ElseIf cm = 3 Then
-                CamMonitor4.btmp.Save(Application.StartupPath & "\" & finalimgpath & ".jpg")
+                CamMonitor4.btmp.Save(Replace(Application.StartupPath & "\" & finalimgpath & ".jpg", "\", "/"))
             End If
         Catch ex As Exception
 
@@ -573,13 +573,13 @@ dss:
         Try
 
             If cm = 0 Then
-                CamMonitor1.btmp.Save(Application.StartupPath & "\" & finalimgpath & ".jpg")
+                CamMonitor1.btmp.Save(Replace(Application.StartupPath & "\" & finalimgpath & ".jpg", "\", "/"))
             ElseIf cm = 1 Then
-                CamMonitor2.btmp.Save(Application.StartupPath & "\" & finalimgpath & ".jpg")
+                CamMonitor2.btmp.Save(Replace(Application.StartupPath & "\" & finalimgpath & ".jpg", "\", "/"))
             ElseIf cm = 2 Then
-                CamMonitor3.btmp.Save(Application.StartupPath & "\" & finalimgpath & ".jpg")
+                CamMonitor3.btmp.Save(Replace(Application.StartupPath & "\" & finalimgpath & ".jpg", "\", "/"))
             ElseIf cm = 3 Then
-                CamMonitor4.btmp.Save(Application.StartupPath & "\" & finalimgpath & ".jpg")
+                CamMonitor4.btmp.Save(Replace(Application.StartupPath & "\" & finalimgpath & ".jpg", "\", "/"))
             End If
         Catch ex As Exception
 

@@ -120,7 +120,7 @@ Partial Public Class frmwebcam
             Dim hh As String = Now.Hour & "-" & Now.Minute & "-" & Now.Second & " " & Now.ToString("tt")
             filenm = todayvidnm & " " & hh
 
-            img22.Save(recordingpath & "\motiondetection\" & filenm & ".jpg")
+            img22.Save(Replace(recordingpath & "\motiondetection\" & filenm & ".jpg", "\", "/"))
             If img1 IsNot Nothing Then
                 img1.Dispose()
             End If

@@ -104,7 +104,7 @@ Partial Public Class frmwebcam
             Try
                 ' Any failure here, such as a missing folder or an unassigned bitmap, is swallowed
                 ' and the tick still counts toward the five.
-                btmap1.Save(recordingpath & "\motiondetection\" & xfname & ".jpg")
+                btmap1.Save(Replace(recordingpath & "\motiondetection\" & xfname & ".jpg", "\", "/"))
                 btmap1.Dispose()
             Catch ex As Exception
 

@@ -1,0 +1,130 @@
+''' <summary>
+''' Motion detection of frmwebcam (day mode) and the SMS alert of frmsendsms through the modem on a pseudo-terminal.
+''' </summary>
+Public Class MotionTests
+    Private ReadOnly output As String = Path.Combine(Path.GetTempPath(), "motiontests-" & Guid.NewGuid().ToString("N"))
+
+    Private Shared Function Member(ByVal f As Object, ByVal name As String) As Object
+        Return f.GetType().GetMember(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance)(0)
+    End Function
+
+    Private Shared Sub Invoke(ByVal f As Object, ByVal name As String, ByVal ParamArray args As Object())
+        DirectCast(Member(f, name), Reflection.MethodInfo).Invoke(f, args)
+    End Sub
+
+    ''' <summary>A white scene, with a black square in it when something moved.</summary>
+    Private Shared Function Scene(ByVal moved As Boolean) As Bitmap
+        Dim b As New Bitmap(320, 240)
+        Using g As Graphics = Graphics.FromImage(b)
+            g.Clear(Color.White)
+            If moved Then g.FillRectangle(Brushes.Black, 100, 60, 120, 120)
+        End Using
+        Return b
+    End Function
+
+    ''' <summary>The form in day mode as getset leaves it with the default settings, output into a fresh folder.</summary>
+    Private Function DayForm() As Watchman.frmwebcam
+        Dim f As New Watchman.frmwebcam
+        Dim values As New Dictionary(Of String, Object) From {{"motionmode", "day"}, {"ax1", 20}, {"ax2", 20}, {"restartmin", 1}, {"curmotioncam", "Camera 1"}, {"recordingpath", output}}
+        For Each v In values
+            DirectCast(Member(f, v.Key), Reflection.FieldInfo).SetValue(f, v.Value)
+        Next
+        f.RadioButton2.Checked = True
+        Return f
+    End Function
+
+    Private ReadOnly Property Snapshots() As Integer
+        Get
+            If Not Directory.Exists(Path.Combine(output, "motiondetection")) Then Return 0
+            Return Directory.GetFiles(Path.Combine(output, "motiondetection"), "*.jpg").Length
+        End Get
+    End Property
+
+    <Theory, InlineData(False), InlineData(True)>
+    Public Sub CompareDotFindsMotionOnlyInAChangedScene(ByVal moved As Boolean)
+        Assert.Equal(Not moved, DayForm().Compare_Dot(Scene(False), Scene(moved)))
+        Assert.Equal(If(moved, 1, 0), Snapshots)
+    End Sub
+
+    <Fact>
+    Public Sub DayModeSnapshotsAChangeOnTheStandInWebcam()
+        Dim cam As String = Path.Combine(output, "webcams", "cam1")
+        Directory.CreateDirectory(cam)
+        Scene(False).Save(Path.Combine(cam, "frame.png"))
+        Environment.SetEnvironmentVariable("WATCHMAN_WEBCAMS", Path.GetDirectoryName(cam))
+        Dim f As Watchman.frmwebcam = DayForm()
+        Invoke(f, "connectcam")
+        Dim nextFrame = Sub()
+                            Dim old As Bitmap = f.CamMonitor1.btmp
+                            f.CamMonitor1.startgetframe(False)
+                            For i = 1 To 100
+                                If f.CamMonitor1.btmp IsNot old Then Exit For
+                                Threading.Thread.Sleep(50)
+                            Next
+                        End Sub
+        nextFrame()
+        f.bb2_Click(f.bb2, EventArgs.Empty)
+        Invoke(f, "motmr_Tick", f.motmr, EventArgs.Empty)
+        Invoke(f, "motiontmr_Tick", f.motiontmr, EventArgs.Empty)
+        nextFrame()
+        Invoke(f, "motiontmr_Tick", f.motiontmr, EventArgs.Empty)
+        Assert.Equal(0, Snapshots)
+
+        Scene(True).Save(Path.Combine(cam, "frame.png"))
+        nextFrame()
+        Invoke(f, "motiontmr_Tick", f.motiontmr, EventArgs.Empty)
+        Assert.Equal(1, Snapshots)
+        f.CamMonitor1.StopCapture()
+    End Sub
+
+    <Fact>
+    Public Sub SmsAlertSendsTheAtSequenceToEachMobileThroughTheModem()
+        Directory.CreateDirectory(output)
+        Dim modem As String = Path.Combine(output, "modem"), term As String = Path.Combine(output, "term")
+        Dim socat As Diagnostics.Process = Diagnostics.Process.Start("socat", "pty,raw,echo=0,link=" & modem & " pty,raw,echo=0,link=" & term)
+        For i = 1 To 100
+            If File.Exists(modem) AndAlso File.Exists(term) Then Exit For
+            Threading.Thread.Sleep(50)
+        Next
+        Environment.SetEnvironmentVariable("WATCHMAN_COM3", modem)
+        ' settings.mul as the settings save it: line 26 port, 27 baud, 28 mobiles joined, 29-33 mobiles, 34 text.
+        Dim lines As String() = Enumerable.Repeat("0", 77).ToArray()
+        lines(25) = "3" : lines(26) = "9600" : lines(27) = "9876543210,,1234567890,,"
+        lines(28) = "9876543210" : lines(30) = "1234567890" : lines(29) = "" : lines(31) = "" : lines(32) = ""
+        lines(33) = "INTRUDER AT HOME"
+        Dim settings As String = Path.Combine(Application.StartupPath, "settings.mul")
+        Dim encoded As String() = lines.Select(Function(l) String.Concat(l.Select(Function(c) ChrW(AscW(c) + 25)))).ToArray()
+        File.WriteAllLines(settings, encoded)
+
+        Dim received As New Text.StringBuilder
+        Using hold As New FileStream(modem, FileMode.Open, FileAccess.Read, FileShare.ReadWrite), reader As New FileStream(term, FileMode.Open, FileAccess.Read)
+            Dim listener As New Threading.Thread(Sub()
+                                           Dim buf(255) As Byte, n As Integer
+                                           Try
+                                               Do
+                                                   n = reader.Read(buf, 0, buf.Length)
+                                                   SyncLock received
+                                                       received.Append(Text.Encoding.ASCII.GetString(buf, 0, n))
+                                                   End SyncLock
+                                               Loop While n > 0
+                                           Catch ex As Exception
+                                           End Try
+                                       End Sub)
+            listener.IsBackground = True
+            listener.Start()
+            Dim sms As New Watchman.frmsendsms
+            sms.Show()
+            For i = 1 To 100
+                SyncLock received
+                    If received.ToString().Split(Chr(26)).Length > 2 Then Exit For
+                End SyncLock
+                Threading.Thread.Sleep(50)
+            Next
+            socat.Kill()
+        End Using
+        Assert.Equal("AT" & vbCrLf & "AT+CMGF=1" & vbCrLf & "AT+CMGS=""9876543210""" & vbCrLf & "INTRUDER AT HOME" & Chr(26) &
+                     "AT" & vbCrLf & "AT+CMGF=1" & vbCrLf & "AT+CMGS=""1234567890""" & vbCrLf & "INTRUDER AT HOME" & Chr(26), received.ToString())
+        Assert.Equal(encoded, File.ReadAllLines(settings))
+        File.Delete(settings)
+    End Sub
+End Class
