@@ -8,7 +8,9 @@ done
 cp -r ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/. testbin/
 passed=0; failed=0; rc=0
 for dll in testbin/*Tests.dll; do
-  MONO_IOMAP=all xvfb-run -a mono testbin/xunit.console.exe "$dll" -parallel none > "testbin/$(basename "$dll").log" 2>&1 || rc=1
+  # In a network namespace with only loopback: the web server's host address is then 127.0.0.1.
+  unshare -n bash -c 'ip link set lo up; MONO_IOMAP=all xvfb-run -a mono testbin/xunit.console.exe "$0" -parallel none' "$dll" \
+    > "testbin/$(basename "$dll").log" 2>&1 || rc=1
   cat "testbin/$(basename "$dll").log"
   line=$(grep -E "Total: [0-9]+" "testbin/$(basename "$dll").log" | tail -1)
   t=$(sed -E 's/.*Total: ([0-9]+).*/\1/' <<<"$line"); f=$(sed -E 's/.*Failed: ([0-9]+).*/\1/' <<<"$line"); e=$(sed -E 's/.*Errors: ([0-9]+).*/\1/' <<<"$line")
