@@ -1,5 +1,5 @@
 Imports System.IO
-Imports System.IO.File
+
 
 
 Public Class Form1
