@@ -69,13 +69,13 @@ Public Class Form1
         SR.Close()
         encrypt(Application.StartupPath & "\settings.mul")
 
-        Dim speichervar1 As New List(Of Integer)
+        Dim speichervar1 As New List(Of Long)
         Dim speichervar2 As String
         Dim speichervar3 As String
         Dim speichervar4 As String
         Dim speichervar5 As String
 
-        Dim speichervar6 As New List(Of Integer)
+        Dim speichervar6 As New List(Of Long)
 
         Dim speichervar7 As New List(Of String)
         Dim speichervar8 As String
@@ -89,14 +89,15 @@ Public Class Form1
 
             For Each s In Directory.GetDirectories(speicher & "\audio")
                 ' The folder name is taken without its path (LastIndexOf is zero-based, Mid is
-                ' one-based, so +2 skips the backslash) and its dashes are removed. Every folder
-                ' name must reduce to digits, or the Integer conversion in Add throws.
-                speichervar2 = Replace(Mid(s, s.LastIndexOf("\") + 2), "-", "")
-                ' Characters 3 to 4 of the dashless name are put in front as a sort prefix.
-                ' Example: "05-03-2024" gives "05032024", the prefix "03", and the key
-                ' "0305032024", stored as 305032024.
-                speichervar3 = Mid(speichervar2, 3, 2)
-                speichervar1.Add(speichervar3 & Replace(Mid(s, s.LastIndexOf("\") + 2), "-", ""))
+                ' one-based, so +2 skips the backslash or slash) and its dashes are removed. Every folder
+                ' name must reduce to digits, or the Long conversion in Add throws.
+                speichervar2 = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "")
+                ' The year and month (characters 5 to 8, then 3 to 4) of the dashless name are
+                ' put in front as a sort prefix, so the keys sort by date.
+                ' Example: "05-03-2024" gives "05032024", the prefix "202403", and the key
+                ' 20240305032024.
+                speichervar3 = Mid(speichervar2, 5) & Mid(speichervar2, 3, 2)
+                speichervar1.Add(speichervar3 & Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", ""))
             Next
 
             ' The keys are sorted numerically, so the prefix digits decide the order first.
@@ -111,12 +112,11 @@ Public Class Form1
                 If i >= behavior Then
 
                     For Each s In Directory.GetDirectories(speicher & "\audio")
-                        ' The last 8 characters of the key give back the dashless folder name,
-                        ' even after the Integer conversion has dropped a leading zero. Example:
-                        ' 305032024 gives "05032024".
-                        If Mid(speichervar1.Item(i2), Len(speichervar1.Item(i2).ToString) - 7) = Replace(Mid(s, s.LastIndexOf("\") + 2), "-", "") Then
+                        ' The last 8 characters of the key give back the dashless folder name.
+                        ' Example: 20240305032024 gives "05032024".
+                        If Mid(speichervar1.Item(i2), Len(speichervar1.Item(i2).ToString) - 7) = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "") Then
                             Try
-                                Directory.Delete(speicher & "\audio\" & Mid(s, s.LastIndexOf("\") + 2), True)
+                                Directory.Delete(speicher & "\audio\" & Mid(s, s.LastIndexOfAny("\/") + 2), True)
                             Catch ex As Exception
                             End Try
                         End If
@@ -137,12 +137,12 @@ Public Class Form1
             Dim s As String
 
             ' A new list keeps keys from the previous channel out of this one.
-            speichervar6 = New List(Of Integer)
+            speichervar6 = New List(Of Long)
 
             For Each s In Directory.GetDirectories(speicher & "\cam1")
-                speichervar5 = Replace(Mid(s, s.LastIndexOf("\") + 2), "-", "")
-                speichervar4 = Mid(speichervar5, 3, 2)
-                speichervar6.Add(speichervar4 & Replace(Mid(s, s.LastIndexOf("\") + 2), "-", ""))
+                speichervar5 = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "")
+                speichervar4 = Mid(speichervar5, 5) & Mid(speichervar5, 3, 2)
+                speichervar6.Add(speichervar4 & Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", ""))
             Next
 
             speichervar6.Sort()
@@ -155,9 +155,9 @@ Public Class Form1
                 If i >= behavior Then
 
                     For Each s In Directory.GetDirectories(speicher & "\cam1")
-                        If Mid(speichervar6.Item(i2), Len(speichervar6.Item(i2).ToString) - 7) = Replace(Mid(s, s.LastIndexOf("\") + 2), "-", "") Then
+                        If Mid(speichervar6.Item(i2), Len(speichervar6.Item(i2).ToString) - 7) = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "") Then
                             Try
-                                Directory.Delete(speicher & "\cam1\" & Mid(s, s.LastIndexOf("\") + 2), True)
+                                Directory.Delete(speicher & "\cam1\" & Mid(s, s.LastIndexOfAny("\/") + 2), True)
                             Catch ex As Exception
                             End Try
                         End If
@@ -177,12 +177,12 @@ Public Class Form1
 
             Dim s As String
 
-            speichervar6 = New List(Of Integer)
+            speichervar6 = New List(Of Long)
 
             For Each s In Directory.GetDirectories(speicher & "\cam2")
-                speichervar5 = Replace(Mid(s, s.LastIndexOf("\") + 2), "-", "")
-                speichervar4 = Mid(speichervar5, 3, 2)
-                speichervar6.Add(speichervar4 & Replace(Mid(s, s.LastIndexOf("\") + 2), "-", ""))
+                speichervar5 = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "")
+                speichervar4 = Mid(speichervar5, 5) & Mid(speichervar5, 3, 2)
+                speichervar6.Add(speichervar4 & Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", ""))
             Next
 
             speichervar6.Sort()
@@ -193,9 +193,9 @@ Public Class Form1
                 If i >= behavior Then
 
                     For Each s In Directory.GetDirectories(speicher & "\cam2")
-                        If Mid(speichervar6.Item(i2), Len(speichervar6.Item(i2).ToString) - 7) = Replace(Mid(s, s.LastIndexOf("\") + 2), "-", "") Then
+                        If Mid(speichervar6.Item(i2), Len(speichervar6.Item(i2).ToString) - 7) = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "") Then
                             Try
-                                Directory.Delete(speicher & "\cam2\" & Mid(s, s.LastIndexOf("\") + 2), True)
+                                Directory.Delete(speicher & "\cam2\" & Mid(s, s.LastIndexOfAny("\/") + 2), True)
                             Catch ex As Exception
                             End Try
                         End If
@@ -215,12 +215,12 @@ Public Class Form1
             Dim s As String
 
             For Each s In Directory.GetDirectories(speicher & "\cam3")
-                speichervar8 = Replace(Mid(s, s.LastIndexOf("\") + 2), "-", "")
-                speichervar9 = Mid(speichervar8, 3, 2)
+                speichervar8 = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "")
+                speichervar9 = Mid(speichervar8, 5) & Mid(speichervar8, 3, 2)
                 ' This channel's keys are kept as strings and sorted by text. The leading zero
                 ' stays, and the order matches the numeric order while all keys have the same
                 ' length.
-                speichervar7.Add(speichervar9 & Replace(Mid(s, s.LastIndexOf("\") + 2), "-", ""))
+                speichervar7.Add(speichervar9 & Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", ""))
             Next
 
             speichervar7.Sort()
@@ -231,9 +231,9 @@ Public Class Form1
                 If i >= behavior Then
 
                     For Each s In Directory.GetDirectories(speicher & "\cam3")
-                        If Mid(speichervar7.Item(i2), Len(speichervar7.Item(i2).ToString) - 7) = Replace(Mid(s, s.LastIndexOf("\") + 2), "-", "") Then
+                        If Mid(speichervar7.Item(i2), Len(speichervar7.Item(i2).ToString) - 7) = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "") Then
                             Try
-                                Directory.Delete(speicher & "\cam3\" & Mid(s, s.LastIndexOf("\") + 2), True)
+                                Directory.Delete(speicher & "\cam3\" & Mid(s, s.LastIndexOfAny("\/") + 2), True)
                             Catch ex As Exception
                             End Try
                         End If
@@ -252,12 +252,12 @@ Public Class Form1
 
             Dim s As String
 
-            speichervar6 = New List(Of Integer)
+            speichervar6 = New List(Of Long)
 
             For Each s In Directory.GetDirectories(speicher & "\cam4")
-                speichervar5 = Replace(Mid(s, s.LastIndexOf("\") + 2), "-", "")
-                speichervar4 = Mid(speichervar5, 3, 2)
-                speichervar6.Add(speichervar4 & Replace(Mid(s, s.LastIndexOf("\") + 2), "-", ""))
+                speichervar5 = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "")
+                speichervar4 = Mid(speichervar5, 5) & Mid(speichervar5, 3, 2)
+                speichervar6.Add(speichervar4 & Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", ""))
             Next
 
             speichervar6.Sort()
@@ -268,9 +268,9 @@ Public Class Form1
                 If i >= behavior Then
 
                     For Each s In Directory.GetDirectories(speicher & "\cam4")
-                        If Mid(speichervar6.Item(i2), Len(speichervar6.Item(i2).ToString) - 7) = Replace(Mid(s, s.LastIndexOf("\") + 2), "-", "") Then
+                        If Mid(speichervar6.Item(i2), Len(speichervar6.Item(i2).ToString) - 7) = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "") Then
                             Try
-                                Directory.Delete(speicher & "\cam4\" & Mid(s, s.LastIndexOf("\") + 2), True)
+                                Directory.Delete(speicher & "\cam4\" & Mid(s, s.LastIndexOfAny("\/") + 2), True)
                             Catch ex As Exception
                             End Try
                         End If

@@ -162,10 +162,10 @@ Public Class Form1
             thefiles = Directory.GetDirectories(sourcefolder & "\cam1")
             For Each thefile As String In thefiles
 
-                lf.Add(Replace(Mid(thefile, thefile.LastIndexOf("\") + 2), "-", ""))
+                lf.Add(Replace(Mid(thefile, thefile.LastIndexOfAny("\/") + 2), "-", ""))
 
             Next
-            lf.Sort()
+            lf.Sort(Function(a, b) ((a Mod 10000) * 10000 + (a \ 10000 Mod 100) * 100 + a \ 1000000).CompareTo((b Mod 10000) * 10000 + (b \ 10000 Mod 100) * 100 + b \ 1000000))
             Dim counter As Integer = 0
             Dim f As Integer
             For f = lf.Count - 1 To 0 Step -1
@@ -173,7 +173,7 @@ Public Class Form1
                     Dim thefiles1() As String
                     thefiles1 = Directory.GetDirectories(sourcefolder & "\cam1")
                     For Each thefile1 As String In thefiles1
-                        If lf(f) = CDbl(Replace(Mid(thefile1, thefile1.LastIndexOf("\") + 2), "-", "")) Then
+                        If lf(f) = CDbl(Replace(Mid(thefile1, thefile1.LastIndexOfAny("\/") + 2), "-", "")) Then
                             lfall.Add(lf(f))
                         End If
                     Next
@@ -205,7 +205,7 @@ Public Class Form1
             todaypath = todaypath.Replace("/", "-")
 
             Dim sptf() As String
-            sptf = Split(cam1sfolder(cam1curdir), "\")
+            sptf = cam1sfolder(cam1curdir).Split("\/")
 
             Dim leaveold As Boolean = False
 
@@ -260,10 +260,10 @@ Public Class Form1
             thefiles = Directory.GetDirectories(sourcefolder & "\cam2")
             For Each thefile As String In thefiles
 
-                lf.Add(Replace(Mid(thefile, thefile.LastIndexOf("\") + 2), "-", ""))
+                lf.Add(Replace(Mid(thefile, thefile.LastIndexOfAny("\/") + 2), "-", ""))
 
             Next
-            lf.Sort()
+            lf.Sort(Function(a, b) ((a Mod 10000) * 10000 + (a \ 10000 Mod 100) * 100 + a \ 1000000).CompareTo((b Mod 10000) * 10000 + (b \ 10000 Mod 100) * 100 + b \ 1000000))
             Dim counter As Integer = 0
             Dim f As Integer
             For f = lf.Count - 1 To 0 Step -1
@@ -271,7 +271,7 @@ Public Class Form1
                     Dim thefiles1() As String
                     thefiles1 = Directory.GetDirectories(sourcefolder & "\cam2")
                     For Each thefile1 As String In thefiles1
-                        If lf(f) = CDbl(Replace(Mid(thefile1, thefile1.LastIndexOf("\") + 2), "-", "")) Then
+                        If lf(f) = CDbl(Replace(Mid(thefile1, thefile1.LastIndexOfAny("\/") + 2), "-", "")) Then
                             lfall.Add(lf(f))
                         End If
                     Next
@@ -303,7 +303,7 @@ Public Class Form1
             todaypath = todaypath.Replace("/", "-")
 
             Dim sptf() As String
-            sptf = Split(cam2sfolder(cam2curdir), "\")
+            sptf = cam2sfolder(cam2curdir).Split("\/")
 
             Dim leaveold As Boolean = False
 
@@ -358,10 +358,10 @@ Public Class Form1
             thefiles = Directory.GetDirectories(sourcefolder & "\cam3")
             For Each thefile As String In thefiles
 
-                lf.Add(Replace(Mid(thefile, thefile.LastIndexOf("\") + 2), "-", ""))
+                lf.Add(Replace(Mid(thefile, thefile.LastIndexOfAny("\/") + 2), "-", ""))
 
             Next
-            lf.Sort()
+            lf.Sort(Function(a, b) ((a Mod 10000) * 10000 + (a \ 10000 Mod 100) * 100 + a \ 1000000).CompareTo((b Mod 10000) * 10000 + (b \ 10000 Mod 100) * 100 + b \ 1000000))
             Dim counter As Integer = 0
             Dim f As Integer
             For f = lf.Count - 1 To 0 Step -1
@@ -369,7 +369,7 @@ Public Class Form1
                     Dim thefiles1() As String
                     thefiles1 = Directory.GetDirectories(sourcefolder & "\cam3")
                     For Each thefile1 As String In thefiles1
-                        If lf(f) = CDbl(Replace(Mid(thefile1, thefile1.LastIndexOf("\") + 2), "-", "")) Then
+                        If lf(f) = CDbl(Replace(Mid(thefile1, thefile1.LastIndexOfAny("\/") + 2), "-", "")) Then
                             lfall.Add(lf(f))
                         End If
                     Next
@@ -401,7 +401,7 @@ Public Class Form1
             todaypath = todaypath.Replace("/", "-")
 
             Dim sptf() As String
-            sptf = Split(cam3sfolder(cam3curdir), "\")
+            sptf = cam3sfolder(cam3curdir).Split("\/")
 
             Dim leaveold As Boolean = False
 
@@ -456,10 +456,10 @@ Public Class Form1
             thefiles = Directory.GetDirectories(sourcefolder & "\cam4")
             For Each thefile As String In thefiles
 
-                lf.Add(Replace(Mid(thefile, thefile.LastIndexOf("\") + 2), "-", ""))
+                lf.Add(Replace(Mid(thefile, thefile.LastIndexOfAny("\/") + 2), "-", ""))
 
             Next
-            lf.Sort()
+            lf.Sort(Function(a, b) ((a Mod 10000) * 10000 + (a \ 10000 Mod 100) * 100 + a \ 1000000).CompareTo((b Mod 10000) * 10000 + (b \ 10000 Mod 100) * 100 + b \ 1000000))
             Dim counter As Integer = 0
             Dim f As Integer
             For f = lf.Count - 1 To 0 Step -1
@@ -467,7 +467,7 @@ Public Class Form1
                     Dim thefiles1() As String
                     thefiles1 = Directory.GetDirectories(sourcefolder & "\cam4")
                     For Each thefile1 As String In thefiles1
-                        If lf(f) = CDbl(Replace(Mid(thefile1, thefile1.LastIndexOf("\") + 2), "-", "")) Then
+                        If lf(f) = CDbl(Replace(Mid(thefile1, thefile1.LastIndexOfAny("\/") + 2), "-", "")) Then
                             lfall.Add(lf(f))
                         End If
                     Next
@@ -499,7 +499,7 @@ Public Class Form1
             todaypath = todaypath.Replace("/", "-")
 
             Dim sptf() As String
-            sptf = Split(cam4sfolder(cam4curdir), "\")
+            sptf = cam4sfolder(cam4curdir).Split("\/")
 
             Dim leaveold As Boolean = False
 
@@ -554,10 +554,10 @@ Public Class Form1
             thefiles = Directory.GetDirectories(sourcefolder & "\" & camno)
             For Each thefile As String In thefiles
 
-                lf.Add(Replace(Mid(thefile, thefile.LastIndexOf("\") + 2), "-", ""))
+                lf.Add(Replace(Mid(thefile, thefile.LastIndexOfAny("\/") + 2), "-", ""))
 
             Next
-            lf.Sort()
+            lf.Sort(Function(a, b) ((a Mod 10000) * 10000 + (a \ 10000 Mod 100) * 100 + a \ 1000000).CompareTo((b Mod 10000) * 10000 + (b \ 10000 Mod 100) * 100 + b \ 1000000))
             Dim counter As Integer = 0
             Dim f As Integer
             For f = lf.Count - 1 To 0 Step -1
@@ -565,7 +565,7 @@ Public Class Form1
                     Dim thefiles1() As String
                     thefiles1 = Directory.GetDirectories(sourcefolder & "\" & camno)
                     For Each thefile1 As String In thefiles1
-                        If lf(f) = CDbl(Replace(Mid(thefile1, thefile1.LastIndexOf("\") + 2), "-", "")) Then
+                        If lf(f) = CDbl(Replace(Mid(thefile1, thefile1.LastIndexOfAny("\/") + 2), "-", "")) Then
                             lfall.Add(lf(f))
                         End If
                     Next
@@ -603,7 +603,7 @@ Public Class Form1
         End If
 
         Dim sptf() As String
-        sptf = Split(tocheckfolder, "\")
+        sptf = tocheckfolder.Split("\/")
 
         Dim leaveold As Boolean = False
 

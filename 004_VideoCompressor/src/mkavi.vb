@@ -79,8 +79,8 @@ Public Class mkavi
             Dim allfolder As New List(Of Integer)
             For i As Integer = 0 To folders.Length - 1
                 ' Every subfolder name must be a whole number or CInt throws here. Mid is 1-based,
-                ' so LastIndexOf + 2 starts just after the last backslash.
-                allfolder.Add(CInt(Mid(folders(i), folders(i).LastIndexOf("\") + 2)))
+                ' so LastIndexOfAny + 2 starts just after the last backslash or slash.
+                allfolder.Add(CInt(Mid(folders(i), folders(i).LastIndexOfAny("\/") + 2)))
             Next
             allfolder.Sort()
             Dim lastfolder As Integer
@@ -98,7 +98,7 @@ Public Class mkavi
                     Dim allimage() As String = Directory.GetFiles(currentfolder, "*.jpg")
                     imglist.Clear()
                     For p As Integer = 0 To allimage.Length - 1
-                        Dim tmpname As String = Mid(allimage(p), allimage(p).LastIndexOf("\") + 2)
+                        Dim tmpname As String = Mid(allimage(p), allimage(p).LastIndexOfAny("\/") + 2)
                         ' Image names must start with a number followed by a dash; the number sets
                         ' the frame order.
                         tmpname = Mid(tmpname, 1, tmpname.IndexOf("-"))
@@ -110,14 +110,14 @@ Public Class mkavi
                     ' getting the start time of the first image of this folder
                     Dim tmpimg() As String = Directory.GetFiles(currentfolder, imglist(0) & "-*.jpg")
                     Dim rpath As String = tmpimg(0)
-                    rpath = Mid(tmpimg(0), tmpimg(0).LastIndexOf("\") + 2)
+                    rpath = Mid(tmpimg(0), tmpimg(0).LastIndexOfAny("\/") + 2)
                     rpath = Mid(rpath, rpath.IndexOf("-") + 2)
                     rpath = Replace(rpath, ".jpg", "")
                     Dim postrpath As String = rpath
                     ' getting the ending time of the last image of this folder
                     tmpimg = Directory.GetFiles(currentfolder, imglist(imglist.Count - 1) & "-*.jpg")
                     rpath = tmpimg(0)
-                    rpath = Mid(tmpimg(0), tmpimg(0).LastIndexOf("\") + 2)
+                    rpath = Mid(tmpimg(0), tmpimg(0).LastIndexOfAny("\/") + 2)
                     rpath = Mid(rpath, rpath.IndexOf("-") + 2)
                     rpath = Replace(rpath, ".jpg", "")
                     ' The video is named after the first and last image times, e.g. "10-05-32-AM
@@ -154,7 +154,7 @@ Checkpartagain:
                                         File.Delete(tmppart(x))
                                         GoTo Checkpartagain
                                     End If
-                                    Dim partname As String = Mid(tmppart(x), tmppart(x).LastIndexOf("\") + 2)
+                                    Dim partname As String = Mid(tmppart(x), tmppart(x).LastIndexOfAny("\/") + 2)
                                     Dim frcount As Integer = reader.FrameCount
                                     writer1.Open(foldertoconveravi & "\" & allfolder(k) & "\" & Replace(partname, ".avi", "repaired.avi"), reader.Width, reader.Height, reader.FrameRate)
 
@@ -225,7 +225,7 @@ Checkpartagain:
                 Exit Function
             End If
             ' Continue add file in to avi
-            Dim tmpname As String = Mid(tmpimg(0), tmpimg(0).LastIndexOf("\") + 2)
+            Dim tmpname As String = Mid(tmpimg(0), tmpimg(0).LastIndexOfAny("\/") + 2)
             tmpname = Mid(tmpname, tmpname.IndexOf("-") + 2)
             tmpname = Replace(tmpname, ".jpg", "")
             tmpname = Replace(tmpname, "-", ":")
@@ -234,7 +234,7 @@ Checkpartagain:
 
             ' The caption starts with the last two folder names of the root path, so that path
             ' needs at least two levels.
-            Dim strarr() As String = Split(currentfolder, "\")
+            Dim strarr() As String = currentfolder.Split("\/")
             Dim fname As String = strarr(strarr.Length - 2)
             tmpname = strarr(strarr.Length - 3) & " " & fname & " " & tmpname
             Dim timg As Bitmap = Bitmap.FromFile(tmpimg(0).Clone)
@@ -309,7 +309,7 @@ Checkpartagain:
                 If timg.Length > 0 Then
 
                     If okaytocal = False Then
-                        Dim currentpmins2 As String = timg(0).Substring(timg(0).LastIndexOf("\"), timg(0).LastIndexOf("-") - timg(0).LastIndexOf("\"))
+                        Dim currentpmins2 As String = timg(0).Substring(timg(0).LastIndexOfAny("\/"), timg(0).LastIndexOf("-") - timg(0).LastIndexOfAny("\/"))
                         currentpmins2 = Mid(currentpmins2, currentpmins2.LastIndexOf("-") + 2, 2)
                         If lastfm = "" Then
                             lastfm = currentpmins2
@@ -323,7 +323,7 @@ Checkpartagain:
                         GoTo donext
                     End If
 gogo2:
-                    Dim currentmins As String = timg(0).Substring(timg(0).LastIndexOf("\"), timg(0).LastIndexOf("-") - timg(0).LastIndexOf("\"))
+                    Dim currentmins As String = timg(0).Substring(timg(0).LastIndexOfAny("\/"), timg(0).LastIndexOf("-") - timg(0).LastIndexOfAny("\/"))
                     currentmins = Mid(currentmins, currentmins.LastIndexOf("-") + 2, 2)
                     If lastfm <> currentmins Then
                         lastfm = currentmins
