@@ -205,7 +205,7 @@ Public Class Form1
             todaypath = todaypath.Replace("/", "-")
 
             Dim sptf() As String
-            sptf = cam1sfolder(cam1curdir).Split("\/")
+            sptf = cam1sfolder(cam1curdir).Split("\"c, "/"c)
 
             Dim leaveold As Boolean = False
 
@@ -303,7 +303,7 @@ Public Class Form1
             todaypath = todaypath.Replace("/", "-")
 
             Dim sptf() As String
-            sptf = cam2sfolder(cam2curdir).Split("\/")
+            sptf = cam2sfolder(cam2curdir).Split("\"c, "/"c)
 
             Dim leaveold As Boolean = False
 
@@ -401,7 +401,7 @@ Public Class Form1
             todaypath = todaypath.Replace("/", "-")
 
             Dim sptf() As String
-            sptf = cam3sfolder(cam3curdir).Split("\/")
+            sptf = cam3sfolder(cam3curdir).Split("\"c, "/"c)
 
             Dim leaveold As Boolean = False
 
@@ -499,7 +499,7 @@ Public Class Form1
             todaypath = todaypath.Replace("/", "-")
 
             Dim sptf() As String
-            sptf = cam4sfolder(cam4curdir).Split("\/")
+            sptf = cam4sfolder(cam4curdir).Split("\"c, "/"c)
 
             Dim leaveold As Boolean = False
 
@@ -603,7 +603,7 @@ Public Class Form1
         End If
 
         Dim sptf() As String
-        sptf = tocheckfolder.Split("\/")
+        sptf = tocheckfolder.Split("\"c, "/"c)
 
         Dim leaveold As Boolean = False
 

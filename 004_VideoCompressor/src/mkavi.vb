@@ -130,7 +130,7 @@ Public Class mkavi
                     Dim frameheight As Integer
                     Try
                         tmpimg = Directory.GetFiles(currentfolder, imglist(currentframe) & "-*.jpg")
-                        Dim timg As Bitmap = Bitmap.FromFile(tmpimg(0))
+                        Dim timg As Bitmap = Bitmap.FromFile(tmpimg(0).Replace("\", "/"))
                         framewidth = timg.Width
                         frameheight = timg.Height
                         timg.Dispose()
@@ -234,10 +234,10 @@ Checkpartagain:
 
             ' The caption starts with the last two folder names of the root path, so that path
             ' needs at least two levels.
-            Dim strarr() As String = currentfolder.Split("\/")
+            Dim strarr() As String = currentfolder.Split("\"c, "/"c)
             Dim fname As String = strarr(strarr.Length - 2)
             tmpname = strarr(strarr.Length - 3) & " " & fname & " " & tmpname
-            Dim timg As Bitmap = Bitmap.FromFile(tmpimg(0).Clone)
+            Dim timg As Bitmap = Bitmap.FromFile(Replace(tmpimg(0).Clone, "\", "/"))
 
             Dim g As Graphics = Graphics.FromImage(timg)
             ' A 360 x 30 half-transparent white band behind the caption keeps it readable.
