@@ -2,8 +2,13 @@
 Imports AForge.Video.FFMPEG
 
 Public Class ToolsTests
+    Implements IDisposable
     Private ReadOnly exeDir As String = AppDomain.CurrentDomain.BaseDirectory
     Private ReadOnly outDir As String = Path.Combine(Path.GetTempPath(), "toolstests-" & Guid.NewGuid.ToString("N"))
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Directory.Exists(outDir) Then Directory.Delete(outDir, True)
+    End Sub
 
     ' settings.mul as Watchman writes it: 77 lines, every character +25; line 11 keep-N, line 12 output folder.
     Private Sub WriteSettings(ByVal keep As String)
