@@ -13,7 +13,8 @@ for dll in testbin/*Tests.dll; do
     > "testbin/$(basename "$dll").log" 2>&1 || rc=1
   cat "testbin/$(basename "$dll").log"
   line=$(grep -E "Total: [0-9]+" "testbin/$(basename "$dll").log" | tail -1)
-  t=$(sed -E 's/.*Total: ([0-9]+).*/\1/' <<<"$line"); f=$(sed -E 's/.*Failed: ([0-9]+).*/\1/' <<<"$line"); e=$(sed -E 's/.*Errors: ([0-9]+).*/\1/' <<<"$line")
+  num() { grep -oE "$1: [0-9]+" <<<"$line" | grep -oE '[0-9]+' || echo 0; }
+  t=$(num Total); f=$(num Failed); e=$(num Errors)
   [ -n "$line" ] || { t=1; f=1; e=0; }
   passed=$((passed + t - f)); failed=$((failed + f + e))
 done
