@@ -46,12 +46,18 @@ Public Class MotionTests
         Assert.Equal(If(moved, 1, 0), Snapshots)
     End Sub
 
-    <Fact>
-    Public Sub DayModeSnapshotsAChangeOnTheStandInWebcam()
+    ''' <summary>One stand-in webcam showing the still scene; returns its folder.</summary>
+    Private Function Webcam() As String
         Dim cam As String = Path.Combine(output, "webcams", "cam1")
         Directory.CreateDirectory(cam)
         Scene(False).Save(Path.Combine(cam, "frame.png"))
         Environment.SetEnvironmentVariable("WATCHMAN_WEBCAMS", Path.GetDirectoryName(cam))
+        Return cam
+    End Function
+
+    <Fact>
+    Public Sub DayModeSnapshotsAChangeOnTheStandInWebcam()
+        Dim cam As String = Webcam()
         Dim f As Watchman.frmwebcam = DayForm()
         Invoke(f, "connectcam")
         Dim nextFrame = Sub()
@@ -75,6 +81,34 @@ Public Class MotionTests
         Invoke(f, "motiontmr_Tick", f.motiontmr, EventArgs.Empty)
         Assert.Equal(1, Snapshots)
         f.CamMonitor1.StopCapture()
+    End Sub
+
+    <Fact>
+    Public Sub NightModeChangeStartsRecordingAndStopsMonitoring()
+        Dim cam As String = Webcam()
+        ' Settings saved by the program itself: its defaults, then night mode watching all cameras at once, motion
+        ' monitoring resumed at start (act.mul), recordings into the output folder.
+        Dim f As New Watchman.frmwebcam
+        Invoke(f, "setalldefault")
+        f.t4c1.Checked = False : f.t4c10.Value = 0 : f.t4c19.Checked = True : f.t1c4.Checked = True : f.t3c2.Text = output
+        Invoke(f, "Savedata")
+        Dim act As String = Path.Combine(Application.StartupPath, "act.mul")
+        File.WriteAllLines(act, {"0", "1", "0"})
+        Dim watchman As Diagnostics.Process = Diagnostics.Process.Start("mono", Path.Combine(Application.StartupPath, "Watchman.exe"))
+        Threading.Thread.Sleep(8000)
+        Scene(True).Save(Path.Combine(cam, "frame.png"))
+        Dim recorded As Integer
+        For i = 1 To 60
+            Threading.Thread.Sleep(500)
+            If Directory.Exists(Path.Combine(output, "CAM1")) Then recorded = Directory.GetFiles(Path.Combine(output, "CAM1"), "*.jpg", SearchOption.AllDirectories).Length
+            If recorded > 0 Then Exit For
+        Next
+        Dim state As String() = File.ReadAllLines(act)
+        watchman.Kill()
+        Assert.True(recorded > 0)
+        Assert.Equal({"1", "0"}, state.Take(2))
+        File.Delete(act)
+        File.Delete(Path.Combine(Application.StartupPath, "settings.mul"))
     End Sub
 
     <Fact>
