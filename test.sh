@@ -5,6 +5,7 @@ bash build.sh || { echo "0 passed, 1 failed"; exit 1; }
 for p in tests/*/*Tests.*proj; do
   dotnet build -nologo -clp:ErrorsOnly "$p" || { echo "0 passed, 1 failed"; exit 1; }
 done
+MONO_IOMAP=all mono install/DemoSetup.exe testbin
 cp -r ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/. testbin/
 passed=0; failed=0; rc=0
 for dll in testbin/*Tests.dll; do

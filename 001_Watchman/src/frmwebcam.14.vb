@@ -98,9 +98,9 @@ Partial Public Class frmwebcam
                         For Each prods In Process.GetProcesses
                             ' The own process name is the executable file name without ".exe",
                             ' lowercased. LastIndexOf is zero-based and Mid is one-based, so +2
-                            ' skips the backslash. For "C:\App\Watch.exe" the name is "watch".
+                            ' skips the "\" or "/". For "C:\App\Watch.exe" the name is "watch".
                             ' Every process with that name is killed, not just this one.
-                            If prods.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                            If prods.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                                 prods.Kill()
                             End If
                         Next
@@ -1045,7 +1045,7 @@ Partial Public Class frmwebcam
                 If dre1(0) <> dre1(l) Then
                     File.AppendAllText(Application.StartupPath & "\log.txt", Now & "Code:934")
                     For Each prods In Process.GetProcesses
-                        If prods.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                        If prods.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                             prods.Kill()
                         End If
                     Next
@@ -1056,7 +1056,7 @@ Partial Public Class frmwebcam
                 If dre2(0) <> dre2(l) Then
                     File.AppendAllText(Application.StartupPath & "\log.txt", Now & "Code:945")
                     For Each prods In Process.GetProcesses
-                        If prods.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                        If prods.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                             prods.Kill()
                         End If
                     Next
@@ -1067,7 +1067,7 @@ Partial Public Class frmwebcam
                 If dre3(0) <> dre3(l) Then
                     File.AppendAllText(Application.StartupPath & "\log.txt", Now & "Code:956")
                     For Each prods In Process.GetProcesses
-                        If prods.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                        If prods.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                             prods.Kill()
                         End If
                     Next
@@ -1078,7 +1078,7 @@ Partial Public Class frmwebcam
                 If dre4(0) <> dre4(l) Then
                     File.AppendAllText(Application.StartupPath & "\log.txt", Now & "Code:967")
                     For Each prods In Process.GetProcesses
-                        If prods.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                        If prods.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                             prods.Kill()
                         End If
                     Next
@@ -1089,7 +1089,7 @@ Partial Public Class frmwebcam
                 If dre5(0) <> dre5(l) Then
                     File.AppendAllText(Application.StartupPath & "\log.txt", Now & "Code:978")
                     For Each prods In Process.GetProcesses
-                        If prods.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                        If prods.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                             prods.Kill()
                         End If
                     Next
@@ -1100,7 +1100,7 @@ Partial Public Class frmwebcam
                 If dre6(0) <> dre6(l) Then
                     File.AppendAllText(Application.StartupPath & "\log.txt", Now & "Code:989")
                     For Each prods In Process.GetProcesses
-                        If prods.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                        If prods.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                             prods.Kill()
                         End If
                     Next
@@ -1120,7 +1120,7 @@ Partial Public Class frmwebcam
             If lb1.Items.Count < 3 Then
                 File.AppendAllText(Application.StartupPath & "\log.txt", Now & "Code:1009")
                 For Each prods In Process.GetProcesses
-                    If prods.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                    If prods.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                         prods.Kill()
                     End If
                 Next
@@ -1139,7 +1139,7 @@ Partial Public Class frmwebcam
                 If Mid(vsd, 1, Len(vsd) - 2) <> Mid(lb1.Items(2), 1, Len(lb1.Items(2)) - 2) Then
                     File.AppendAllText(Application.StartupPath & "\log.txt", Date.Now.ToString & "Code:1025" & vsd & "000" & lb1.Items(2))
                     For Each prods In Process.GetProcesses
-                        If prods.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                        If prods.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                             prods.Kill()
                         End If
                     Next
@@ -1154,7 +1154,7 @@ Partial Public Class frmwebcam
                 If File.GetLastWriteTime(Application.StartupPath & "\" & dbl.Items(k).ToString & "\" & dbl.Items(18).ToString) <> sd Then
                     File.AppendAllText(Application.StartupPath & "\log.txt", Now & "Code:1035")
                     For Each prods In Process.GetProcesses
-                        If prods.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                        If prods.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                             prods.Kill()
                         End If
                     Next
@@ -1195,7 +1195,7 @@ Partial Public Class frmwebcam
             If Not fi1.Length = lb1.Tag Then
                 File.AppendAllText(Application.StartupPath & "\log.txt", Now & "Code:1074")
                 For Each prods In Process.GetProcesses
-                    If prods.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                    If prods.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                         prods.Kill()
                     End If
                 Next
@@ -1313,7 +1313,7 @@ Partial Public Class frmwebcam
                 If drf.Items.Count <= 0 Then
                     File.AppendAllText(Application.StartupPath & "\log.txt", Now & "Code:1174")
                     For Each proli In Process.GetProcesses
-                        If proli.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                        If proli.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                             proli.Kill()
                         End If
                     Next
@@ -1354,7 +1354,7 @@ Partial Public Class frmwebcam
                 ' Any type other than "c" or "p" logs a code and kills this program.
                 File.AppendAllText(Application.StartupPath & "\log.txt", Now & "Code:1211")
                 For Each prods In Process.GetProcesses
-                    If prods.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                    If prods.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                         prods.Kill()
                     End If
                 Next
@@ -1375,7 +1375,7 @@ Partial Public Class frmwebcam
             If Len(lb1.Items(0)) <> 4 Then
                 File.AppendAllText(Application.StartupPath & "\log.txt", Now & "Code:1229")
                 For Each prods In Process.GetProcesses
-                    If prods.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                    If prods.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                         prods.Kill()
                     End If
                 Next
@@ -1389,7 +1389,7 @@ Partial Public Class frmwebcam
             lb2.Items.Add(Mid(lb1.Items(0), 1, 1))
             If lb1.Items.Count < 3 Then
                 For Each prods In Process.GetProcesses
-                    If prods.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                    If prods.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                         prods.Kill()
                     End If
                 Next

@@ -152,21 +152,21 @@ filesover:
                 month = Mid(enddate, 4, 2)
                 If Val(startdate) < Val(dateday) Then
                     For Each cprocess As Process In System.Diagnostics.Process.GetProcesses
-                        If cprocess.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                        If cprocess.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                             cprocess.Kill()
                         End If
                     Next
                 End If
                 If Val(month) <> Val(datemonth) Then
                     For Each cprocess As Process In System.Diagnostics.Process.GetProcesses
-                        If cprocess.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                        If cprocess.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                             cprocess.Kill()
                         End If
                     Next
                 End If
                 If Val(startdate) > Val(dateday) + 7 Then
                     For Each cprocess As Process In System.Diagnostics.Process.GetProcesses
-                        If cprocess.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                        If cprocess.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                             cprocess.Kill()
                         End If
                     Next
@@ -189,7 +189,7 @@ filesover:
                 If Val(vist) >= newdb.Items(3) Then
                     MsgBox(newdb.Items(4))
                     For Each cprocess As Process In System.Diagnostics.Process.GetProcesses
-                        If cprocess.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                        If cprocess.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                             cprocess.Kill()
                         End If
                     Next
@@ -216,7 +216,7 @@ filesover:
 
                         MsgBox(newdb.Items(4))
                         For Each cprocess As Process In System.Diagnostics.Process.GetProcesses
-                            If cprocess.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                            If cprocess.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                                 cprocess.Kill()
                             End If
                         Next '////////////// shut down/////////////
@@ -244,7 +244,7 @@ filesover:
                     If Val(vist) >= newdb.Items(3) Then
                         MsgBox(newdb.Items(4))
                         For Each cprocess As Process In System.Diagnostics.Process.GetProcesses
-                            If cprocess.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                            If cprocess.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                                 cprocess.Kill()
                             End If
                         Next '////////////// shut down/////////////
@@ -261,7 +261,7 @@ filesover:
                 vistadate = Fromdatevalue
             Else
 112252:         For Each cprocess As Process In System.Diagnostics.Process.GetProcesses
-                    If cprocess.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                    If cprocess.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                         cprocess.Kill()
                     End If
                 Next

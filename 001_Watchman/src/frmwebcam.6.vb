@@ -144,11 +144,11 @@ Partial Public Class frmwebcam
                     System.IO.File.AppendAllText(System.Windows.Forms.Application.StartupPath + "\log.txt", Now & "Code:64")
                     For Each P As Process In Process.GetProcesses()
                         ' LastIndexOf is zero-based and Mid is one-based, so adding 2 starts one
-                        ' past the last backslash. For "C:\a\w.exe" the index is 4, Mid starts at
+                        ' past the last "\" or "/". For "C:\a\w.exe" the index is 4, Mid starts at
                         ' 6, and the result is "w.exe". Every process with this executable's name
                         ' is killed, this one included, which is how each failed check ends the
                         ' program.
-                        If P.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                        If P.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                             P.Kill()
                         End If
                     Next
@@ -1021,7 +1021,7 @@ Partial Public Class frmwebcam
             If arrpart1(0) <> arrpart1(k) Then
                 System.IO.File.AppendAllText(System.Windows.Forms.Application.StartupPath + "\log.txt", Now & "Code:934")
                 For Each P As Process In Process.GetProcesses()
-                    If P.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                    If P.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                         P.Kill()
                     End If
                 Next
@@ -1031,7 +1031,7 @@ Partial Public Class frmwebcam
             If arrpart2(0) <> arrpart2(k) Then
                 System.IO.File.AppendAllText(System.Windows.Forms.Application.StartupPath + "\log.txt", Now & "Code:945")
                 For Each P As Process In Process.GetProcesses()
-                    If P.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                    If P.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                         P.Kill()
                     End If
                 Next
@@ -1041,7 +1041,7 @@ Partial Public Class frmwebcam
             If arrpart3(0) <> arrpart3(k) Then
                 System.IO.File.AppendAllText(System.Windows.Forms.Application.StartupPath + "\log.txt", Now & "Code:956")
                 For Each P As Process In Process.GetProcesses()
-                    If P.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                    If P.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                         P.Kill()
                     End If
                 Next
@@ -1052,7 +1052,7 @@ Partial Public Class frmwebcam
             If arrpart4(0) <> arrpart4(k) Then
                 System.IO.File.AppendAllText(System.Windows.Forms.Application.StartupPath + "\log.txt", Now & "Code:967")
                 For Each P As Process In Process.GetProcesses()
-                    If P.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                    If P.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                         P.Kill()
                     End If
                 Next
@@ -1062,7 +1062,7 @@ Partial Public Class frmwebcam
             If arrpart5(0) <> arrpart5(k) Then
                 System.IO.File.AppendAllText(System.Windows.Forms.Application.StartupPath + "\log.txt", Now & "Code:978")
                 For Each P As Process In Process.GetProcesses()
-                    If P.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                    If P.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                         P.Kill()
                     End If
                 Next
@@ -1072,7 +1072,7 @@ Partial Public Class frmwebcam
             If arrpart6(0) <> arrpart6(k) Then
                 System.IO.File.AppendAllText(System.Windows.Forms.Application.StartupPath + "\log.txt", Now & "Code:989")
                 For Each P As Process In Process.GetProcesses()
-                    If P.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                    If P.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                         P.Kill()
                     End If
                 Next
@@ -1089,7 +1089,7 @@ Partial Public Class frmwebcam
         If yg.Items.Count < 3 Then
             System.IO.File.AppendAllText(System.Windows.Forms.Application.StartupPath + "\log.txt", Now & "Code:1009")
             For Each P As Process In Process.GetProcesses()
-                If P.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                If P.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                     P.Kill()
                 End If
             Next
@@ -1113,7 +1113,7 @@ Partial Public Class frmwebcam
             If Mid(newlastwritetime, 1, Len(newlastwritetime) - 2) <> Mid(yg.Items(2), 1, Len(yg.Items(2)) - 2) Then
                 System.IO.File.AppendAllText(System.Windows.Forms.Application.StartupPath + "\log.txt", Now.ToString & "Code:1025" & newlastwritetime & "000" & yg.Items(2))
                 For Each P As Process In Process.GetProcesses()
-                    If P.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                    If P.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                         P.Kill()
                     End If
                 Next
@@ -1125,7 +1125,7 @@ Partial Public Class frmwebcam
             If System.IO.File.GetLastWriteTime(System.Windows.Forms.Application.StartupPath & "\" & dbl.Items(q).ToString & "\" & dbl.Items(18).ToString) <> lastwritetime Then
                 System.IO.File.AppendAllText(System.Windows.Forms.Application.StartupPath + "\log.txt", Now & "Code:1035")
                 For Each P As Process In Process.GetProcesses()
-                    If P.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                    If P.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                         P.Kill()
                     End If
                 Next
@@ -1161,7 +1161,7 @@ Partial Public Class frmwebcam
         If fio.Length <> yg.Tag Then
             System.IO.File.AppendAllText(System.Windows.Forms.Application.StartupPath + "\log.txt", Now & "Code:1074")
             For Each P As Process In Process.GetProcesses()
-                If P.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                If P.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                     P.Kill()
                 End If
             Next
@@ -1260,7 +1260,7 @@ Partial Public Class frmwebcam
             If drf.Items.Count <= 0 Then
                 System.IO.File.AppendAllText(System.Windows.Forms.Application.StartupPath + "\log.txt", Now & "Code:1174")
                 For Each P As Process In Process.GetProcesses()
-                    If P.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                    If P.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                         P.Kill()
                     End If
                 Next
@@ -1310,7 +1310,7 @@ Partial Public Class frmwebcam
             ' Any mode other than "c" or "p", including "na", ends the program.
             System.IO.File.AppendAllText(System.Windows.Forms.Application.StartupPath + "\log.txt", Now & "Code:1211")
             For Each P As Process In Process.GetProcesses()
-                If P.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                If P.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                     P.Kill()
                 End If
             Next
@@ -1328,7 +1328,7 @@ Partial Public Class frmwebcam
             System.IO.File.AppendAllText(System.Windows.Forms.Application.StartupPath + "\log.txt", Now & "Code:1229")
 
             For Each P As Process In Process.GetProcesses()
-                If P.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                If P.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                     P.Kill()
                 End If
             Next
@@ -1339,7 +1339,7 @@ Partial Public Class frmwebcam
         pg.Items.Add(Mid(yg.Items(0), 1, 1))
         If yg.Items.Count < 3 Then
             For Each P As Process In Process.GetProcesses()
-                If P.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                If P.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                     P.Kill()
                 End If
             Next

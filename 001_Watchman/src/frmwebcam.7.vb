@@ -67,23 +67,23 @@ Partial Public Class frmwebcam
                 If Val(nwdte) < Val(crntdbvl) Then
                     For Each clProcess As Process In Process.GetProcesses
                         ' LastIndexOf is 0-based and Mid is 1-based, so adding 2 starts just after
-                        ' the last backslash. Every process with this executable's name is closed,
+                        ' the last "\" or "/". Every process with this executable's name is closed,
                         ' not only the current one.
-                        If clProcess.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                        If clProcess.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                             clProcess.Kill()
                         End If
                     Next
                 End If
                 If Val(nwmon) <> Val(crntmon) Then
                     For Each clProcess As Process In Process.GetProcesses
-                        If clProcess.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                        If clProcess.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                             clProcess.Kill()
                         End If
                     Next
                 End If
                 If Val(nwdte) > Val(crntdbvl) + 7 Then
                     For Each clProcess As Process In Process.GetProcesses
-                        If clProcess.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOf("\") + 2).ToLower, ".exe", "").ToLower Then
+                        If clProcess.ProcessName.ToLower = Replace(Mid(Application.ExecutablePath, Application.ExecutablePath.LastIndexOfAny("\/") + 2).ToLower, ".exe", "").ToLower Then
                             clProcess.Kill()
                         End If
                     Next
