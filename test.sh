@@ -1,10 +1,11 @@
 #!/usr/bin/env bash
 # Builds everything, then runs every test project under Mono and Xvfb; last line: "N passed, N failed".
 cd "$(dirname "$0")"
-bash build.sh || { echo "0 passed, 1 failed"; exit 1; }
 for p in tests/*/*Tests.*proj; do
   dotnet build -nologo -clp:ErrorsOnly "$p" || { echo "0 passed, 1 failed"; exit 1; }
 done
+# Last, as every build of Watchman.exe needs its demo installation stamped anew.
+bash build.sh || { echo "0 passed, 1 failed"; exit 1; }
 MONO_IOMAP=all mono install/DemoSetup.exe testbin
 cp -r ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/. testbin/
 passed=0; failed=0; rc=0
