@@ -128,7 +128,7 @@ done:
             ' Existing .wav names are collected as numbers. Sorting them as integers puts 10 after
             ' 9, so the highest number is last.
             If InStr(fi1.ToString, ".wav") > 0 Then
-                namelis.Add(Replace(fi1.ToString, ".wav", ""))
+                namelis.Add(Replace(fi1.Name, ".wav", ""))
             End If
 
         Next
@@ -207,6 +207,7 @@ done:
     'Function to stop audio detection function.
     Public Function stopaudiodetection()
         [Stop]()
+        If recauddet IsNot Nothing Then Array.ForEach(recauddet, Sub(r) r.stop_Detection())
     End Function
 
     Private Sub [Stop]()
