@@ -41,7 +41,7 @@ Namespace AForge.Video.DirectShow
 
         Public Sub New(ByVal deviceMoniker As String)
             folder = deviceMoniker
-            Interval = 100
+            position = -1
         End Sub
 
         Protected Overrides Function GetFrame() As Bitmap

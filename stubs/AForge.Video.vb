@@ -31,12 +31,12 @@ Namespace AForge.Video
         ReadOnly Property IsRunning() As Boolean
     End Interface
 
-    ''' <summary>Runs GetFrame on a background thread every Interval ms and raises NewFrame with each image.</summary>
+    ''' <summary>Runs GetFrame on a background thread every Interval ms (25 a second) and raises NewFrame with each image.</summary>
     Public MustInherit Class FrameThreadSource
         Implements IVideoSource
         Private worker As Thread
         Private stopEvent As ManualResetEvent
-        Protected Interval As Integer = 100
+        Protected Interval As Integer = 40
 
         Public Event NewFrame As NewFrameEventHandler Implements IVideoSource.NewFrame
 

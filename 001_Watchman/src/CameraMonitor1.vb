@@ -39,6 +39,7 @@ Public Class CameraMonitor1
     Private morec As Double
     Private drec As Boolean = True
     Public previousimage As String
+    Private previousframe As Bitmap
     Public recordonmotion As Boolean = False
     Public recordingresolution As String
     Private writer As New VideoFileWriter()
@@ -139,7 +140,7 @@ Public Class CameraMonitor1
                 If Allfiles1.Length > 0 Then
                     Dim frm1 As Bitmap
 
-                    frm1 = Image.FromFile(Allfiles1(0))
+                    frm1 = LoadImage(Allfiles1(0))
 
                     Dim g As Graphics = Graphics.FromImage(frm1)
                     Dim pn As New Pen(Color.Red)
@@ -150,7 +151,7 @@ Public Class CameraMonitor1
                         Dim tmptime As String
                         ' Mid is 1-based, so +2 starts just past the separator. A name like
                         ' "12-03-07-45-PM.jpg" becomes "03:07:45 PM".
-                        tmptime = Mid(Allfiles1(0), Allfiles1(0).LastIndexOf("\") + 2)
+                        tmptime = Mid(Allfiles1(0), Allfiles1(0).LastIndexOfAny("\/") + 2)
 
                         tmptime = Mid(tmptime, tmptime.IndexOf("-") + 2)
 
@@ -192,7 +193,7 @@ Public Class CameraMonitor1
 
         Dim frm As Bitmap
 
-        frm = Image.FromFile(frms1)
+        frm = LoadImage(frms1)
 
 
         Dim g As Graphics = Graphics.FromImage(frm)
@@ -203,7 +204,7 @@ Public Class CameraMonitor1
         Using drawFont As New Font("Tahoma", 12, FontStyle.Bold), drawFont1 As New Font("Tahoma", 72, FontStyle.Bold)
 
             Dim tmptime As String
-            tmptime = Mid(frms1, frms1.LastIndexOf("\") + 2)
+            tmptime = Mid(frms1, frms1.LastIndexOfAny("\/") + 2)
 
             tmptime = Mid(tmptime, tmptime.IndexOf("-") + 2)
 
@@ -308,7 +309,7 @@ Public Class CameraMonitor1
         Dim eps As New EncoderParameters(1)
         eps.Param(0) = New EncoderParameter(Encoder.Quality, lCompression)
         Dim ici As ImageCodecInfo = GetEncoderInfo("image/jpeg")
-        sourceImage.Save(szFileName, ici, eps)
+        SaveImage(sourceImage, szFileName, ici, eps)
         Return
 L0:
         Resume Next
@@ -335,6 +336,24 @@ L0:
             value.Save(stream, value.RawFormat)
             Return stream.ToArray()
         End Using
+    End Function
+
+    ''' <summary>
+    ''' Stills are written and read through a managed stream: under Mono, GDI+ opens a file name
+    ''' itself, past MONO_IOMAP's mapping of "\" and letter case. A Nothing ici saves as plain JPEG.
+    ''' </summary>
+    Friend Shared Sub SaveImage(ByVal img As Image, ByVal fileName As String, ByVal ici As ImageCodecInfo, ByVal eps As EncoderParameters)
+        Dim ms As New MemoryStream()
+        If ici Is Nothing Then
+            img.Save(ms, ImageFormat.Jpeg)
+        Else
+            img.Save(ms, ici, eps)
+        End If
+        File.WriteAllBytes(fileName, ms.ToArray())
+    End Sub
+
+    Friend Shared Function LoadImage(ByVal fileName As String) As Bitmap
+        Return Image.FromStream(New MemoryStream(File.ReadAllBytes(fileName)))
     End Function
 
     Public Sub cam_NewFrame(ByVal sender As Object, ByVal eventArgs As NewFrameEventArgs)
@@ -495,7 +514,7 @@ L0:
                 ' quality 35 down to 15, and any other text leaves quality at 0.
                 If jpgq = "Original" Then
 
-                    nbitmap1.Save(RecordingPath & "\" & CStr(imgcnt) & "-" & tmptime & ".jpg", ImageFormat.Jpeg)
+                    SaveImage(nbitmap1, RecordingPath & "\" & CStr(imgcnt) & "-" & tmptime & ".jpg", Nothing, Nothing)
 
                 Else
 
@@ -525,8 +544,8 @@ L0:
                 ' Each numbered folder holds at most 11,699 stills, numbered 1 to 11699. After
                 ' that the next unused sibling folder is created and numbering restarts at 1.
                 If imgcnt >= 11700 Then
-                    imgcnt = RecordingPath.LastIndexOf("\")
-                    RecordingPath = Mid(RecordingPath, 1, RecordingPath.LastIndexOf("\"))
+                    imgcnt = RecordingPath.LastIndexOfAny("\/")
+                    RecordingPath = Mid(RecordingPath, 1, RecordingPath.LastIndexOfAny("\/"))
 
                     For i As Integer = 1 To 50000
                         If Not Directory.Exists(RecordingPath & "\" & CStr(i)) Then
@@ -548,9 +567,10 @@ L0:
                         drec = False
                         morec = 0
                     Else
-                        ' Path of the still about to be written, read back later as the reference
-                        ' for comparison.
+                        ' Path of the still about to be written; the frame itself, before any stamp,
+                        ' is kept as the reference for comparison.
                         previousimage = RecordingPath & "\" & CStr(imgcnt) & "-" & tmptime & ".jpg"
+                        previousframe = frameImage.Clone()
                         Dim nbitmap As Bitmap
                         If recordingresolution = "640 X 480" Then
                             nbitmap = frameImage
@@ -615,7 +635,7 @@ L0:
 
                         If jpgq = "Original" Then
 
-                            nbitmap.Save(RecordingPath & "\" & CStr(imgcnt) & "-" & tmptime & ".jpg", ImageFormat.Jpeg)
+                            SaveImage(nbitmap, RecordingPath & "\" & CStr(imgcnt) & "-" & tmptime & ".jpg", Nothing, Nothing)
 
                         Else
 
@@ -643,8 +663,8 @@ L0:
                         imgcnt = imgcnt + 1
 
                         If imgcnt >= 11700 Then
-                            imgcnt = RecordingPath.LastIndexOf("\")
-                            RecordingPath = Mid(RecordingPath, 1, RecordingPath.LastIndexOf("\"))
+                            imgcnt = RecordingPath.LastIndexOfAny("\/")
+                            RecordingPath = Mid(RecordingPath, 1, RecordingPath.LastIndexOfAny("\/"))
 
                             For i As Integer = 1 To 50000
                                 If Not Directory.Exists(RecordingPath & "\" & CStr(i)) Then
@@ -665,7 +685,7 @@ L0:
                     ' Comparison runs on one frame in 16; the other frames only advance the
                     ' counter.
                     If morec = 15 Then
-                        Dim nbitmap As Bitmap = Image.FromFile(previousimage)
+                        Dim nbitmap As Bitmap = previousframe.Clone()
                         Dim objtmp As Bitmap = frameImage.Clone
 
                         Dim resultdrec As Boolean

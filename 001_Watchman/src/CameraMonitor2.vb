@@ -48,6 +48,7 @@ Public Class CameraMonitor2
     Dim morec As Double
     Dim drec As Boolean = True
     Public previousimage As String
+    Private previousframe As Bitmap
     Public recordonmotion As Boolean = False
     Public newframestat As Boolean
     Public recpt As String
@@ -224,7 +225,7 @@ Public Class CameraMonitor2
         Dim eps As EncoderParameters = New EncoderParameters(1)
         eps.Param(0) = New EncoderParameter(System.Drawing.Imaging.Encoder.Quality, lCompression)
         Dim ici As ImageCodecInfo = GetEncoderInfo("image/jpeg")
-        image.Save(szFileName, ici, eps)
+        CameraMonitor1.SaveImage(image, szFileName, ici, eps)
         Exit Sub
 
 fun1:
@@ -377,7 +378,7 @@ fun1:
                 ' "Original" uses the encoder's default quality. The other names map to quality 35
                 ' down to 15. A name not listed leaves jpgq1 at 0.
                 If jpgq = "Original" Then
-                    bmp.Save(RecordingPath & "\" & imgcnt & "-" & str & ".jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+                    CameraMonitor1.SaveImage(bmp, RecordingPath & "\" & imgcnt & "-" & str & ".jpg", Nothing, Nothing)
                 Else
                     If jpgq = "High" Then
                         jpgq1 = 35
@@ -401,8 +402,8 @@ fun1:
                 ' After 11,699 images the last path segment is dropped and the first unused
                 ' sibling number becomes the new folder.
                 If imgcnt >= 11700 Then
-                    imgcnt = RecordingPath.LastIndexOf("\")
-                    RecordingPath = Mid(RecordingPath, 1, RecordingPath.LastIndexOf("\"))
+                    imgcnt = RecordingPath.LastIndexOfAny("\/")
+                    RecordingPath = Mid(RecordingPath, 1, RecordingPath.LastIndexOfAny("\/"))
 
                     'New Folder
                     Dim j As Int32
@@ -428,6 +429,7 @@ fun1:
                     Else
                         'rec files
                         previousimage = RecordingPath & "\" & imgcnt & "-" & str & ".jpg"
+                        previousframe = img.Clone()
                         Dim bmp As Bitmap
 
                         If recordingresolution = "640 X 480" Then
@@ -474,7 +476,7 @@ fun1:
                         Dim jpgq1 As Int32
                         If jpgq = "Original" Then
 
-                            bmp.Save(RecordingPath & "\" & imgcnt & "-" & str & ".jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+                            CameraMonitor1.SaveImage(bmp, RecordingPath & "\" & imgcnt & "-" & str & ".jpg", Nothing, Nothing)
 
                         Else
                             If jpgq = "High" Then
@@ -497,8 +499,8 @@ fun1:
                         imgcnt = imgcnt + 1
 
                         If imgcnt >= 11700 Then
-                            imgcnt = RecordingPath.LastIndexOf("\")
-                            RecordingPath = Mid(RecordingPath, 1, RecordingPath.LastIndexOf("\"))
+                            imgcnt = RecordingPath.LastIndexOfAny("\/")
+                            RecordingPath = Mid(RecordingPath, 1, RecordingPath.LastIndexOfAny("\/"))
 
                             'New Folder
                             Dim j As Int32
@@ -523,7 +525,7 @@ fun1:
                         'check motion
 
 
-                        Dim bmp1 As Bitmap = Image.FromFile(previousimage)
+                        Dim bmp1 As Bitmap = previousframe.Clone()
                         Dim bmp2 As Bitmap = img.Clone
 
                         Dim motionDetect As Boolean = Compare_Dot(bmp1, bmp2)

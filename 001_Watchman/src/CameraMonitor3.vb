@@ -204,13 +204,14 @@ Public Class CameraMonitor3
         ' Save the bitmap as a JPEG file with quality level.
         myEncoderParameters.Param(0) = New EncoderParameter(Encoder.Quality, lCompression)
         Dim myImageCodecInfo As ImageCodecInfo = GetEncoderInfo("image/jpeg")
-        image.Save(szFileName, myImageCodecInfo, myEncoderParameters)
+        CameraMonitor1.SaveImage(image, szFileName, myImageCodecInfo, myEncoderParameters)
         Exit Sub
 erre:
         Resume Next
     End Sub
 
     Public previousimage As String
+    Private previousframe As Bitmap
     Public recordonmotion As Boolean = False
 
     Public recpt As String
@@ -356,7 +357,7 @@ erre:
                 ' "Original" saves with the encoder's default quality. Any name not listed below
                 ' leaves jpgLevel at 0.
                 If jpgq = "Original" Then
-                    bmp.Save(RecordingPath & "\" & imgcnt & "-" & timepart & ".jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+                    CameraMonitor1.SaveImage(bmp, RecordingPath & "\" & imgcnt & "-" & timepart & ".jpg", Nothing, Nothing)
                 Else
 
                     If jpgq = "High" Then
@@ -380,8 +381,8 @@ erre:
                 ' After 11699 images the folder rolls over. The last path segment is dropped, and
                 ' the first unused numbered sibling becomes the target with imgcnt back at 1.
                 If imgcnt >= 11700 Then
-                    imgcnt = RecordingPath.LastIndexOf("\")
-                    RecordingPath = Mid(RecordingPath, 1, RecordingPath.LastIndexOf("\"))
+                    imgcnt = RecordingPath.LastIndexOfAny("\/")
+                    RecordingPath = Mid(RecordingPath, 1, RecordingPath.LastIndexOfAny("\/"))
 
                     Dim n As Integer
                     For n = 1 To 50000
@@ -404,8 +405,9 @@ erre:
                         morec = 0
                     Else
 
-                        ' Stored before the save so the paused phase can reload exactly this file.
+                        ' Stored before the save; the unstamped frame is the paused phase's reference.
                         previousimage = RecordingPath & "\" & imgcnt & "-" & timepart & ".jpg"
+                        previousframe = tbmp.Clone()
                         If recordingresolution = "640 X 480" Then
                             bmp = tbmp
                             If drv = True Then
@@ -446,7 +448,7 @@ erre:
                         End If
                         Dim jpgLevel As Integer
                         If jpgq = "Original" Then
-                            bmp.Save(RecordingPath & "\" & imgcnt & "-" & timepart & ".jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+                            CameraMonitor1.SaveImage(bmp, RecordingPath & "\" & imgcnt & "-" & timepart & ".jpg", Nothing, Nothing)
                         Else
 
                             If jpgq = "High" Then
@@ -469,8 +471,8 @@ erre:
 
 
                         If imgcnt >= 11700 Then
-                            imgcnt = RecordingPath.LastIndexOf("\")
-                            RecordingPath = Mid(RecordingPath, 1, RecordingPath.LastIndexOf("\"))
+                            imgcnt = RecordingPath.LastIndexOfAny("\/")
+                            RecordingPath = Mid(RecordingPath, 1, RecordingPath.LastIndexOfAny("\/"))
 
                             Dim n As Integer
                             For n = 1 To 50000
@@ -491,10 +493,10 @@ erre:
                     ' and the counter is reset after each comparison.
                     If morec = 15 Then
 
-                        ' Compares against the last file written, which previousimage points to.
+                        ' Compares against the frame of the last file written, before its stamps.
                         ' The caller hands both bitmaps to Compare_Dot, and Compare_Dot disposes
                         ' them.
-                        Dim img1 As Bitmap = Bitmap.FromFile(previousimage)
+                        Dim img1 As Bitmap = previousframe.Clone()
                         'Get a Bitmap Object.
 
                         Dim img2 As Bitmap = CType(tbmp.Clone, Bitmap)

@@ -32,6 +32,7 @@ Public Class CameraMonitor4
     Private morec As Double
     Private drec As Boolean = True
     Public previousimage As String
+    Private previousframe As Bitmap
     Public recordonmotion As Boolean = False
     Public newframestat As Boolean
     Public recpt As String
@@ -189,7 +190,7 @@ Public Class CameraMonitor4
         eps(0).Param(0) = New EncoderParameter(Imaging.Encoder.Quality, lCompression)
 
         ici = GetEncoderInfo("image/jpeg")
-        image.Save(szFileName, ici, eps(0))
+        CameraMonitor1.SaveImage(image, szFileName, ici, eps(0))
 
 Error_Init:
         On Error Resume Next
@@ -332,7 +333,7 @@ Error_Init:
                 ' "Original" uses the encoder's default quality; the other names map to JPEG
                 ' quality 35 down to 15, and an unmatched name leaves imgq at 0.
                 If jpgq = "Original" Then
-                    bird.Save(RecordingPath & "\" & CStr(imgcnt) & "-" & timp & ".jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+                    CameraMonitor1.SaveImage(bird, RecordingPath & "\" & CStr(imgcnt) & "-" & timp & ".jpg", Nothing, Nothing)
                 Else
                     If jpgq = "High" Then
                         imgq = 35
@@ -357,10 +358,10 @@ Error_Init:
                 ' After file 11699 the count starts again at 1 in the next unused numbered folder
                 ' beside the current one.
                 If imgcnt >= 11700 Then
-                    imgcnt = RecordingPath.LastIndexOf("\")
+                    imgcnt = RecordingPath.LastIndexOfAny("\/")
                     ' Mid is 1-based and takes LastIndexOf characters, so this drops the last path
                     ' segment, e.g. "a\b\2" becomes "a\b".
-                    RecordingPath = Mid(RecordingPath, 1, RecordingPath.LastIndexOf("\"))
+                    RecordingPath = Mid(RecordingPath, 1, RecordingPath.LastIndexOfAny("\/"))
 
                     For ian As Integer = 1 To 50000
                         If Not Directory.Exists(RecordingPath & "\" & CStr(ian)) Then
@@ -380,6 +381,7 @@ Error_Init:
                         morec = 0
                     Else
                         previousimage = RecordingPath & "\" & CStr(imgcnt) & "-" & timp & ".jpg"
+                        previousframe = frameBitmap.Clone()
 
                         Dim bid As Bitmap
 
@@ -426,7 +428,7 @@ Error_Init:
 
                         Dim imgq As Integer
                         If jpgq = "Original" Then
-                            bid.Save(RecordingPath & "\" & CStr(imgcnt) & "-" & timp & ".jpg", System.Drawing.Imaging.ImageFormat.Jpeg)
+                            CameraMonitor1.SaveImage(bid, RecordingPath & "\" & CStr(imgcnt) & "-" & timp & ".jpg", Nothing, Nothing)
                         Else
                             If jpgq = "High" Then
                                 imgq = 35
@@ -447,8 +449,8 @@ Error_Init:
 
                         imgcnt = imgcnt + 1
                         If imgcnt >= 11700 Then
-                            imgcnt = RecordingPath.LastIndexOf("\")
-                            RecordingPath = Mid(RecordingPath, 1, RecordingPath.LastIndexOf("\"))
+                            imgcnt = RecordingPath.LastIndexOfAny("\/")
+                            RecordingPath = Mid(RecordingPath, 1, RecordingPath.LastIndexOfAny("\/"))
                             For ian As Integer = 1 To 50000
                                 If Not Directory.Exists(RecordingPath & "\" & CStr(ian)) Then
                                     Directory.CreateDirectory(RecordingPath & "\" & CStr(ian))
@@ -465,9 +467,9 @@ Error_Init:
                     ' current frame; a difference resumes saving.
                     If morec = 15 Then
                         Dim mdetected As Boolean
-                        ' Compare_Dot disposes both bitmaps, which also releases the lock FromFile
-                        ' holds on the saved file.
-                        Dim bmp As Bitmap = Drawing.Bitmap.FromFile(previousimage)
+                        ' Compare_Dot disposes both bitmaps (copies of the last saved frame, before
+                        ' its stamps, and of this one).
+                        Dim bmp As Bitmap = previousframe.Clone()
                         Dim bum As Bitmap = frameBitmap.Clone()
 
                         mdetected = Compare_Dot(bmp, bum)

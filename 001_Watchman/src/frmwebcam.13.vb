@@ -54,10 +54,10 @@ Partial Public Class frmwebcam
         If Directory.Exists(recordingpath & "\audio") Then
             Dim lst As List(Of Integer) = New List(Of Integer)()
             For Each fileName In Directory.GetDirectories(recordingpath & "\audio")
-                ' The folder name with its dashes removed is converted to Integer, so a leading
-                ' zero is lost: "05-03-2024" becomes 5032024. A name that is not all digits and
-                ' dashes throws here.
-                lst.Add(Replace(Mid(fileName, fileName.LastIndexOf("\") + 2), "-", ""))
+                ' The folder name dd-MM-yyyy becomes the number yyyyMMdd, so the numbers sort by
+                ' date: "05-03-2024" becomes 20240305. A name that is not all digits and dashes
+                ' throws here.
+                lst.Add(daynumber(fileName))
             Next
 
             lst.Sort()
@@ -71,8 +71,8 @@ Partial Public Class frmwebcam
                     For Each fileName In Directory.GetDirectories(recordingpath & "\audio")
                         ' Every folder whose name maps to the same number is deleted with its
                         ' contents. Two names that convert to the same Integer go together.
-                        If lst(i) = Replace(Mid(fileName, fileName.LastIndexOf("\") + 2), "-", "") Then
-                            Directory.Delete(recordingpath & "\audio" & "\" & Mid(fileName, fileName.LastIndexOf("\") + 2), True)
+                        If lst(i) = daynumber(fileName) Then
+                            Directory.Delete(recordingpath & "\audio" & "\" & Mid(fileName, fileName.LastIndexOfAny("\/") + 2), True)
                         End If
                     Next
                 End If
@@ -81,10 +81,10 @@ Partial Public Class frmwebcam
             End While
         End If
 
-        If Directory.Exists(recordingpath & "\cam1") Then
+        If Directory.Exists(recordingpath & "\CAM1") Then
             Dim lst As List(Of Integer) = New List(Of Integer)()
-            For Each fileName In Directory.GetDirectories(recordingpath & "\cam1")
-                lst.Add(Replace(Mid(fileName, fileName.LastIndexOf("\") + 2), "-", ""))
+            For Each fileName In Directory.GetDirectories(recordingpath & "\CAM1")
+                lst.Add(daynumber(fileName))
             Next
 
             lst.Sort()
@@ -94,9 +94,9 @@ Partial Public Class frmwebcam
 
             While i >= 0
                 If z >= flusholdvalue Then
-                    For Each fileName In Directory.GetDirectories(recordingpath & "\cam1")
-                        If lst(i) = Replace(Mid(fileName, fileName.LastIndexOf("\") + 2), "-", "") Then
-                            Directory.Delete(recordingpath & "\cam1" & "\" & Mid(fileName, fileName.LastIndexOf("\") + 2), True)
+                    For Each fileName In Directory.GetDirectories(recordingpath & "\CAM1")
+                        If lst(i) = daynumber(fileName) Then
+                            Directory.Delete(recordingpath & "\CAM1" & "\" & Mid(fileName, fileName.LastIndexOfAny("\/") + 2), True)
                         End If
                     Next
                 End If
@@ -105,10 +105,10 @@ Partial Public Class frmwebcam
             End While
         End If
 
-        If Directory.Exists(recordingpath & "\cam2") Then
+        If Directory.Exists(recordingpath & "\CAM2") Then
             Dim lst As List(Of Integer) = New List(Of Integer)()
-            For Each fileName In Directory.GetDirectories(recordingpath & "\cam2")
-                lst.Add(Replace(Mid(fileName, fileName.LastIndexOf("\") + 2), "-", ""))
+            For Each fileName In Directory.GetDirectories(recordingpath & "\CAM2")
+                lst.Add(daynumber(fileName))
             Next
 
             lst.Sort()
@@ -116,9 +116,9 @@ Partial Public Class frmwebcam
             i = lst.Count - 1
             While i >= 0
                 If z >= flusholdvalue Then
-                    For Each fileName In Directory.GetDirectories(recordingpath & "\cam2")
-                        If lst(i) = Replace(Mid(fileName, fileName.LastIndexOf("\") + 2), "-", "") Then
-                            Directory.Delete(recordingpath & "\cam2" & "\" & Mid(fileName, fileName.LastIndexOf("\") + 2), True)
+                    For Each fileName In Directory.GetDirectories(recordingpath & "\CAM2")
+                        If lst(i) = daynumber(fileName) Then
+                            Directory.Delete(recordingpath & "\CAM2" & "\" & Mid(fileName, fileName.LastIndexOfAny("\/") + 2), True)
                         End If
                     Next
                 End If
@@ -127,11 +127,11 @@ Partial Public Class frmwebcam
             End While
         End If
 
-        If Directory.Exists(recordingpath & "\cam3") Then
+        If Directory.Exists(recordingpath & "\CAM3") Then
 
             Dim lst As List(Of Integer) = New List(Of Integer)()
-            For Each fileName In Directory.GetDirectories(recordingpath & "\cam3")
-                lst.Add(Replace(Mid(fileName, fileName.LastIndexOf("\") + 2), "-", ""))
+            For Each fileName In Directory.GetDirectories(recordingpath & "\CAM3")
+                lst.Add(daynumber(fileName))
 
             Next
 
@@ -140,9 +140,9 @@ Partial Public Class frmwebcam
             i = lst.Count - 1
             While i >= 0
                 If z >= flusholdvalue Then
-                    For Each fileName In Directory.GetDirectories(recordingpath & "\cam3")
-                        If lst(i) = Replace(Mid(fileName, fileName.LastIndexOf("\") + 2), "-", "") Then
-                            Directory.Delete(recordingpath & "\cam3" & "\" & Mid(fileName, fileName.LastIndexOf("\") + 2), True)
+                    For Each fileName In Directory.GetDirectories(recordingpath & "\CAM3")
+                        If lst(i) = daynumber(fileName) Then
+                            Directory.Delete(recordingpath & "\CAM3" & "\" & Mid(fileName, fileName.LastIndexOfAny("\/") + 2), True)
                         End If
                     Next
                 End If
@@ -151,11 +151,11 @@ Partial Public Class frmwebcam
             End While
         End If
 
-        If Directory.Exists(recordingpath & "\cam4") Then
+        If Directory.Exists(recordingpath & "\CAM4") Then
 
             Dim lst As List(Of Integer) = New List(Of Integer)()
-            For Each fileName In Directory.GetDirectories(recordingpath & "\cam4")
-                lst.Add(Replace(Mid(fileName, fileName.LastIndexOf("\") + 2), "-", ""))
+            For Each fileName In Directory.GetDirectories(recordingpath & "\CAM4")
+                lst.Add(daynumber(fileName))
 
             Next
 
@@ -164,9 +164,9 @@ Partial Public Class frmwebcam
             i = lst.Count - 1
             While i >= 0
                 If z >= flusholdvalue Then
-                    For Each fileName In Directory.GetDirectories(recordingpath & "\cam4")
-                        If lst(i) = Replace(Mid(fileName, fileName.LastIndexOf("\") + 2), "-", "") Then
-                            Directory.Delete(recordingpath & "\cam4" & "\" & Mid(fileName, fileName.LastIndexOf("\") + 2), True)
+                    For Each fileName In Directory.GetDirectories(recordingpath & "\CAM4")
+                        If lst(i) = daynumber(fileName) Then
+                            Directory.Delete(recordingpath & "\CAM4" & "\" & Mid(fileName, fileName.LastIndexOfAny("\/") + 2), True)
                         End If
                     Next
                 End If
@@ -176,5 +176,14 @@ Partial Public Class frmwebcam
         End If
 
     End Sub
+
+    ''' <summary>
+    ''' The date folder name dd-MM-yyyy at the end of a path (after its last "\" or "/") as the
+    ''' number yyyyMMdd.
+    ''' </summary>
+    Private Function daynumber(ByVal fileName As String) As Integer
+        Dim d As String = Replace(Mid(fileName, fileName.LastIndexOfAny("\/") + 2), "-", "")
+        Return Mid(d, 5) & Mid(d, 3, 2) & Mid(d, 1, 2)
+    End Function
 
 End Class
