@@ -3,10 +3,19 @@
 ''' subfolder of images per camera), IP cameras from ipcamera.mul beside the exe.
 ''' </summary>
 Public Class CameraTests
+    Implements IDisposable
     Private ReadOnly work As String = Path.Combine(Path.GetTempPath(), "camtest" & Guid.NewGuid().ToString("N"))
 
     Public Sub New()
         Directory.CreateDirectory(work)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Environment.SetEnvironmentVariable("WATCHMAN_WEBCAMS", Nothing)
+        Try
+            Directory.Delete(work, True)
+        Catch ex As Exception
+        End Try
     End Sub
 
     ''' <summary>A camera folder of the stand-in with one 640 x 480 image of the colour.</summary>
