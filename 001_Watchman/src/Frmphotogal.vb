@@ -37,7 +37,7 @@ Public Class Frmphotogal
             ' Each file name is read as "<date> <part1> <part2>.jpg" split on spaces. The date
             ' goes to c2 and "part1 part2" without ".jpg" goes to c3, because the preview rebuilds
             ' the path as c2 + " " + c3 + ".jpg".
-            filenames(i) = Replace(filenames(i), frmwebcam.t3c2.Text & "\motiondetection" & "\", "")
+            filenames(i) = Mid(filenames(i), filenames(i).LastIndexOfAny("\/") + 2)
             Dim spname() As String = Split(filenames(i), " ")
             If spname.Length > 0 Then
                 Dim row1 As DataRow = rs1.NewRow
@@ -71,7 +71,7 @@ Public Class Frmphotogal
 
     Private Sub dg_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dg.CellContentClick
         Try
-            PictureBox2.BackgroundImage = Image.FromFile(frmwebcam.t3c2.Text & "\motiondetection\" & dg.Rows(dg.CurrentRow.Index).Cells(1).Value & " " & dg.Rows(dg.CurrentRow.Index).Cells(2).Value & ".jpg")
+            PictureBox2.BackgroundImage = Image.FromFile(Replace(frmwebcam.t3c2.Text & "\motiondetection\" & dg.Rows(dg.CurrentRow.Index).Cells(1).Value & " " & dg.Rows(dg.CurrentRow.Index).Cells(2).Value & ".jpg", "\", "/"))
             PictureBox2.Tag = (frmwebcam.t3c2.Text & "\motiondetection\" & dg.Rows(dg.CurrentRow.Index).Cells(1).Value & " " & dg.Rows(dg.CurrentRow.Index).Cells(2).Value & ".jpg")
         Catch ex As Exception
 
@@ -88,7 +88,7 @@ Public Class Frmphotogal
         Dim row1 As DataRow
         For i As Integer = 0 To filenames.Count - 1
 
-            filenames(i) = Replace(filenames(i), frmwebcam.t3c2.Text & "\motiondetection" & "\", "")
+            filenames(i) = Mid(filenames(i), filenames(i).LastIndexOfAny("\/") + 2)
 
             Dim spname() As String = Split(filenames(i), " ")
             ' Builds the date as day-month-year with two-digit day and month. For example, 5 March
@@ -133,7 +133,7 @@ Public Class Frmphotogal
         rs1.Rows.Clear()
         Dim filenames() As String = Directory.GetFiles(frmwebcam.t3c2.Text & "\motiondetection", "*jpg")
         For i As Integer = 0 To filenames.Count - 1
-            filenames(i) = Replace(filenames(i), frmwebcam.t3c2.Text & "\motiondetection" & "\", "")
+            filenames(i) = Mid(filenames(i), filenames(i).LastIndexOfAny("\/") + 2)
             Dim spname() As String = Split(filenames(i), " ")
             If spname.Length > 0 Then
                 Dim row1 As DataRow = rs1.NewRow
@@ -181,7 +181,7 @@ Public Class Frmphotogal
         Try
             ' CurrentRow is Nothing when the grid is empty. The catch then leaves the preview and
             ' Tag as they were.
-            PictureBox2.BackgroundImage = Image.FromFile(frmwebcam.t3c2.Text & "\motiondetection\" & dg.Rows(dg.CurrentRow.Index).Cells(1).Value & " " & dg.Rows(dg.CurrentRow.Index).Cells(2).Value & ".jpg")
+            PictureBox2.BackgroundImage = Image.FromFile(Replace(frmwebcam.t3c2.Text & "\motiondetection\" & dg.Rows(dg.CurrentRow.Index).Cells(1).Value & " " & dg.Rows(dg.CurrentRow.Index).Cells(2).Value & ".jpg", "\", "/"))
             ' Tag carries the full path that the double-click opens.
             PictureBox2.Tag = (frmwebcam.t3c2.Text & "\motiondetection\" & dg.Rows(dg.CurrentRow.Index).Cells(1).Value & " " & dg.Rows(dg.CurrentRow.Index).Cells(2).Value & ".jpg")
         Catch ex As Exception

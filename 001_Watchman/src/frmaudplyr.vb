@@ -10,7 +10,12 @@ Partial Public Class frmaudplyr
     Friend WithEvents tab1 As System.Windows.Forms.Label
     Friend WithEvents flist As System.Windows.Forms.ListBox
 
-    Private Sub Label1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmaudplyr_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        getset()
+        If tab1.Enabled Then getAlldir(1)
+    End Sub
+
+    Private Sub Label1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tab1.Click
         getAlldir(1)
     End Sub
     Private Sub getset()
@@ -31,7 +36,7 @@ Partial Public Class frmaudplyr
     ''' other item opens in the shell's default program. Otherwise the selection is a day folder
     ''' name.
     ''' </summary>
-    Private Sub flist_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs)
+    Private Sub flist_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles flist.DoubleClick
         If flist.Items.Count <= 0 Then Exit Sub
         If flist.Items(0) = "..." Then
             If flist.SelectedItem = "..." Then
@@ -56,7 +61,7 @@ Partial Public Class frmaudplyr
         For Each x In Directory.GetDirectories(recordingpath & "\audio")
             ' LastIndexOf is zero-based and Mid is one-based, so +2 starts just after the last
             ' backslash.
-            rt.Add(Replace(Mid(x, x.LastIndexOf("\") + 2), "-", ""))
+            rt.Add(Replace(Mid(x, x.LastIndexOfAny("\/") + 2), "-", ""))
         Next
         rt.Sort()
         fno = 0
@@ -90,7 +95,7 @@ Partial Public Class frmaudplyr
         ' "..." as the first item is how flist_DoubleClick knows a day's files are shown.
         flist.Items.Add("...")
         For Each x In Directory.GetFiles(recordingpath & "\audio\" & dt)
-            flist.Items.Add(Mid(x, x.LastIndexOf("\") + 2))
+            flist.Items.Add(Mid(x, x.LastIndexOfAny("\/") + 2))
         Next
         filepath = recordingpath & "\audio\" & dt
     End Function
@@ -153,7 +158,7 @@ n:      sw.Close()
         System.IO.File.Delete(fnm & 1)
     End Sub
 
-    Private Sub flist_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub flist_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles flist.SelectedIndexChanged
 
     End Sub
 

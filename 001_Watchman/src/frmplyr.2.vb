@@ -2,6 +2,11 @@ Imports System.IO
 Partial Public Class frmplyr
     Inherits System.Windows.Forms.Form
 
+    Private Sub frmplyr_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        Call getset()
+        If tab1.Enabled Then Call getAlldir(1)
+    End Sub
+
     Private Sub Label1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles tab1.Click
 
         Call acord(1)
@@ -69,7 +74,7 @@ Partial Public Class frmplyr
 
         ' Without cam1, every tab and the list are disabled. A missing cam2 to cam4 only disables
         ' that one tab.
-        If Not Directory.Exists(recordingpath + "\cam1") Then
+        If Not Directory.Exists(recordingpath + "\CAM1") Then
             Call disa(1)
             Call disa(2)
             Call disa(3)
@@ -77,13 +82,13 @@ Partial Public Class frmplyr
             flist.Items.Add("File Not Found")
             flist.Enabled = False
         End If
-        If Not Directory.Exists(recordingpath + "\cam2") Then
+        If Not Directory.Exists(recordingpath + "\CAM2") Then
             Call disa(2)
         End If
-        If Not Directory.Exists(recordingpath + "\cam3") Then
+        If Not Directory.Exists(recordingpath + "\CAM3") Then
             Call disa(3)
         End If
-        If Not Directory.Exists(recordingpath + "\cam4") Then
+        If Not Directory.Exists(recordingpath + "\CAM4") Then
             Call disa(4)
         End If
     End Sub
@@ -100,18 +105,18 @@ Partial Public Class frmplyr
         playvideo.playfilepath = filepath + "\" & flist.SelectedItem
         playvideo.camerano = flist.Tag
         playvideo.curdate = flist.Text
-        playvideo.dmv = dmv
+        playvideo.dmv = frmwebcam.dmv
         playvideo.Show()
     End Sub
 
     Private Function getAlldir(ByVal camno As Integer)
         Dim dirlist As New List(Of Integer)
 
-        For Each fn As String In Directory.GetDirectories(recordingpath + "\cam" & camno)
+        For Each fn As String In Directory.GetDirectories(recordingpath + "\CAM" & camno)
             ' Mid is 1-based while LastIndexOf is 0-based, so +2 starts just after the last
             ' backslash. Dashes are stripped and the rest is stored as an Integer, so folder names
             ' must hold only digits and dashes.
-            dirlist.Add(Replace(Mid(fn, fn.LastIndexOf("\") + 2), "-", ""))
+            dirlist.Add(Replace(Mid(fn, fn.LastIndexOfAny("\/") + 2), "-", ""))
         Next
         dirlist.Sort()
         Dim i As Integer = 0
@@ -133,13 +138,13 @@ Partial Public Class frmplyr
             t = t + "-"
             t = t + Mid(f, 5)
             ' A date folder with no subfolders is left out of the list.
-            If Directory.GetDirectories(recordingpath & "\cam" & camno & "\" & t).Length > 0 Then
+            If Directory.GetDirectories(recordingpath & "\CAM" & camno & "\" & t).Length > 0 Then
                 flist.Items.Add(t)
             End If
         Next
         ' The camera number is kept on the list so a double-click can pass it to the player.
         flist.Tag = camno
-        filepath = recordingpath + "\cam" & camno
+        filepath = recordingpath + "\CAM" & camno
 
     End Function
     Private Function getAllfile(ByVal camno As Integer, ByVal dt As String)
@@ -147,10 +152,10 @@ Partial Public Class frmplyr
         flist.Items.Clear()
         ' "..." is always the first entry, ahead of the files.
         flist.Items.Add("...")
-        For Each fn As String In Directory.GetFiles(recordingpath & "\cam" & camno & "\" & dt)
-            flist.Items.Add(Mid(fn, fn.LastIndexOf("\") + 2))
+        For Each fn As String In Directory.GetFiles(recordingpath & "\CAM" & camno & "\" & dt)
+            flist.Items.Add(Mid(fn, fn.LastIndexOfAny("\/") + 2))
         Next
-        filepath = recordingpath & "\cam" & camno & "\" & dt
+        filepath = recordingpath & "\CAM" & camno & "\" & dt
     End Function
     Private Function disa(ByVal tabno As Integer)
         ' Numbers other than 1 to 4 change nothing.

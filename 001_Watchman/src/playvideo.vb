@@ -51,9 +51,9 @@ Public Class playvideo
         Dim col As New List(Of Integer)
         Dim flist As String() = IO.Directory.GetDirectories(playfilepath)
         For i = 0 To flist.Length - 1
-            ListBox1.Items.Add(Mid(flist(i), 1, flist(i).LastIndexOf("\")))
-            Dim folder As String = Mid(flist(i), flist(i).LastIndexOf("\") + 2)
-            col.Add(Mid(flist(i), flist(i).LastIndexOf("\") + 2))
+            ListBox1.Items.Add(Mid(flist(i), 1, flist(i).LastIndexOfAny("\/")))
+            Dim folder As String = Mid(flist(i), flist(i).LastIndexOfAny("\/") + 2)
+            col.Add(Mid(flist(i), flist(i).LastIndexOfAny("\/") + 2))
 
 
         Next
@@ -86,8 +86,8 @@ Public Class playvideo
         Label4.Text = "Frame Length " & TrackBar1.Value & " of " & TrackBar1.Maximum
         Try
             ' If no file matches, flist(0) throws and the previous picture stays on screen.
-            PictureBox1.Image = Image.FromFile(flist(0))
-            Dim filename As String = Mid(flist(0), flist(0).LastIndexOf("\") + 2)
+            PictureBox1.Image = Image.FromFile(Replace(flist(0), "\", "/"))
+            Dim filename As String = Mid(flist(0), flist(0).LastIndexOfAny("\/") + 2)
             ' "3-10-30-45.jpg" becomes "10-30-45" here and "10:30:45" in the caption.
             filename = Mid(filename, filename.IndexOf("-") + 2)
             filename = filename.Replace(".jpg", "")
@@ -277,7 +277,7 @@ Public Class playvideo
         Dim afilelist As String() = IO.Directory.GetFiles(ListBox1.Text, "*.jpg")
         imglist.Clear()
         For i = 0 To afilelist.Length - 1
-            Dim filename As String = Mid(afilelist(i), afilelist(i).LastIndexOf("\") + 2)
+            Dim filename As String = Mid(afilelist(i), afilelist(i).LastIndexOfAny("\/") + 2)
             filename = Mid(filename, 1, filename.IndexOf("-"))
             imglist.Add(filename)
         Next
@@ -291,7 +291,7 @@ Public Class playvideo
         If imglist.Count > 0 Then
             ' The AVI is opened with the size of the lowest-numbered frame. The bitmap is disposed
             ' so the file is not held open.
-            Dim img As Bitmap = Bitmap.FromFile(flist(0))
+            Dim img As Bitmap = Bitmap.FromFile(Replace(flist(0), "\", "/"))
             cwidth = img.Width
             cheight = img.Height
             img.Dispose()
@@ -363,7 +363,7 @@ Public Class playvideo
                 ' The first run of equal values is never counted; counting starts at the first
                 ' change.
                 If diff = False Then
-                    Dim tmp As String = flist(0).Substring(flist(0).LastIndexOf("\"), flist(0).LastIndexOf("-") - flist(0).LastIndexOf("\"))
+                    Dim tmp As String = flist(0).Substring(flist(0).LastIndexOfAny("\/"), flist(0).LastIndexOf("-") - flist(0).LastIndexOfAny("\/"))
                     tmp = Mid(tmp, tmp.LastIndexOf("-") + 2, 2)
                     If filename = "" Then
                         filename = tmp
@@ -378,7 +378,7 @@ Public Class playvideo
 
                 End If
 
-                Dim tmp2 As String = flist(0).Substring(flist(0).LastIndexOf("\"), flist(0).LastIndexOf("-") - flist(0).LastIndexOf("\"))
+                Dim tmp2 As String = flist(0).Substring(flist(0).LastIndexOfAny("\/"), flist(0).LastIndexOf("-") - flist(0).LastIndexOfAny("\/"))
                 tmp2 = Mid(tmp2, tmp2.LastIndexOf("-") + 2, 2)
                 ' A change closes the previous run and stores its length in col. The last run is
                 ' never closed, so only runs with a change on both sides are averaged.

@@ -58,7 +58,7 @@ Public Class videoplayer
         dd = dd.Replace("/", "-")
         Dim p2 As String = frmwebcam.t3c2.Text & "\"
         ' "Camera 2" becomes "cam2".
-        p2 = p2 & Replace(Replace(t1.Text, "Camera", "cam"), " ", "")
+        p2 = p2 & Replace(Replace(t1.Text, "Camera", "CAM"), " ", "")
         p2 = p2 & "\" & dd
         If Directory.Exists(p2) = False Then
             t3.Items.Clear()
@@ -72,7 +72,7 @@ Public Class videoplayer
         For Each dir As String In Directory.GetDirectories(p2)
             ' Dashes are stripped so subfolder names sort numerically. A name that is not all
             ' digits after that throws.
-            l.Add(CInt(Replace(Mid(dir, dir.LastIndexOf("\") + 2), "-", "")))
+            l.Add(CInt(Replace(Mid(dir, dir.LastIndexOfAny("\/") + 2), "-", "")))
         Next
 
         l.Sort()
@@ -85,7 +85,7 @@ Public Class videoplayer
             p = Directory.GetFiles(p2 & "\" & l(i), "*.avi")
             If p.Length > 0 Then
                 For j = 0 To p.Length - 1
-                    Dim x As String = Mid(p(j), p(j).LastIndexOf("\") + 2)
+                    Dim x As String = Mid(p(j), p(j).LastIndexOfAny("\/") + 2)
                     x = Replace(x, ".avi", "")
                     t3.Items.Add(x)
                     t4.Items.Add(p(j))
@@ -102,7 +102,7 @@ Public Class videoplayer
             ll.Clear()
             For j = 0 To pj.Length - 1
 
-                Dim x As String = Mid(pj(j), pj(j).LastIndexOf("\") + 2)
+                Dim x As String = Mid(pj(j), pj(j).LastIndexOfAny("\/") + 2)
                 ' The number before the first dash orders the snapshots. A name without a dash
                 ' throws.
                 x = Mid(x, 1, x.IndexOf("-"))
@@ -118,14 +118,14 @@ Public Class videoplayer
                 Dim sd As String()
                 sd = Directory.GetFiles(p2 & "\" & l(i), ll(0) & "-*.jpg")
                 Dim xd As String = sd(0)
-                xd = Mid(sd(0), sd(0).LastIndexOf("\") + 2)
+                xd = Mid(sd(0), sd(0).LastIndexOfAny("\/") + 2)
                 xd = Mid(xd, xd.IndexOf("-") + 2)
                 xd = Replace(xd, ".jpg", "")
                 Dim xd2 As String = xd
 
                 sd = Directory.GetFiles(p2 & "\" & l(i), ll(ll.Count - 1) & "-*.jpg")
                 xd = sd(0)
-                xd = Mid(sd(0), sd(0).LastIndexOf("\") + 2)
+                xd = Mid(sd(0), sd(0).LastIndexOfAny("\/") + 2)
                 xd = Mid(xd, xd.IndexOf("-") + 2)
                 xd = Replace(xd, ".jpg", "")
 
@@ -156,6 +156,7 @@ Public Class videoplayer
         Else
             vplayer.playfilepath = t4.Items(t3.SelectedIndex)
             vplayer.camerano = CInt(Replace(t1.Text, "Camera ", ""))
+            vplayer.curdate = t2.Value.ToString("dd-MM-yyyy")
             vplayer.dmv = frmwebcam.dmv
             vplayer.Show()
             Exit Sub

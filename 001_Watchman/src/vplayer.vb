@@ -34,7 +34,7 @@ Public Class vplayer
         Dim ss As String
         imglist1.Clear()
         For i = 0 To aa.Length - 1
-            ss = Mid(aa(i), aa(i).LastIndexOf("\") + 2)
+            ss = Mid(aa(i), aa(i).LastIndexOfAny("\/") + 2)
             ' The name up to the first dash is the frame number; a non-numeric prefix makes CInt
             ' throw.
             ss = Mid(ss, 1, ss.IndexOf("-"))
@@ -57,8 +57,8 @@ Public Class vplayer
         ' A missing or unreadable frame leaves the previous picture and caption in place.
         Try
 
-            PictureBox1.Image = Image.FromFile(aa(0))
-            Dim sstr As String = Mid(aa(0), aa(0).LastIndexOf("\") + 2)
+            PictureBox1.Image = Image.FromFile(Replace(aa(0), "\", "/"))
+            Dim sstr As String = Mid(aa(0), aa(0).LastIndexOfAny("\/") + 2)
             ' Everything after the first dash is the time, e.g. "42-10-15-30-PM.jpg" is shown as
             ' "10:15:30 PM".
             sstr = Mid(sstr, sstr.IndexOf("-") + 2)
@@ -181,7 +181,7 @@ Public Class vplayer
         Dim ss As String
         imglist.Clear()
         For i = 0 To aa.Length - 1
-            ss = Mid(aa(i), aa(i).LastIndexOf("\") + 2)
+            ss = Mid(aa(i), aa(i).LastIndexOfAny("\/") + 2)
             ss = Mid(ss, 1, ss.IndexOf("-"))
             imglist.Add(CInt(ss))
         Next
@@ -193,7 +193,7 @@ Public Class vplayer
 
         Dim wid, hei As Integer
         If imglist.Count > 0 Then
-            Dim mpic As Bitmap = Bitmap.FromFile(aa1(0))
+            Dim mpic As Bitmap = Bitmap.FromFile(Replace(aa1(0), "\", "/"))
             wid = mpic.Width
             hei = mpic.Height
             mpic.Dispose()
@@ -209,7 +209,7 @@ Public Class vplayer
     ''' One frame is written per tick so the form keeps repainting and the progress bar moves.
     ''' </summary>
     Private Sub Timer3_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer3.Tick
-        If fcnt = imglist.Count - 1 Then
+        If fcnt >= imglist.Count Then
             frmwebcam.CamMonitor1.closeavi()
             Label5.Visible = False
 
@@ -258,7 +258,7 @@ Public Class vplayer
                     If recIsOLDFormat = False Then
                         ' Takes the two characters of the file-name field just before the last
                         ' dash, e.g. "42-10-15-30-PM.jpg" gives "30".
-                        ss = aa(0).Substring(aa(0).LastIndexOf("\"), aa(0).LastIndexOf("-") - aa(0).LastIndexOf("\"))
+                        ss = aa(0).Substring(aa(0).LastIndexOfAny("\/"), aa(0).LastIndexOf("-") - aa(0).LastIndexOfAny("\/"))
                         ss = Mid(ss, ss.LastIndexOf("-") + 2, 2)
                         If lastmin = "" Then
                             lastmin = ss
@@ -272,7 +272,7 @@ Public Class vplayer
                         Continue For
                     End If
 10:
-                    secnd = aa(0).Substring(aa(0).LastIndexOf("\"), aa(0).LastIndexOf("-") - aa(0).LastIndexOf("\"))
+                    secnd = aa(0).Substring(aa(0).LastIndexOfAny("\/"), aa(0).LastIndexOf("-") - aa(0).LastIndexOfAny("\/"))
                     secnd = Mid(secnd, secnd.LastIndexOf("-") + 2, 2)
                     If lastmin <> secnd Then
                         lastmin = secnd
