@@ -192,7 +192,7 @@ Public Class CameraMonitor1
 
         Dim frm As Bitmap
 
-        frm = Image.FromFile(Replace(frms1, "\", "/"))
+        frm = Image.FromFile(frms1)
 
 
         Dim g As Graphics = Graphics.FromImage(frm)
