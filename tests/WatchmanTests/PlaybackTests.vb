@@ -34,7 +34,9 @@ Public Class PlaybackTests
     Public Sub ExportWritesEveryStillWithTheStamp()
         Watchman.My.MyProject.Forms.frmwebcam.CamMonitor1 = New Watchman.CameraMonitor1(Nothing, Nothing, "Camera1")
         Dim v As New Watchman.vplayer()
-        v.playfilepath = Session(1, 6) : v.camerano = 1 : v.curdate = today
+        Session(1, 6)
+        v.playfilepath = output & "\CAM1\" & today & "\1" ' as videoplayer passes it
+        v.camerano = 1 : v.curdate = today
         Dim avi As String = Path.Combine(output, "export.avi")
         CType(GetType(Watchman.vplayer).GetField("save", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(v), SaveFileDialog).FileName = avi
         ' The last tick asks whether to open the file: answer it with No.
