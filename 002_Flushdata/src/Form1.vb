@@ -132,14 +132,14 @@ Public Class Form1
 
 
         '##########################################################################
-        If Directory.Exists(speicher & "\cam1") = True Then
+        If Directory.Exists(speicher & "\CAM1") = True Then
 
             Dim s As String
 
             ' A new list keeps keys from the previous channel out of this one.
             speichervar6 = New List(Of Long)
 
-            For Each s In Directory.GetDirectories(speicher & "\cam1")
+            For Each s In Directory.GetDirectories(speicher & "\CAM1")
                 speichervar5 = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "")
                 speichervar4 = Mid(speichervar5, 5) & Mid(speichervar5, 3, 2)
                 speichervar6.Add(speichervar4 & Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", ""))
@@ -154,10 +154,10 @@ Public Class Form1
 
                 If i >= behavior Then
 
-                    For Each s In Directory.GetDirectories(speicher & "\cam1")
+                    For Each s In Directory.GetDirectories(speicher & "\CAM1")
                         If Mid(speichervar6.Item(i2), Len(speichervar6.Item(i2).ToString) - 7) = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "") Then
                             Try
-                                Directory.Delete(speicher & "\cam1\" & Mid(s, s.LastIndexOfAny("\/") + 2), True)
+                                Directory.Delete(speicher & "\CAM1\" & Mid(s, s.LastIndexOfAny("\/") + 2), True)
                             Catch ex As Exception
                             End Try
                         End If
@@ -173,13 +173,13 @@ Public Class Form1
 
 
         '##########################################################################
-        If Directory.Exists(speicher & "\cam2") = True Then
+        If Directory.Exists(speicher & "\CAM2") = True Then
 
             Dim s As String
 
             speichervar6 = New List(Of Long)
 
-            For Each s In Directory.GetDirectories(speicher & "\cam2")
+            For Each s In Directory.GetDirectories(speicher & "\CAM2")
                 speichervar5 = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "")
                 speichervar4 = Mid(speichervar5, 5) & Mid(speichervar5, 3, 2)
                 speichervar6.Add(speichervar4 & Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", ""))
@@ -192,10 +192,10 @@ Public Class Form1
 
                 If i >= behavior Then
 
-                    For Each s In Directory.GetDirectories(speicher & "\cam2")
+                    For Each s In Directory.GetDirectories(speicher & "\CAM2")
                         If Mid(speichervar6.Item(i2), Len(speichervar6.Item(i2).ToString) - 7) = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "") Then
                             Try
-                                Directory.Delete(speicher & "\cam2\" & Mid(s, s.LastIndexOfAny("\/") + 2), True)
+                                Directory.Delete(speicher & "\CAM2\" & Mid(s, s.LastIndexOfAny("\/") + 2), True)
                             Catch ex As Exception
                             End Try
                         End If
@@ -210,11 +210,11 @@ Public Class Form1
 
 
         '##########################################################################
-        If Directory.Exists(speicher & "\cam3") = True Then
+        If Directory.Exists(speicher & "\CAM3") = True Then
 
             Dim s As String
 
-            For Each s In Directory.GetDirectories(speicher & "\cam3")
+            For Each s In Directory.GetDirectories(speicher & "\CAM3")
                 speichervar8 = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "")
                 speichervar9 = Mid(speichervar8, 5) & Mid(speichervar8, 3, 2)
                 ' This channel's keys are kept as strings and sorted by text. The leading zero
@@ -230,10 +230,10 @@ Public Class Form1
 
                 If i >= behavior Then
 
-                    For Each s In Directory.GetDirectories(speicher & "\cam3")
+                    For Each s In Directory.GetDirectories(speicher & "\CAM3")
                         If Mid(speichervar7.Item(i2), Len(speichervar7.Item(i2).ToString) - 7) = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "") Then
                             Try
-                                Directory.Delete(speicher & "\cam3\" & Mid(s, s.LastIndexOfAny("\/") + 2), True)
+                                Directory.Delete(speicher & "\CAM3\" & Mid(s, s.LastIndexOfAny("\/") + 2), True)
                             Catch ex As Exception
                             End Try
                         End If
@@ -248,13 +248,13 @@ Public Class Form1
 
 
         '##########################################################################
-        If Directory.Exists(speicher & "\cam4") = True Then
+        If Directory.Exists(speicher & "\CAM4") = True Then
 
             Dim s As String
 
             speichervar6 = New List(Of Long)
 
-            For Each s In Directory.GetDirectories(speicher & "\cam4")
+            For Each s In Directory.GetDirectories(speicher & "\CAM4")
                 speichervar5 = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "")
                 speichervar4 = Mid(speichervar5, 5) & Mid(speichervar5, 3, 2)
                 speichervar6.Add(speichervar4 & Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", ""))
@@ -267,10 +267,10 @@ Public Class Form1
 
                 If i >= behavior Then
 
-                    For Each s In Directory.GetDirectories(speicher & "\cam4")
+                    For Each s In Directory.GetDirectories(speicher & "\CAM4")
                         If Mid(speichervar6.Item(i2), Len(speichervar6.Item(i2).ToString) - 7) = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "") Then
                             Try
-                                Directory.Delete(speicher & "\cam4\" & Mid(s, s.LastIndexOfAny("\/") + 2), True)
+                                Directory.Delete(speicher & "\CAM4\" & Mid(s, s.LastIndexOfAny("\/") + 2), True)
                             Catch ex As Exception
                             End Try
                         End If

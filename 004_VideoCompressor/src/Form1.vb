@@ -152,14 +152,14 @@ Public Class Form1
 
         Dim lfall As New List(Of Integer)
 
-        If Directory.Exists(sourcefolder & "\cam1") Then
+        If Directory.Exists(sourcefolder & "\CAM1") Then
 
             Dim lf As New List(Of Integer)
 
 
             Dim thefiles() As String
 
-            thefiles = Directory.GetDirectories(sourcefolder & "\cam1")
+            thefiles = Directory.GetDirectories(sourcefolder & "\CAM1")
             For Each thefile As String In thefiles
 
                 lf.Add(Replace(Mid(thefile, thefile.LastIndexOfAny("\/") + 2), "-", ""))
@@ -171,7 +171,7 @@ Public Class Form1
             For f = lf.Count - 1 To 0 Step -1
                 If counter >= CDbl(td) Then
                     Dim thefiles1() As String
-                    thefiles1 = Directory.GetDirectories(sourcefolder & "\cam1")
+                    thefiles1 = Directory.GetDirectories(sourcefolder & "\CAM1")
                     For Each thefile1 As String In thefiles1
                         If lf(f) = CDbl(Replace(Mid(thefile1, thefile1.LastIndexOfAny("\/") + 2), "-", "")) Then
                             lfall.Add(lf(f))
@@ -183,8 +183,8 @@ Public Class Form1
             Next
         End If
 
-        If Directory.Exists(sourcefolder & "cam1") Then
-            cam1sfolder = Directory.GetDirectories(sourcefolder & "cam1")
+        If Directory.Exists(sourcefolder & "CAM1") Then
+            cam1sfolder = Directory.GetDirectories(sourcefolder & "CAM1")
 
             If cam1curdir > cam1sfolder.Length - 1 Then
                 cam1curdir = 0
@@ -250,14 +250,14 @@ Public Class Form1
 
         Dim lfall As New List(Of Integer)
 
-        If Directory.Exists(sourcefolder & "\cam2") Then
+        If Directory.Exists(sourcefolder & "\CAM2") Then
 
             Dim lf As New List(Of Integer)
 
 
             Dim thefiles() As String
 
-            thefiles = Directory.GetDirectories(sourcefolder & "\cam2")
+            thefiles = Directory.GetDirectories(sourcefolder & "\CAM2")
             For Each thefile As String In thefiles
 
                 lf.Add(Replace(Mid(thefile, thefile.LastIndexOfAny("\/") + 2), "-", ""))
@@ -269,7 +269,7 @@ Public Class Form1
             For f = lf.Count - 1 To 0 Step -1
                 If counter >= CDbl(td) Then
                     Dim thefiles1() As String
-                    thefiles1 = Directory.GetDirectories(sourcefolder & "\cam2")
+                    thefiles1 = Directory.GetDirectories(sourcefolder & "\CAM2")
                     For Each thefile1 As String In thefiles1
                         If lf(f) = CDbl(Replace(Mid(thefile1, thefile1.LastIndexOfAny("\/") + 2), "-", "")) Then
                             lfall.Add(lf(f))
@@ -281,8 +281,8 @@ Public Class Form1
             Next
         End If
 
-        If Directory.Exists(sourcefolder & "cam2") Then
-            cam2sfolder = Directory.GetDirectories(sourcefolder & "cam2")
+        If Directory.Exists(sourcefolder & "CAM2") Then
+            cam2sfolder = Directory.GetDirectories(sourcefolder & "CAM2")
 
             If cam2curdir > cam2sfolder.Length - 1 Then
                 cam2curdir = 0
@@ -348,14 +348,14 @@ Public Class Form1
 
         Dim lfall As New List(Of Integer)
 
-        If Directory.Exists(sourcefolder & "\cam3") Then
+        If Directory.Exists(sourcefolder & "\CAM3") Then
 
             Dim lf As New List(Of Integer)
 
 
             Dim thefiles() As String
 
-            thefiles = Directory.GetDirectories(sourcefolder & "\cam3")
+            thefiles = Directory.GetDirectories(sourcefolder & "\CAM3")
             For Each thefile As String In thefiles
 
                 lf.Add(Replace(Mid(thefile, thefile.LastIndexOfAny("\/") + 2), "-", ""))
@@ -367,7 +367,7 @@ Public Class Form1
             For f = lf.Count - 1 To 0 Step -1
                 If counter >= CDbl(td) Then
                     Dim thefiles1() As String
-                    thefiles1 = Directory.GetDirectories(sourcefolder & "\cam3")
+                    thefiles1 = Directory.GetDirectories(sourcefolder & "\CAM3")
                     For Each thefile1 As String In thefiles1
                         If lf(f) = CDbl(Replace(Mid(thefile1, thefile1.LastIndexOfAny("\/") + 2), "-", "")) Then
                             lfall.Add(lf(f))
@@ -379,8 +379,8 @@ Public Class Form1
             Next
         End If
 
-        If Directory.Exists(sourcefolder & "cam3") Then
-            cam3sfolder = Directory.GetDirectories(sourcefolder & "cam3")
+        If Directory.Exists(sourcefolder & "CAM3") Then
+            cam3sfolder = Directory.GetDirectories(sourcefolder & "CAM3")
 
             If cam3curdir > cam3sfolder.Length - 1 Then
                 cam3curdir = 0
@@ -446,14 +446,14 @@ Public Class Form1
 
         Dim lfall As New List(Of Integer)
 
-        If Directory.Exists(sourcefolder & "\cam4") Then
+        If Directory.Exists(sourcefolder & "\CAM4") Then
 
             Dim lf As New List(Of Integer)
 
 
             Dim thefiles() As String
 
-            thefiles = Directory.GetDirectories(sourcefolder & "\cam4")
+            thefiles = Directory.GetDirectories(sourcefolder & "\CAM4")
             For Each thefile As String In thefiles
 
                 lf.Add(Replace(Mid(thefile, thefile.LastIndexOfAny("\/") + 2), "-", ""))
@@ -465,7 +465,7 @@ Public Class Form1
             For f = lf.Count - 1 To 0 Step -1
                 If counter >= CDbl(td) Then
                     Dim thefiles1() As String
-                    thefiles1 = Directory.GetDirectories(sourcefolder & "\cam4")
+                    thefiles1 = Directory.GetDirectories(sourcefolder & "\CAM4")
                     For Each thefile1 As String In thefiles1
                         If lf(f) = CDbl(Replace(Mid(thefile1, thefile1.LastIndexOfAny("\/") + 2), "-", "")) Then
                             lfall.Add(lf(f))
@@ -477,8 +477,8 @@ Public Class Form1
             Next
         End If
 
-        If Directory.Exists(sourcefolder & "cam4") Then
-            cam4sfolder = Directory.GetDirectories(sourcefolder & "cam4")
+        If Directory.Exists(sourcefolder & "CAM4") Then
+            cam4sfolder = Directory.GetDirectories(sourcefolder & "CAM4")
 
             If cam4curdir > cam4sfolder.Length - 1 Then
                 cam4curdir = 0

@@ -44,7 +44,7 @@ Public Class ToolsTests
     <InlineData("2", "01-12-2026,14-12-2026")>
     <InlineData("two", "01-12-2026,14-12-2026,30-11-2026,31-12-2025")>
     Public Sub Flushdata_KeepsTheNewestDaysByDate(ByVal keep As String, ByVal expected As String)
-        Dim kinds() As String = {"audio", "cam1", "cam2", "cam3", "cam4"}
+        Dim kinds() As String = {"audio", "CAM1", "CAM2", "CAM3", "CAM4"}
         For Each k As String In kinds
             For Each d As String In {"30-11-2026", "01-12-2026", "31-12-2025", "14-12-2026"}
                 Directory.CreateDirectory(Path.Combine(outDir, k, d))
@@ -59,10 +59,10 @@ Public Class ToolsTests
 
     <Fact>
     Public Sub VideoCompressor_MakesCaptionedAviOfSession_AndSkipsDaysBeyondTheNewest()
-        Dim session As String = Path.Combine(outDir, "cam1", "01-12-2026", "1")
+        Dim session As String = Path.Combine(outDir, "CAM1", "01-12-2026", "1")
         MakeStills(session, 40)
-        MakeStills(Path.Combine(outDir, "cam1", "30-11-2026", "1"), 10)
-        MakeStills(Path.Combine(outDir, "cam1", "31-12-2025", "1"), 26)
+        MakeStills(Path.Combine(outDir, "CAM1", "30-11-2026", "1"), 10)
+        MakeStills(Path.Combine(outDir, "CAM1", "31-12-2025", "1"), 26)
         WriteSettings("2")
         Dim p As Process = Start("VideoCompressor.exe")
         Dim until As Date = Now.AddSeconds(90)
@@ -74,8 +74,8 @@ Public Class ToolsTests
         Assert.True(p.WaitForExit(30000))
 
         Assert.Equal({"10-05-30-AM to 10-05-34-AM.avi"}, Directory.GetFiles(session).Select(Function(f) Path.GetFileName(f)))
-        Assert.Equal(10, Directory.GetFiles(Path.Combine(outDir, "cam1", "30-11-2026", "1")).Length)
-        Assert.Equal(26, Directory.GetFiles(Path.Combine(outDir, "cam1", "31-12-2025", "1"), "*.jpg").Length)
+        Assert.Equal(10, Directory.GetFiles(Path.Combine(outDir, "CAM1", "30-11-2026", "1")).Length)
+        Assert.Equal(26, Directory.GetFiles(Path.Combine(outDir, "CAM1", "31-12-2025", "1"), "*.jpg").Length)
         Dim reader As New VideoFileReader()
         reader.Open(Directory.GetFiles(session, "*.avi")(0))
         Assert.Equal(8, reader.FrameRate)
