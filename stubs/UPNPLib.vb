@@ -1,6 +1,7 @@
 ' Stand-in for UPNPLib, Windows' UPnP device finder service. This network allows no multicast, so the search reads
 ' the UPnP device-description XML at each URL that the environment variable WATCHMAN_UPNP_DEVICES names (separated by
-' ";"), and calls DeviceAdded for each device found there, then SearchComplete.
+' ";") on a worker thread, and calls DeviceAdded for each device of the searched type found there ("upnp:rootdevice":
+' each description's root device), then SearchComplete, on the caller's (UI) thread when it has one.
 Imports System.Net
 Imports System.Threading
 Imports System.Xml
@@ -49,6 +50,8 @@ Namespace UPNPLib
                     fields(node.LocalName) = node.InnerText.Trim()
                 End If
             Next
+            Dim urlBase As XmlNode = device.OwnerDocument.DocumentElement.Item("URLBase", device.NamespaceURI)
+            If urlBase IsNot Nothing AndAlso urlBase.InnerText.Trim() <> "" Then baseUrl = urlBase.InnerText.Trim()
             If Field("presentationURL") <> "" AndAlso Not Field("presentationURL").Contains("://") Then
                 fields("presentationURL") = New Uri(New Uri(baseUrl), Field("presentationURL")).ToString()
             End If
@@ -109,27 +112,22 @@ Namespace UPNPLib
 
     Public Class UPnPDeviceFinderClass
         Implements UPnPDeviceFinder
-        Private ReadOnly finds As New Dictionary(Of Integer, IUPnPDeviceFinderCallback)
+        Private ReadOnly finds As New Dictionary(Of Integer, KeyValuePair(Of String, IUPnPDeviceFinderCallback))
 
         Public Function CreateAsyncFind(ByVal bstrTypeURI As String, ByVal dwFlags As Integer, ByVal punkDeviceFinderCallback As Object) As Integer Implements UPnPDeviceFinder.CreateAsyncFind
             Dim handle As Integer = finds.Count + 1
-            finds(handle) = CType(punkDeviceFinderCallback, IUPnPDeviceFinderCallback)
+            finds(handle) = New KeyValuePair(Of String, IUPnPDeviceFinderCallback)(bstrTypeURI, CType(punkDeviceFinderCallback, IUPnPDeviceFinderCallback))
             Return handle
         End Function
 
-        ''' <summary>Runs the search after the caller returns, on its own (UI) thread when it has one.</summary>
         Public Sub StartAsyncFind(ByVal lFindData As Integer) Implements UPnPDeviceFinder.StartAsyncFind
-            Dim callback As IUPnPDeviceFinderCallback = finds(lFindData)
+            Dim find As KeyValuePair(Of String, IUPnPDeviceFinderCallback) = finds(lFindData)
             Dim context As SynchronizationContext = SynchronizationContext.Current
-            Dim search As SendOrPostCallback = Sub(state) Find(lFindData, callback)
-            If context IsNot Nothing Then
-                context.Post(search, Nothing)
-            Else
-                ThreadPool.QueueUserWorkItem(Sub(state) search(state))
-            End If
+            ThreadPool.QueueUserWorkItem(Sub(state) Search(lFindData, find.Key, find.Value, context))
         End Sub
 
-        Private Sub Find(ByVal lFindData As Integer, ByVal callback As IUPnPDeviceFinderCallback)
+        Private Sub Search(ByVal lFindData As Integer, ByVal typeUri As String, ByVal callback As IUPnPDeviceFinderCallback, ByVal context As SynchronizationContext)
+            Dim found As New List(Of IUPnPDevice)
             For Each url As String In (Environment.GetEnvironmentVariable("WATCHMAN_UPNP_DEVICES") & "").Split(";"c)
                 If url.Trim() = "" Then Continue For
                 Try
@@ -137,13 +135,21 @@ Namespace UPNPLib
                     Using client As New WebClient()
                         doc.LoadXml(client.DownloadString(url.Trim()))
                     End Using
-                    For Each device As XmlElement In doc.GetElementsByTagName("device")
-                        callback.DeviceAdded(lFindData, New DescribedDevice(device, url.Trim()))
+                    For Each device As XmlElement In doc.GetElementsByTagName("device", doc.DocumentElement.NamespaceURI)
+                        Dim root As Boolean = device.ParentNode Is doc.DocumentElement
+                        Dim described As New DescribedDevice(device, url.Trim())
+                        If (typeUri = "upnp:rootdevice" AndAlso root) OrElse described.Type = typeUri Then found.Add(described)
                     Next
                 Catch ex As Exception
                 End Try
             Next
-            callback.SearchComplete(lFindData)
+            Dim report As SendOrPostCallback = Sub(state)
+                                                   For Each device As IUPnPDevice In found
+                                                       callback.DeviceAdded(lFindData, device)
+                                                   Next
+                                                   callback.SearchComplete(lFindData)
+                                               End Sub
+            If context IsNot Nothing Then context.Post(report, Nothing) Else report(Nothing)
         End Sub
     End Class
 

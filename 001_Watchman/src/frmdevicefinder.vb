@@ -148,6 +148,8 @@ Public Class frmdevicefinder
             ' number) by binding position; letting the user drag columns changes only their
             ' display order. On an empty grid CurrentRow is Nothing, and the Catch below swallows
             ' the error.
+            If Not frmset.ComboBox1.Items.Contains(t2c19.Item(1, t2c19.CurrentRow.Index).Value) Then frmset.ComboBox1.Items.Add(t2c19.Item(1, t2c19.CurrentRow.Index).Value)
+            If Not frmset.ComboBox2.Items.Contains(t2c19.Item(3, t2c19.CurrentRow.Index).Value) Then frmset.ComboBox2.Items.Add(t2c19.Item(3, t2c19.CurrentRow.Index).Value)
             frmset.ComboBox1.Text = t2c19.Item(1, t2c19.CurrentRow.Index).Value
             frmset.ComboBox2.Text = t2c19.Item(3, t2c19.CurrentRow.Index).Value
             Dim sipcam As String = t2c19.Item(0, t2c19.CurrentRow.Index).Value.ToString

@@ -8,8 +8,8 @@ Partial Public Class frmset
 
     Dim dmv As Boolean = True
     Dim seyip As Boolean = False
-    Dim cn As New OleDb.OleDbConnection()
-    Dim obj As New Dbase
+    Dim cn As OleDb.OleDbConnection
+    Dim obj As Dbase
     Dim rs1 As New DataTable, rs2 As New DataTable, r2 As New DataTable
 
     Public Sub New()

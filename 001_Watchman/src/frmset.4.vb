@@ -27,13 +27,13 @@ Partial Public Class frmset
         MsgBox("New port generated successfully.")
     End Sub
     Private Sub t6c11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles t6c11.Click
-        If t6c3.Text = "" Or t6c8.Text = "" Then
+        If t6c9.Text = "" Or t6c10.Text = "" Then
             MsgBox("Please enter proper mobile no. or sms", MsgBoxStyle.Critical, "Send Test SMS")
-            t6c3.Focus()
+            t6c9.Focus()
             Exit Sub
-        ElseIf Not IsNumeric(t6c3.Text) Or Not Len(t6c8.Text) = 10 Then
+        ElseIf Not IsNumeric(t6c9.Text) Or Not Len(t6c9.Text) = 10 Then
             MsgBox("Please enter proper mobile no.", MsgBoxStyle.Critical, "Send Test SMS")
-            t6c8.Focus()
+            t6c9.Focus()
             Exit Sub
         End If
         Try

@@ -104,7 +104,7 @@ Partial Public Class frmwebcam
     ''' </summary>
     Private i As Integer
     Private wmi As wmireg
-    Private crk As String
+    Friend crk As String
     Public dmvsrk As String
     ''' <summary>
     ''' Each slot has its own monitor type, CameraMonitor1 to CameraMonitor4, so the monitors cannot
