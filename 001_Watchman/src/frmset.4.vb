@@ -27,13 +27,13 @@ Partial Public Class frmset
         MsgBox("New port generated successfully.")
     End Sub
     Private Sub t6c11_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles t6c11.Click
-        If t6c9.Text = "" Or t6c10.Text = "" Then
+        If t6c3.Text = "" Or t6c8.Text = "" Then
             MsgBox("Please enter proper mobile no. or sms", MsgBoxStyle.Critical, "Send Test SMS")
-            t6c9.Focus()
+            t6c3.Focus()
             Exit Sub
-        ElseIf Not IsNumeric(t6c9.Text) Or Not Len(t6c9.Text) = 10 Then
+        ElseIf Not IsNumeric(t6c3.Text) Or Not Len(t6c3.Text) = 10 Then
             MsgBox("Please enter proper mobile no.", MsgBoxStyle.Critical, "Send Test SMS")
-            t6c9.Focus()
+            t6c3.Focus()
             Exit Sub
         End If
         Try
@@ -43,8 +43,8 @@ Partial Public Class frmset
             MSComm1.PortOpen = True
             MSComm1.Output = "AT" + Chr(13) + Chr(10)
             MSComm1.Output = "AT+CMGF=1" + Chr(13) + Chr(10)
-            MSComm1.Output = "AT+CMGS=" + Chr(34) + t6c9.Text + Chr(34) + Chr(13) + Chr(10)
-            MSComm1.Output = t6c10.Text + Chr(26)
+            MSComm1.Output = "AT+CMGS=" + Chr(34) + t6c3.Text + Chr(34) + Chr(13) + Chr(10)
+            MSComm1.Output = t6c8.Text + Chr(26)
             MSComm1.PortOpen = False
             MsgBox("SMS sent successfully.", MsgBoxStyle.Information, "Send Test SMS")
         Catch ex As Exception

@@ -85,7 +85,13 @@ Partial Public Class frmset
             rs1.Columns.Add("c" & u, System.Type.GetType("System.String"))
             If u <= 3 Then rs2.Columns.Add("c" & u, System.Type.GetType("System.String"))
         Next
+        ' The grids' windows are made before getdefault binds and titles them (Mono binds a grid again
+        ' when its window is made, which would drop the titles).
+        Dim h As IntPtr = t2c19.Handle
+        h = t8c13.Handle
         getdefault()
+        t3c12_CheckedChanged(sender, e)
+        t4c24_CheckedChanged(sender, e)
     End Sub
 
     Private Sub frmset_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
@@ -93,10 +99,10 @@ Partial Public Class frmset
     End Sub
 
     ''' <summary>
-    ''' The settings window keeps its designed size.
+    ''' The settings window stays centred on the screen, as the other dialogs open.
     ''' </summary>
     Private Sub frmset_Resize(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Resize
-        If Me.WindowState = FormWindowState.Normal Then Me.ClientSize = New Size(817, 426)
+        If Me.WindowState = FormWindowState.Normal Then Me.CenterToScreen()
     End Sub
 
     ''' <summary>
