@@ -2,7 +2,12 @@
 ''' Motion detection of frmwebcam (day mode) and the SMS alert of frmsendsms through the modem on a pseudo-terminal.
 ''' </summary>
 Public Class MotionTests
+    Implements IDisposable
     Private ReadOnly output As String = Path.Combine(Path.GetTempPath(), "motiontests-" & Guid.NewGuid().ToString("N"))
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Directory.Exists(output) Then Directory.Delete(output, True)
+    End Sub
 
     Private Shared Function Member(ByVal f As Object, ByVal name As String) As Object
         Return f.GetType().GetMember(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Public Or Reflection.BindingFlags.Instance)(0)
@@ -86,16 +91,31 @@ Public Class MotionTests
     <Fact>
     Public Sub NightModeChangeStartsRecordingAndStopsMonitoring()
         Dim cam As String = Webcam()
-        ' Settings saved by the program itself: its defaults, then night mode watching all cameras at once, motion
-        ' monitoring resumed at start (act.mul), recordings into the output folder.
+        ' Settings saved by the program itself: its defaults, then night mode watching all cameras after 1 minute,
+        ' motion monitoring resumed at start (act.mul), recordings into the output folder.
         Dim f As New Watchman.frmwebcam
         Invoke(f, "setalldefault")
-        f.t4c1.Checked = False : f.t4c10.Value = 0 : f.t4c19.Checked = True : f.t1c4.Checked = True : f.t3c2.Text = output
+        f.t4c1.Checked = False : f.t4c10.Value = 1 : f.t4c19.Checked = True : f.t1c4.Checked = True : f.t3c2.Text = output
         Invoke(f, "Savedata")
-        Dim act As String = Path.Combine(Application.StartupPath, "act.mul")
+        ' A fresh demo installation (its run counters in step), as LicenceTests starts Watchman.
+        Dim dir As String = Path.Combine(output, "install")
+        Directory.CreateDirectory(dir)
+        For Each p As String In Directory.GetFiles(Path.Combine(Application.StartupPath, "..", "install"))
+            File.Copy(p, Path.Combine(dir, Path.GetFileName(p)))
+        Next
+        DemoSetup.DemoSetup.Install(dir)
+        File.Move(Path.Combine(Application.StartupPath, "settings.mul"), Path.Combine(dir, "settings.mul"))
+        Dim act As String = Path.Combine(dir, "act.mul")
         File.WriteAllLines(act, {"0", "1", "0"})
-        Dim watchman As Diagnostics.Process = Diagnostics.Process.Start("mono", Path.Combine(Application.StartupPath, "Watchman.exe"))
-        Threading.Thread.Sleep(8000)
+        Dim psi As New Diagnostics.ProcessStartInfo("unshare", "-p -f --mount-proc --kill-child bash -c ""mono Watchman.exe; true""")
+        psi.WorkingDirectory = dir
+        psi.UseShellExecute = False
+        Dim watchman As Diagnostics.Process = Diagnostics.Process.Start(psi)
+        ' The first comparison (first1.jpg against last1.jpg, the same scene) comes a minute after the start.
+        For i = 1 To 240
+            If File.Exists(Path.Combine(dir, "last1.jpg")) Then Exit For
+            Threading.Thread.Sleep(500)
+        Next
         Scene(True).Save(Path.Combine(cam, "frame.png"))
         Dim recorded As Integer
         For i = 1 To 60
@@ -105,10 +125,9 @@ Public Class MotionTests
         Next
         Dim state As String() = File.ReadAllLines(act)
         watchman.Kill()
+        watchman.WaitForExit()
         Assert.True(recorded > 0)
         Assert.Equal({"1", "0"}, state.Take(2))
-        File.Delete(act)
-        File.Delete(Path.Combine(Application.StartupPath, "settings.mul"))
     End Sub
 
     <Fact>
