@@ -1,5 +1,6 @@
 ''' <summary>
-''' Motion detection of frmwebcam (day mode) and the SMS alert of frmsendsms through the modem on a pseudo-terminal.
+''' Motion detection of frmwebcam (day mode in the form, night mode in a started Watchman) on the stand-in webcam, and
+''' the SMS alert of frmsendsms through the modem on a pseudo-terminal.
 ''' </summary>
 Public Class MotionTests
     Implements IDisposable
@@ -150,6 +151,7 @@ Public Class MotionTests
         File.WriteAllLines(settings, encoded)
 
         Dim received As New Text.StringBuilder
+        ' hold keeps the modem's side open between the sends, which open and close the port each time.
         Using hold As New FileStream(modem, FileMode.Open, FileAccess.Read, FileShare.ReadWrite), reader As New FileStream(term, FileMode.Open, FileAccess.Read)
             Dim listener As New Threading.Thread(Sub()
                                            Dim buf(255) As Byte, n As Integer
@@ -175,9 +177,10 @@ Public Class MotionTests
             Next
             socat.Kill()
         End Using
+        Dim after As String() = File.ReadAllLines(settings)
+        File.Delete(settings)
         Assert.Equal("AT" & vbCrLf & "AT+CMGF=1" & vbCrLf & "AT+CMGS=""9876543210""" & vbCrLf & "INTRUDER AT HOME" & Chr(26) &
                      "AT" & vbCrLf & "AT+CMGF=1" & vbCrLf & "AT+CMGS=""1234567890""" & vbCrLf & "INTRUDER AT HOME" & Chr(26), received.ToString())
-        Assert.Equal(encoded, File.ReadAllLines(settings))
-        File.Delete(settings)
+        Assert.Equal(encoded, after)
     End Sub
 End Class
