@@ -570,6 +570,7 @@ L0:
                         ' Path of the still about to be written; the frame itself, before any stamp,
                         ' is kept as the reference for comparison.
                         previousimage = RecordingPath & "\" & CStr(imgcnt) & "-" & tmptime & ".jpg"
+                        If previousframe IsNot Nothing Then previousframe.Dispose()
                         previousframe = frameImage.Clone()
                         Dim nbitmap As Bitmap
                         If recordingresolution = "640 X 480" Then

@@ -429,6 +429,7 @@ fun1:
                     Else
                         'rec files
                         previousimage = RecordingPath & "\" & imgcnt & "-" & str & ".jpg"
+                        If previousframe IsNot Nothing Then previousframe.Dispose()
                         previousframe = img.Clone()
                         Dim bmp As Bitmap
 

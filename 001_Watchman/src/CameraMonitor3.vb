@@ -407,6 +407,7 @@ erre:
 
                         ' Stored before the save; the unstamped frame is the paused phase's reference.
                         previousimage = RecordingPath & "\" & imgcnt & "-" & timepart & ".jpg"
+                        If previousframe IsNot Nothing Then previousframe.Dispose()
                         previousframe = tbmp.Clone()
                         If recordingresolution = "640 X 480" Then
                             bmp = tbmp

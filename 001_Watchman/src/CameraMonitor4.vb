@@ -381,6 +381,7 @@ Error_Init:
                         morec = 0
                     Else
                         previousimage = RecordingPath & "\" & CStr(imgcnt) & "-" & timp & ".jpg"
+                        If previousframe IsNot Nothing Then previousframe.Dispose()
                         previousframe = frameBitmap.Clone()
 
                         Dim bid As Bitmap
