@@ -242,7 +242,7 @@ Partial Public Class frmplyr
             Try
                 ' The path is built from the application folder, not the current working
                 ' directory.
-                Process.Start(Application.StartupPath + "\VideoCompressor.exe")
+                Process.Start(Application.StartupPath + IO.Path.DirectorySeparatorChar + "VideoCompressor.exe")
             Catch ex As Exception
 
             End Try

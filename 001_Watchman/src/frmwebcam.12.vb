@@ -417,7 +417,7 @@ resetsettings:
         ' Otherwise an empty close.txt is created or truncated, and failures are ignored.
         If t3c16.Checked = True Then
             Try
-                Process.Start(Application.StartupPath & "\VideoCompressor.exe")
+                Process.Start(Application.StartupPath & IO.Path.DirectorySeparatorChar & "VideoCompressor.exe")
             Catch ex As Exception
             End Try
         Else

@@ -10,7 +10,7 @@ Partial Public Class frmwebcam
             Try
                 ' Mid is 1-based and LastIndexOf is 0-based, so +2 takes the text after the last
                 ' backslash.
-                Process.Start(Application.StartupPath & "\Flushdata.exe")
+                Process.Start(Application.StartupPath & IO.Path.DirectorySeparatorChar & "Flushdata.exe")
                 Exit Sub
             Catch ex As Exception
             End Try

@@ -2264,7 +2264,7 @@ Partial Public Class frmwebcam
             Try
                 ' If Flushdata.exe is missing or fails to launch, the error is ignored and
                 ' recording carries on.
-                Process.Start(Application.StartupPath & "\Flushdata.exe")
+                Process.Start(Application.StartupPath & IO.Path.DirectorySeparatorChar & "Flushdata.exe")
             Catch ex As Exception
             End Try
 

@@ -312,7 +312,7 @@ Partial Public Class frmwebcam
                     Try
                         ' A failure to launch Flushdata.exe is ignored, and recording still
                         ' restarts.
-                        Process.Start(Application.StartupPath + "\Flushdata.exe")
+                        Process.Start(Application.StartupPath + IO.Path.DirectorySeparatorChar + "Flushdata.exe")
                     Catch ex As Exception
 
                     End Try

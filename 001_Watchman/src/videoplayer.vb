@@ -8,7 +8,7 @@ Public Class videoplayer
         ' ignored.
         If frmwebcam.t3c16.Checked Then
             Try
-                Process.Start(Application.StartupPath & "\VideoCompressor.exe")
+                Process.Start(Application.StartupPath & IO.Path.DirectorySeparatorChar & "VideoCompressor.exe")
             Catch ex As Exception
 
             End Try
