@@ -168,10 +168,47 @@ Partial Public Class frmwebcam
     End Sub
     Private Sub NotifyIcon1_MouseDoubleClick(sender As Object, e As MouseEventArgs) Handles NotifyIcon1.MouseDoubleClick
         ' Hides the tray icon and always brings the form back maximized, whatever its earlier
-        ' size.
+        ' size. With t7c1 on, the password t7c3 is asked first.
+        If t7c1.Checked = True AndAlso InputBox("Password", "Unhide Software") <> t7c3.Text Then Exit Sub
         NotifyIcon1.Visible = False
         Me.Visible = True
         Me.WindowState = FormWindowState.Maximized
+    End Sub
+    Private Sub bb5_Click(sender As Object, e As EventArgs) Handles bb5.Click
+        Me.Visible = False
+        NotifyIcon1.Visible = True
+    End Sub
+    Private Sub bb6_Click(sender As Object, e As EventArgs) Handles bb6.Click
+        Me.Close()
+    End Sub
+    ''' <summary>
+    ''' Does a schedule row's action (frmshe) as the toolbar does it.
+    ''' </summary>
+    Friend Sub shedaction(ByVal act As String)
+        Select Case act
+            Case "Start Recording"
+                If recordingon = False Then bb1_Click(Me, EventArgs.Empty)
+            Case "Stop Recording"
+                If recordingon Then bb1_Click(Me, EventArgs.Empty)
+            Case "Start Daymode Motion Detection", "Start Nightmode Motion Detection"
+                If bb2.Tag = "off" Then
+                    motionmode = IIf(act = "Start Daymode Motion Detection", "day", "night")
+                    bb2_Click(Me, EventArgs.Empty)
+                End If
+            Case "Stop Daymode Motion Detection", "Stop Nightmode Motion Detection"
+                If bb2.Tag = "on" Then bb2_Click(Me, EventArgs.Empty)
+            Case "Start Broadcast"
+                If brdon = False Then bb3_Click(Me, EventArgs.Empty)
+            Case "Stop Broadcast"
+                If brdon Then bb3_Click(Me, EventArgs.Empty)
+            Case "Hide Software"
+                bb5_Click(Me, EventArgs.Empty)
+            Case "Unhide Software"
+                NotifyIcon1.Visible = False
+                Me.Visible = True
+            Case "Close Software"
+                bb6_Click(Me, EventArgs.Empty)
+        End Select
     End Sub
     Private Sub t5c4_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles t5c4.SelectedIndexChanged
         ' Exact, case-sensitive match. Any other text hides the three controls.

@@ -162,7 +162,7 @@ Partial Public Class frmwebcam
                         ' the last "\". Each .jpg name must begin with an integer followed by "-",
                         ' so "12-a.jpg" gives 12. A name without "-" or with a non-numeric prefix
                         ' throws.
-                        fname = Mid(imglst(cnt), imglst(cnt).LastIndexOf("\") + 2)
+                        fname = Mid(imglst(cnt), imglst(cnt).LastIndexOfAny("\/") + 2)
                         fname = Mid(fname, 1, fname.IndexOf("-"))
                         playbackimglist.Add(CInt(fname))
                     Next

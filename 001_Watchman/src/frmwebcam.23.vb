@@ -190,7 +190,7 @@ Partial Public Class frmwebcam
                     Dim imgnm As String
                     ' Mid is 1-based, so the +2 skips the separator itself. For example,
                     ' "7-10-15-30-PM.jpg" becomes "10-15-30-PM" and then "10:15:30 PM".
-                    imgnm = Mid(imgfls(0), imgfls(0).LastIndexOf("\") + 2)
+                    imgnm = Mid(imgfls(0), imgfls(0).LastIndexOfAny("\/") + 2)
                     imgnm = Mid(imgnm, imgnm.IndexOf("-") + 2)
                     imgnm = Replace(imgnm, ".jpg", "")
                     imgnm = Replace(imgnm, "-", ":")

@@ -314,7 +314,7 @@ Public Class httpserver
                             str = str + "<tr><td colspan='4'>Select file</td></tr>"
                             str = str + "<tr><td colspan='4'><select id='se4'>"
                             For i As Integer = 0 To dds.Length - 1
-                                str = str + "<option>" + Mid(dds(i), dds(i).LastIndexOf("\") + 2) + "</option>"
+                                str = str + "<option>" + Mid(dds(i), dds(i).LastIndexOfAny("\/") + 2) + "</option>"
                             Next
                             str = str + "</select><input type='button' name='b2' id='b2' value='Play' onclick='play1();' /></td></tr>"
                             str = str + "</table></body></html>"
@@ -426,10 +426,10 @@ Public Class httpserver
                             str = str + "<tr><td colspan='4'>Select file</td></tr>"
                             str = str + "<tr><td colspan='4'><select id='se4'>"
                             For i As Integer = 0 To dds.Length - 1
-                                If idx(4) = Mid(dds(i), dds(i).LastIndexOf("\") + 2) Then
-                                    str = str + "<option selected>" + Mid(dds(i), dds(i).LastIndexOf("\") + 2) + "</option>"
+                                If idx(4) = Mid(dds(i), dds(i).LastIndexOfAny("\/") + 2) Then
+                                    str = str + "<option selected>" + Mid(dds(i), dds(i).LastIndexOfAny("\/") + 2) + "</option>"
                                 Else
-                                    str = str + "<option>" + Mid(dds(i), dds(i).LastIndexOf("\") + 2) + "</option>"
+                                    str = str + "<option>" + Mid(dds(i), dds(i).LastIndexOfAny("\/") + 2) + "</option>"
                                 End If
 
                             Next

@@ -1,0 +1,77 @@
+Imports System.Net
+Imports System.Reflection
+
+''' <summary>
+''' The mobile web server as frmwebcam starts it (startmobileserver: host address, port t1c8). Run in a network
+''' namespace with only loopback.
+''' </summary>
+Public Class ServerTests
+    Private Const Priv As BindingFlags = BindingFlags.Instance Or BindingFlags.NonPublic Or BindingFlags.Public
+
+    Private Shared Function Run(ByVal f As Watchman.frmwebcam, ByVal name As String) As Object
+        Return GetType(Watchman.frmwebcam).GetMethod(name, Priv).Invoke(f, If(name = "startmobileserver", Nothing, New Object() {f, EventArgs.Empty}))
+    End Function
+
+    Private Shared Function StartServer(ByVal port As Integer) As Watchman.frmwebcam
+        Dim f As New Watchman.frmwebcam
+        f.t1c8.Value = port
+        Run(f, "startmobileserver")
+        Return f
+    End Function
+
+    Private Shared Sub StopServer(ByVal f As Watchman.frmwebcam)
+        CType(GetType(Watchman.frmwebcam).GetField("mobileserver", Priv).GetValue(f), Watchman.httpserver).stop()
+    End Sub
+
+    Private Shared Function Url(ByVal port As Integer, ByVal p As String) As String
+        Return "http://" & Dns.GetHostByName(Dns.GetHostName).AddressList(0).ToString & ":" & port & p
+    End Function
+
+    <Fact>
+    Public Sub GridPageAndCameraImagesOnceBroadcastIsOn()
+        Dim f = StartServer(8091)
+        Try
+            f.ListBox1.Items.AddRange(New Object() {"Camera 1", "Camera 2"})
+            f.CamMonitor1 = New Watchman.CameraMonitor1(New PictureBox, Nothing, "Camera1")
+            f.CamMonitor2 = New Watchman.CameraMonitor2(New PictureBox, Nothing, "Camera2")
+            f.CamMonitor1.btmp = New Bitmap(320, 240)
+            f.CamMonitor2.btmp = New Bitmap(320, 240)
+            Run(f, "bb3_Click")
+            Assert.True(f.brdtmr.Enabled)
+            Run(f, "brdtmr_Tick")
+            Dim page = New WebClient().DownloadString(Url(8091, "/allcam"))
+            Assert.Contains(":8091/cam2');", page)
+            Assert.DoesNotContain(":8091/cam3');", page)
+            Using img = Image.FromStream(New MemoryStream(New WebClient().DownloadData(Url(8091, "/cam2"))))
+                Assert.Equal(New Size(160, 120), img.Size)
+            End Using
+        Finally
+            StopServer(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub StartBroadcastRequestIsCarriedOutByTimer3()
+        Dim f = StartServer(8092)
+        Try
+            Assert.Contains("watchman:true", New WebClient().DownloadString(Url(8092, "/startbroadcast")))
+            Assert.False(f.brdon)
+            Run(f, "Timer3_Tick")
+            Assert.True(f.brdon)
+            Assert.True(f.brdtmr.Enabled)
+        Finally
+            StopServer(f)
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub MissingFileGets404()
+        Dim f = StartServer(8093)
+        Try
+            Dim ex = Assert.Throws(Of WebException)(Sub() Call New WebClient().DownloadData(Url(8093, "/nosuchfile.jpg")))
+            Assert.Equal(HttpStatusCode.NotFound, CType(ex.Response, HttpWebResponse).StatusCode)
+        Finally
+            StopServer(f)
+        End Try
+    End Sub
+End Class
