@@ -144,7 +144,7 @@ Partial Public Class frmwebcam
                     If brdon = False Then
                         bb3_Click(sender, e)
                     End If
-                    playbackpath = recordingpath + "\" + paramary(1) + "\" + paramary(2) + "-" + paramary(3) + "-" + Date.Today.Year.ToString + "\" + paramary(4)
+                    playbackpath = recordingpath + "\" + paramary(1).ToUpper + "\" + paramary(2) + "-" + paramary(3) + "-" + Date.Today.Year.ToString + "\" + paramary(4)
                     ' A path that resolves outside recordingpath, for example through "..", or
                     ' that does not exist is refused.
                     If IsUnderRecordingPath(playbackpath) = False OrElse Directory.Exists(playbackpath) = False Then
@@ -490,10 +490,10 @@ Partial Public Class frmwebcam
     Private Function IsUnderRecordingPath(ByVal candidate As String) As Boolean
         Try
             Dim basefull As String = Path.GetFullPath(recordingpath + "\")
-            ' The trailing "\" keeps a sibling folder such as "D:\rec2" from matching a base of
+            ' The trailing separator keeps a sibling folder such as "D:\rec2" from matching a base of
             ' "D:\rec".
-            If Not basefull.EndsWith("\") Then
-                basefull = basefull + "\"
+            If Not basefull.EndsWith(Path.DirectorySeparatorChar) Then
+                basefull = basefull + Path.DirectorySeparatorChar
             End If
             Dim candidatefull As String = Path.GetFullPath(candidate)
             Return candidatefull.StartsWith(basefull, StringComparison.OrdinalIgnoreCase)

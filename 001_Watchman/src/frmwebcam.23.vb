@@ -204,7 +204,7 @@ Partial Public Class frmwebcam
                     ' the time.
                     imgnm = plbknm(plbknm.Length - 3) & " " & cam & " " & imgnm
                     Dim bmp1 As Bitmap
-                    bmp1 = Image.FromFile(CStr(imgfls(0).Clone))
+                    bmp1 = Image.FromFile(CStr(imgfls(0).Clone).Replace("\", "/"))
                     Dim gr As Graphics = Graphics.FromImage(bmp1)
                     ' The half-transparent white band is drawn on the full-size image before
                     ' scaling, so it shrinks along with the picture.

@@ -263,8 +263,8 @@ Public Class httpserver
                 Dim tot As Integer = idx.Length
                 If tot = 4 Then
                     'camera day month
-                    If Directory.Exists(recpath + "\" + idx(1) + "\" + idx(2) + "-" + idx(3) + "-" & System.DateTime.Today.Year) Then
-                        Dim dds() As String = Directory.GetDirectories(recpath + "\" + idx(1) + "\" + idx(2) + "-" + idx(3) + "-" & System.DateTime.Today.Year)
+                    If Directory.Exists(recpath + "\" + idx(1).ToUpper + "\" + idx(2) + "-" + idx(3) + "-" & System.DateTime.Today.Year) Then
+                        Dim dds() As String = Directory.GetDirectories(recpath + "\" + idx(1).ToUpper + "\" + idx(2) + "-" + idx(3) + "-" & System.DateTime.Today.Year)
                         If dds.Length > 0 Then
                             Dim str As String = ""
                             Dim sw As New StreamWriter(Application.StartupPath + "\index.html", False)
@@ -374,8 +374,8 @@ Public Class httpserver
 
                 Else
                     'camera day month hh:mm
-                    If Directory.Exists(recpath + "\" + idx(1) + "\" + idx(2) + "-" + idx(3) + "-" & System.DateTime.Today.Year) Then
-                        Dim dds() As String = Directory.GetDirectories(recpath + "\" + idx(1) + "\" + idx(2) + "-" + idx(3) + "-" & System.DateTime.Today.Year)
+                    If Directory.Exists(recpath + "\" + idx(1).ToUpper + "\" + idx(2) + "-" + idx(3) + "-" & System.DateTime.Today.Year) Then
+                        Dim dds() As String = Directory.GetDirectories(recpath + "\" + idx(1).ToUpper + "\" + idx(2) + "-" + idx(3) + "-" & System.DateTime.Today.Year)
                         If dds.Length > 0 Then
                             Dim sw As New StreamWriter(Application.StartupPath + "\index.html", False)
                             Dim str As String = "<html><meta name='viewport' content='width=device-width, minimum-scale=1.0, maximum-scale=1.0' /><head><script>"
