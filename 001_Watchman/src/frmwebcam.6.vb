@@ -2121,10 +2121,10 @@ Partial Public Class frmwebcam
         port2 = t5c1.Value
         ' The path is quoted so a startup folder containing spaces still works, and only port1 is
         ' passed. Shell style 2 starts prt.exe minimized with focus and returns without waiting.
-        cpath = Chr(34) & System.Windows.Forms.Application.StartupPath & "\prt.exe" & Chr(34)
+        cpath = Chr(34) & System.Windows.Forms.Application.StartupPath & IO.Path.DirectorySeparatorChar & "prt.exe" & Chr(34)
         cpath = cpath & " " & port1
 
-        cpath = Chr(34) & System.Windows.Forms.Application.StartupPath & "\prt.exe" & Chr(34)
+        cpath = Chr(34) & System.Windows.Forms.Application.StartupPath & IO.Path.DirectorySeparatorChar & "prt.exe" & Chr(34)
         cpath = cpath & " " & port1
         Shell(cpath, 2)
 
