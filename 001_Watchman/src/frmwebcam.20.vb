@@ -206,6 +206,7 @@ Partial Public Class frmwebcam
             Case "Unhide Software"
                 NotifyIcon1.Visible = False
                 Me.Visible = True
+                Me.WindowState = FormWindowState.Maximized
             Case "Close Software"
                 bb6_Click(Me, EventArgs.Empty)
         End Select

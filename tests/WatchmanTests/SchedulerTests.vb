@@ -50,10 +50,11 @@ Public Class SchedulerTests
         Assert.True(k.Visible)
         ' A close of frmwebcam is cancelled here, as disposing it ends the process.
         Dim closing As Boolean
-        AddHandler f.FormClosing, Sub(s, ce)
-                                      closing = Not ce.Cancel
-                                      ce.Cancel = True
-                                  End Sub
+        Dim cancel As FormClosingEventHandler = Sub(s, ce)
+                                                    closing = Not ce.Cancel
+                                                    ce.Cancel = True
+                                                End Sub
+        AddHandler f.FormClosing, cancel
         ' The "Wrong password." message box is closed as soon as it shows.
         Dim t As New Timer With {.Interval = 300, .Enabled = True}
         AddHandler t.Tick, Sub()
@@ -68,6 +69,7 @@ Public Class SchedulerTests
         Assert.True(k.Visible)
         k.TextBox1.Text = "secret"
         k.Button1.PerformClick()
+        RemoveHandler f.FormClosing, cancel
         Assert.True(closing)
     End Sub
 End Class
