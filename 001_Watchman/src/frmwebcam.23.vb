@@ -190,7 +190,7 @@ Partial Public Class frmwebcam
                     Dim imgnm As String
                     ' Mid is 1-based, so the +2 skips the separator itself. For example,
                     ' "7-10-15-30-PM.jpg" becomes "10-15-30-PM" and then "10:15:30 PM".
-                    imgnm = Mid(imgfls(0), imgfls(0).LastIndexOf("\") + 2)
+                    imgnm = Mid(imgfls(0), imgfls(0).LastIndexOfAny("\/") + 2)
                     imgnm = Mid(imgnm, imgnm.IndexOf("-") + 2)
                     imgnm = Replace(imgnm, ".jpg", "")
                     imgnm = Replace(imgnm, "-", ":")
@@ -204,7 +204,7 @@ Partial Public Class frmwebcam
                     ' the time.
                     imgnm = plbknm(plbknm.Length - 3) & " " & cam & " " & imgnm
                     Dim bmp1 As Bitmap
-                    bmp1 = Image.FromFile(CStr(imgfls(0).Clone))
+                    bmp1 = Image.FromFile(CStr(imgfls(0).Clone).Replace("\", "/"))
                     Dim gr As Graphics = Graphics.FromImage(bmp1)
                     ' The half-transparent white band is drawn on the full-size image before
                     ' scaling, so it shrinks along with the picture.

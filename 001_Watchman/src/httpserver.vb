@@ -263,8 +263,8 @@ Public Class httpserver
                 Dim tot As Integer = idx.Length
                 If tot = 4 Then
                     'camera day month
-                    If Directory.Exists(recpath + "\" + idx(1) + "\" + idx(2) + "-" + idx(3) + "-" & System.DateTime.Today.Year) Then
-                        Dim dds() As String = Directory.GetDirectories(recpath + "\" + idx(1) + "\" + idx(2) + "-" + idx(3) + "-" & System.DateTime.Today.Year)
+                    If Directory.Exists(recpath + "\" + idx(1).ToUpper + "\" + idx(2) + "-" + idx(3) + "-" & System.DateTime.Today.Year) Then
+                        Dim dds() As String = Directory.GetDirectories(recpath + "\" + idx(1).ToUpper + "\" + idx(2) + "-" + idx(3) + "-" & System.DateTime.Today.Year)
                         If dds.Length > 0 Then
                             Dim str As String = ""
                             Dim sw As New StreamWriter(Application.StartupPath + "\index.html", False)
@@ -314,7 +314,7 @@ Public Class httpserver
                             str = str + "<tr><td colspan='4'>Select file</td></tr>"
                             str = str + "<tr><td colspan='4'><select id='se4'>"
                             For i As Integer = 0 To dds.Length - 1
-                                str = str + "<option>" + Mid(dds(i), dds(i).LastIndexOf("\") + 2) + "</option>"
+                                str = str + "<option>" + Mid(dds(i), dds(i).LastIndexOfAny("\/") + 2) + "</option>"
                             Next
                             str = str + "</select><input type='button' name='b2' id='b2' value='Play' onclick='play1();' /></td></tr>"
                             str = str + "</table></body></html>"
@@ -374,8 +374,8 @@ Public Class httpserver
 
                 Else
                     'camera day month hh:mm
-                    If Directory.Exists(recpath + "\" + idx(1) + "\" + idx(2) + "-" + idx(3) + "-" & System.DateTime.Today.Year) Then
-                        Dim dds() As String = Directory.GetDirectories(recpath + "\" + idx(1) + "\" + idx(2) + "-" + idx(3) + "-" & System.DateTime.Today.Year)
+                    If Directory.Exists(recpath + "\" + idx(1).ToUpper + "\" + idx(2) + "-" + idx(3) + "-" & System.DateTime.Today.Year) Then
+                        Dim dds() As String = Directory.GetDirectories(recpath + "\" + idx(1).ToUpper + "\" + idx(2) + "-" + idx(3) + "-" & System.DateTime.Today.Year)
                         If dds.Length > 0 Then
                             Dim sw As New StreamWriter(Application.StartupPath + "\index.html", False)
                             Dim str As String = "<html><meta name='viewport' content='width=device-width, minimum-scale=1.0, maximum-scale=1.0' /><head><script>"
@@ -426,10 +426,10 @@ Public Class httpserver
                             str = str + "<tr><td colspan='4'>Select file</td></tr>"
                             str = str + "<tr><td colspan='4'><select id='se4'>"
                             For i As Integer = 0 To dds.Length - 1
-                                If idx(4) = Mid(dds(i), dds(i).LastIndexOf("\") + 2) Then
-                                    str = str + "<option selected>" + Mid(dds(i), dds(i).LastIndexOf("\") + 2) + "</option>"
+                                If idx(4) = Mid(dds(i), dds(i).LastIndexOfAny("\/") + 2) Then
+                                    str = str + "<option selected>" + Mid(dds(i), dds(i).LastIndexOfAny("\/") + 2) + "</option>"
                                 Else
-                                    str = str + "<option>" + Mid(dds(i), dds(i).LastIndexOf("\") + 2) + "</option>"
+                                    str = str + "<option>" + Mid(dds(i), dds(i).LastIndexOfAny("\/") + 2) + "</option>"
                                 End If
 
                             Next
