@@ -189,6 +189,7 @@ Partial Public Class frmwebcam
             ' The second argument turns byte-order-mark detection off, so the file is read as
             ' UTF-8.
             Dim k As New IO.StreamReader(Application.StartupPath & "\shed.mul", False)
+            rs1.Rows.Clear()
             Do While k.Peek <> -1
                 ' Each schedule line is "|"-separated and needs at least five fields. Extra fields
                 ' are ignored. A shorter line throws here, and this block has no Try.

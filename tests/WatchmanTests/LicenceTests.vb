@@ -6,37 +6,17 @@
 ''' </summary>
 Public Class LicenceTests
 
-    Private Shared Function Install() As String
-        Dim dir As String = Path.Combine(Path.GetTempPath(), "watchman-" & Guid.NewGuid.ToString("N"))
-        Directory.CreateDirectory(dir)
-        For Each f As String In Directory.GetFiles(Path.Combine(Application.StartupPath, "..", "install"))
-            File.Copy(f, Path.Combine(dir, Path.GetFileName(f)))
-        Next
-        File.Delete(Path.Combine(dir, "log.txt"))
-        DemoSetup.DemoSetup.Install(dir)
-        Return dir
-    End Function
-
-    Private Shared Function Start(ByVal dir As String) As Diagnostics.Process
-        Dim psi As New Diagnostics.ProcessStartInfo("unshare", "-p -f --mount-proc --kill-child bash -c ""mono Watchman.exe; true""")
-        psi.WorkingDirectory = dir
-        psi.UseShellExecute = False
-        psi.EnvironmentVariables("TZ") = "Asia/Kolkata"
-        psi.EnvironmentVariables("MONO_IOMAP") = "all"
-        Return Diagnostics.Process.Start(psi)
-    End Function
-
     Private Shared Function Log(ByVal dir As String) As String
         Return If(File.Exists(Path.Combine(dir, "log.txt")), File.ReadAllText(Path.Combine(dir, "log.txt")), "")
     End Function
 
     <Fact>
     Public Sub StartsInDemoWithTheInstalledState()
-        Dim dir As String = Install()
+        Dim dir As String = DemoCopy(Path.Combine(Path.GetTempPath(), "watchman-" & Guid.NewGuid.ToString("N")))
         ' Load writes config.mis (gendmsre) only after every check passed and only when dmv is True.
         Dim config As String = Path.Combine(dir, "windrvmi", "8300", "C86251", "N87139", "C70128", "config.mis")
         File.Delete(config)
-        Dim p As Diagnostics.Process = Start(dir)
+        Dim p As Diagnostics.Process = StartWatchman(dir)
         Try
             For i = 1 To 600
                 If File.Exists(config) OrElse p.HasExited Then Exit For
@@ -54,7 +34,7 @@ Public Class LicenceTests
 
     <Fact>
     Public Sub OneAlteredWinsysStopsTheStart()
-        Dim dir As String = Install()
+        Dim dir As String = DemoCopy(Path.Combine(Path.GetTempPath(), "watchman-" & Guid.NewGuid.ToString("N")))
         ' One character of the size field (ff2) of one of the 18 files, its write time kept.
         Dim f As String = Path.Combine(dir, "windrvmi", "8300", "B86251", "M87139", "B70128", "winsys.mis")
         Dim written As Date = File.GetLastWriteTime(f)
@@ -62,7 +42,7 @@ Public Class LicenceTests
         b(26 * 470 + 20) = If(b(26 * 470 + 20) = Asc("f"), Asc("g"), Asc("f"))
         File.WriteAllBytes(f, b)
         File.SetLastWriteTime(f, written)
-        Dim p As Diagnostics.Process = Start(dir)
+        Dim p As Diagnostics.Process = StartWatchman(dir)
         Try
             Assert.True(p.WaitForExit(60000), "the start was not stopped")
             Assert.Contains("Code:945", Log(dir))

@@ -100,18 +100,11 @@ Public Class MotionTests
         Invoke(f, "Savedata")
         ' A fresh demo installation (its run counters in step), as LicenceTests starts Watchman.
         Dim dir As String = Path.Combine(output, "install")
-        Directory.CreateDirectory(dir)
-        For Each p As String In Directory.GetFiles(Path.Combine(Application.StartupPath, "..", "install"))
-            File.Copy(p, Path.Combine(dir, Path.GetFileName(p)))
-        Next
-        DemoSetup.DemoSetup.Install(dir)
+        DemoCopy(dir)
         File.Move(Path.Combine(Application.StartupPath, "settings.mul"), Path.Combine(dir, "settings.mul"))
         Dim act As String = Path.Combine(dir, "act.mul")
         File.WriteAllLines(act, {"0", "1", "0"})
-        Dim psi As New Diagnostics.ProcessStartInfo("unshare", "-p -f --mount-proc --kill-child bash -c ""mono Watchman.exe; true""")
-        psi.WorkingDirectory = dir
-        psi.UseShellExecute = False
-        Dim watchman As Diagnostics.Process = Diagnostics.Process.Start(psi)
+        Dim watchman As Diagnostics.Process = StartWatchman(dir)
         ' The first comparison (first1.jpg against last1.jpg, the same scene) comes a minute after the start.
         For i = 1 To 240
             If File.Exists(Path.Combine(dir, "last1.jpg")) Then Exit For
