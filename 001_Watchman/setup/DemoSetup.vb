@@ -6,18 +6,6 @@
 ''' </summary>
 Public Module DemoSetup
 
-    ''' <summary>
-    ''' The record of frmwebcam.wmireg. Watchman reads record 27, shifts each character by -54, and a "*" ends a field.
-    ''' </summary>
-    Public Structure wmireg
-        <VBFixedString(20)> Public ff1 As String
-        <VBFixedString(100)> Public ff2 As String
-        <VBFixedString(100)> Public ff3 As String
-        <VBFixedString(100)> Public ff4 As String
-        <VBFixedString(100)> Public ff5 As String
-        <VBFixedString(50)> Public ff6 As String
-    End Structure
-
     Sub Main(ByVal args() As String)
         Install(args(0))
     End Sub
@@ -29,7 +17,7 @@ Public Module DemoSetup
         built = built.AddTicks(-(built.Ticks Mod TimeSpan.TicksPerSecond))
         File.SetLastWriteTime(exe, built)
         Dim ist As TimeZoneInfo = TimeZoneInfo.FindSystemTimeZoneById("India Standard Time")
-        Dim rec As New wmireg
+        Dim rec As New Watchman.frmwebcam.wmireg
         ' Type "3258" is a copy bound to this machine ("c"), then the build time in India Standard Time.
         rec.ff1 = Field("3258" & TimeZoneInfo.ConvertTime(built, ist).ToString("yyyyMMddHHmmss"), 20)
         rec.ff2 = Field(New FileInfo(exe).Length.ToString, 100)
