@@ -23,8 +23,16 @@ Public Class ServerTests
         CType(GetType(Watchman.frmwebcam).GetField("mobileserver", Priv).GetValue(f), Watchman.httpserver).stop()
     End Sub
 
-    Private Shared Function Url(ByVal port As Integer, ByVal p As String) As String
-        Return "http://" & Dns.GetHostByName(Dns.GetHostName).AddressList(0).ToString & ":" & port & p
+    ' GET as a browser sends it, in one write (the server reads a request with one Receive); gives the body and the head.
+    Private Shared Function Fetch(ByVal port As Integer, ByVal p As String, Optional ByRef head As String = Nothing) As Byte()
+        Using c As New Sockets.TcpClient(Dns.GetHostByName(Dns.GetHostName).AddressList(0).ToString, port), all As New MemoryStream
+            Dim req = Text.Encoding.ASCII.GetBytes("GET " & p & " HTTP/1.1" & vbCrLf & "Host: watchman" & vbCrLf & vbCrLf)
+            c.GetStream.Write(req, 0, req.Length)
+            c.GetStream.CopyTo(all)
+            Dim n = Text.Encoding.ASCII.GetString(all.ToArray).IndexOf(vbCrLf & vbCrLf) + 4
+            head = Text.Encoding.ASCII.GetString(all.ToArray, 0, n)
+            Return all.ToArray.Skip(n).ToArray
+        End Using
     End Function
 
     <Fact>
@@ -39,10 +47,10 @@ Public Class ServerTests
             Run(f, "bb3_Click")
             Assert.True(f.brdtmr.Enabled)
             Run(f, "brdtmr_Tick")
-            Dim page = New WebClient().DownloadString(Url(8091, "/allcam"))
+            Dim page = Text.Encoding.UTF8.GetString(Fetch(8091, "/allcam"))
             Assert.Contains(":8091/cam2');", page)
             Assert.DoesNotContain(":8091/cam3');", page)
-            Using img = Image.FromStream(New MemoryStream(New WebClient().DownloadData(Url(8091, "/cam2"))))
+            Using img = Image.FromStream(New MemoryStream(Fetch(8091, "/cam2")))
                 Assert.Equal(New Size(160, 120), img.Size)
             End Using
         Finally
@@ -54,7 +62,7 @@ Public Class ServerTests
     Public Sub StartBroadcastRequestIsCarriedOutByTimer3()
         Dim f = StartServer(8092)
         Try
-            Assert.Contains("watchman:true", New WebClient().DownloadString(Url(8092, "/startbroadcast")))
+            Assert.Contains("watchman:true", Text.Encoding.UTF8.GetString(Fetch(8092, "/startbroadcast")))
             Assert.False(f.brdon)
             Run(f, "Timer3_Tick")
             Assert.True(f.brdon)
@@ -68,8 +76,9 @@ Public Class ServerTests
     Public Sub MissingFileGets404()
         Dim f = StartServer(8093)
         Try
-            Dim ex = Assert.Throws(Of WebException)(Sub() Call New WebClient().DownloadData(Url(8093, "/nosuchfile.jpg")))
-            Assert.Equal(HttpStatusCode.NotFound, CType(ex.Response, HttpWebResponse).StatusCode)
+            Dim head As String = Nothing
+            Fetch(8093, "/nosuchfile.jpg", head)
+            Assert.StartsWith("HTTP/1.1 404 Not Found", head)
         Finally
             StopServer(f)
         End Try
