@@ -11,9 +11,10 @@ cp -a install/. testbin/
 MONO_IOMAP=all mono install/DemoSetup.exe testbin
 cp -r ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/. testbin/
 passed=0; failed=0; rc=0
+# -noappdomain: Mono can hang unloading the tests' AppDomain (a timer thread aborted mid-sort).
 for dll in testbin/*Tests.dll; do
   # In a network namespace with only loopback: the web server's host address is then 127.0.0.1.
-  unshare -n bash -c 'ip link set lo up; TZ=Asia/Kolkata MONO_IOMAP=all xvfb-run -a mono testbin/xunit.console.exe "$0" -parallel none -noshadow' "$dll" \
+  unshare -n bash -c 'ip link set lo up; TZ=Asia/Kolkata MONO_IOMAP=all xvfb-run -a mono testbin/xunit.console.exe "$0" -parallel none -noshadow -noappdomain' "$dll" \
     > "testbin/$(basename "$dll").log" 2>&1 || rc=1
   cat "testbin/$(basename "$dll").log"
   line=$(grep -E "Total: [0-9]+" "testbin/$(basename "$dll").log" | tail -1)

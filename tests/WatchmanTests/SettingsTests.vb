@@ -28,6 +28,8 @@ Public Class SettingsTests
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        ' Saving (getset) starts the mobile server; its accept thread would keep the test process alive.
+        CType(Member(Watchman.My.MyProject.Forms.frmwebcam, "mobileserver"), httpserver).stop()
         For Each n In names
             Dim p = Path.Combine(Application.StartupPath, n)
             If kept.ContainsKey(n) Then File.WriteAllBytes(p, kept(n)) Else File.Delete(p)
