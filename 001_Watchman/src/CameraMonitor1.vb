@@ -140,7 +140,7 @@ Public Class CameraMonitor1
                 If Allfiles1.Length > 0 Then
                     Dim frm1 As Bitmap
 
-                    frm1 = LoadImage(Allfiles1(0))
+                    frm1 = Image.FromFile(Replace(Allfiles1(0), "\", "/"))
 
                     Dim g As Graphics = Graphics.FromImage(frm1)
                     Dim pn As New Pen(Color.Red)
@@ -193,7 +193,7 @@ Public Class CameraMonitor1
 
         Dim frm As Bitmap
 
-        frm = LoadImage(frms1)
+        frm = Image.FromFile(Replace(frms1, "\", "/"))
 
 
         Dim g As Graphics = Graphics.FromImage(frm)
@@ -309,7 +309,7 @@ Public Class CameraMonitor1
         Dim eps As New EncoderParameters(1)
         eps.Param(0) = New EncoderParameter(Encoder.Quality, lCompression)
         Dim ici As ImageCodecInfo = GetEncoderInfo("image/jpeg")
-        SaveImage(sourceImage, szFileName, ici, eps)
+        sourceImage.Save(Replace(szFileName, "\", "/"), ici, eps)
         Return
 L0:
         Resume Next
@@ -336,24 +336,6 @@ L0:
             value.Save(stream, value.RawFormat)
             Return stream.ToArray()
         End Using
-    End Function
-
-    ''' <summary>
-    ''' Stills are written and read through a managed stream: under Mono, GDI+ opens a file name
-    ''' itself, past MONO_IOMAP's mapping of "\" and letter case. A Nothing ici saves as plain JPEG.
-    ''' </summary>
-    Friend Shared Sub SaveImage(ByVal img As Image, ByVal fileName As String, ByVal ici As ImageCodecInfo, ByVal eps As EncoderParameters)
-        Dim ms As New MemoryStream()
-        If ici Is Nothing Then
-            img.Save(ms, ImageFormat.Jpeg)
-        Else
-            img.Save(ms, ici, eps)
-        End If
-        File.WriteAllBytes(fileName, ms.ToArray())
-    End Sub
-
-    Friend Shared Function LoadImage(ByVal fileName As String) As Bitmap
-        Return Image.FromStream(New MemoryStream(File.ReadAllBytes(fileName)))
     End Function
 
     Public Sub cam_NewFrame(ByVal sender As Object, ByVal eventArgs As NewFrameEventArgs)
@@ -514,7 +496,7 @@ L0:
                 ' quality 35 down to 15, and any other text leaves quality at 0.
                 If jpgq = "Original" Then
 
-                    SaveImage(nbitmap1, RecordingPath & "\" & CStr(imgcnt) & "-" & tmptime & ".jpg", Nothing, Nothing)
+                    nbitmap1.Save(Replace(RecordingPath & "\" & CStr(imgcnt) & "-" & tmptime & ".jpg", "\", "/"), ImageFormat.Jpeg)
 
                 Else
 
@@ -636,7 +618,7 @@ L0:
 
                         If jpgq = "Original" Then
 
-                            SaveImage(nbitmap, RecordingPath & "\" & CStr(imgcnt) & "-" & tmptime & ".jpg", Nothing, Nothing)
+                            nbitmap.Save(Replace(RecordingPath & "\" & CStr(imgcnt) & "-" & tmptime & ".jpg", "\", "/"), ImageFormat.Jpeg)
 
                         Else
 

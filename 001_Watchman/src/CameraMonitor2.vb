@@ -225,7 +225,7 @@ Public Class CameraMonitor2
         Dim eps As EncoderParameters = New EncoderParameters(1)
         eps.Param(0) = New EncoderParameter(System.Drawing.Imaging.Encoder.Quality, lCompression)
         Dim ici As ImageCodecInfo = GetEncoderInfo("image/jpeg")
-        CameraMonitor1.SaveImage(image, szFileName, ici, eps)
+        image.Save(Replace(szFileName, "\", "/"), ici, eps)
         Exit Sub
 
 fun1:
@@ -378,7 +378,7 @@ fun1:
                 ' "Original" uses the encoder's default quality. The other names map to quality 35
                 ' down to 15. A name not listed leaves jpgq1 at 0.
                 If jpgq = "Original" Then
-                    CameraMonitor1.SaveImage(bmp, RecordingPath & "\" & imgcnt & "-" & str & ".jpg", Nothing, Nothing)
+                    bmp.Save(Replace(RecordingPath & "\" & imgcnt & "-" & str & ".jpg", "\", "/"), System.Drawing.Imaging.ImageFormat.Jpeg)
                 Else
                     If jpgq = "High" Then
                         jpgq1 = 35
@@ -477,7 +477,7 @@ fun1:
                         Dim jpgq1 As Int32
                         If jpgq = "Original" Then
 
-                            CameraMonitor1.SaveImage(bmp, RecordingPath & "\" & imgcnt & "-" & str & ".jpg", Nothing, Nothing)
+                            bmp.Save(Replace(RecordingPath & "\" & imgcnt & "-" & str & ".jpg", "\", "/"), System.Drawing.Imaging.ImageFormat.Jpeg)
 
                         Else
                             If jpgq = "High" Then

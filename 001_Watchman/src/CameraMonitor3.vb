@@ -204,7 +204,7 @@ Public Class CameraMonitor3
         ' Save the bitmap as a JPEG file with quality level.
         myEncoderParameters.Param(0) = New EncoderParameter(Encoder.Quality, lCompression)
         Dim myImageCodecInfo As ImageCodecInfo = GetEncoderInfo("image/jpeg")
-        CameraMonitor1.SaveImage(image, szFileName, myImageCodecInfo, myEncoderParameters)
+        image.Save(Replace(szFileName, "\", "/"), myImageCodecInfo, myEncoderParameters)
         Exit Sub
 erre:
         Resume Next
@@ -357,7 +357,7 @@ erre:
                 ' "Original" saves with the encoder's default quality. Any name not listed below
                 ' leaves jpgLevel at 0.
                 If jpgq = "Original" Then
-                    CameraMonitor1.SaveImage(bmp, RecordingPath & "\" & imgcnt & "-" & timepart & ".jpg", Nothing, Nothing)
+                    bmp.Save(Replace(RecordingPath & "\" & imgcnt & "-" & timepart & ".jpg", "\", "/"), System.Drawing.Imaging.ImageFormat.Jpeg)
                 Else
 
                     If jpgq = "High" Then
@@ -449,7 +449,7 @@ erre:
                         End If
                         Dim jpgLevel As Integer
                         If jpgq = "Original" Then
-                            CameraMonitor1.SaveImage(bmp, RecordingPath & "\" & imgcnt & "-" & timepart & ".jpg", Nothing, Nothing)
+                            bmp.Save(Replace(RecordingPath & "\" & imgcnt & "-" & timepart & ".jpg", "\", "/"), System.Drawing.Imaging.ImageFormat.Jpeg)
                         Else
 
                             If jpgq = "High" Then

@@ -190,7 +190,7 @@ Public Class CameraMonitor4
         eps(0).Param(0) = New EncoderParameter(Imaging.Encoder.Quality, lCompression)
 
         ici = GetEncoderInfo("image/jpeg")
-        CameraMonitor1.SaveImage(image, szFileName, ici, eps(0))
+        image.Save(Replace(szFileName, "\", "/"), ici, eps(0))
 
 Error_Init:
         On Error Resume Next
@@ -333,7 +333,7 @@ Error_Init:
                 ' "Original" uses the encoder's default quality; the other names map to JPEG
                 ' quality 35 down to 15, and an unmatched name leaves imgq at 0.
                 If jpgq = "Original" Then
-                    CameraMonitor1.SaveImage(bird, RecordingPath & "\" & CStr(imgcnt) & "-" & timp & ".jpg", Nothing, Nothing)
+                    bird.Save(Replace(RecordingPath & "\" & CStr(imgcnt) & "-" & timp & ".jpg", "\", "/"), System.Drawing.Imaging.ImageFormat.Jpeg)
                 Else
                     If jpgq = "High" Then
                         imgq = 35
@@ -429,7 +429,7 @@ Error_Init:
 
                         Dim imgq As Integer
                         If jpgq = "Original" Then
-                            CameraMonitor1.SaveImage(bid, RecordingPath & "\" & CStr(imgcnt) & "-" & timp & ".jpg", Nothing, Nothing)
+                            bid.Save(Replace(RecordingPath & "\" & CStr(imgcnt) & "-" & timp & ".jpg", "\", "/"), System.Drawing.Imaging.ImageFormat.Jpeg)
                         Else
                             If jpgq = "High" Then
                                 imgq = 35
