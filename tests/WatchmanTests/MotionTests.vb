@@ -101,7 +101,9 @@ Public Class MotionTests
         ' A fresh demo installation (its run counters in step), as LicenceTests starts Watchman.
         Dim dir As String = Path.Combine(output, "install")
         DemoCopy(dir)
-        File.Move(Path.Combine(Application.StartupPath, "settings.mul"), Path.Combine(dir, "settings.mul"))
+        ' Over any settings.mul that a run of Watchman left in install/.
+        File.Copy(Path.Combine(Application.StartupPath, "settings.mul"), Path.Combine(dir, "settings.mul"), True)
+        File.Delete(Path.Combine(Application.StartupPath, "settings.mul"))
         Dim act As String = Path.Combine(dir, "act.mul")
         File.WriteAllLines(act, {"0", "1", "0"})
         Dim watchman As Diagnostics.Process = StartWatchman(dir)
