@@ -165,7 +165,7 @@ Public Class Form1
                 lf.Add(Replace(Mid(thefile, thefile.LastIndexOfAny("\/") + 2), "-", ""))
 
             Next
-            lf.Sort(Function(a, b) ((a Mod 10000) * 10000 + (a \ 10000 Mod 100) * 100 + a \ 1000000).CompareTo((b Mod 10000) * 10000 + (b \ 10000 Mod 100) * 100 + b \ 1000000))
+            lf.Sort(AddressOf bydate)
             Dim counter As Integer = 0
             Dim f As Integer
             For f = lf.Count - 1 To 0 Step -1
@@ -263,7 +263,7 @@ Public Class Form1
                 lf.Add(Replace(Mid(thefile, thefile.LastIndexOfAny("\/") + 2), "-", ""))
 
             Next
-            lf.Sort(Function(a, b) ((a Mod 10000) * 10000 + (a \ 10000 Mod 100) * 100 + a \ 1000000).CompareTo((b Mod 10000) * 10000 + (b \ 10000 Mod 100) * 100 + b \ 1000000))
+            lf.Sort(AddressOf bydate)
             Dim counter As Integer = 0
             Dim f As Integer
             For f = lf.Count - 1 To 0 Step -1
@@ -361,7 +361,7 @@ Public Class Form1
                 lf.Add(Replace(Mid(thefile, thefile.LastIndexOfAny("\/") + 2), "-", ""))
 
             Next
-            lf.Sort(Function(a, b) ((a Mod 10000) * 10000 + (a \ 10000 Mod 100) * 100 + a \ 1000000).CompareTo((b Mod 10000) * 10000 + (b \ 10000 Mod 100) * 100 + b \ 1000000))
+            lf.Sort(AddressOf bydate)
             Dim counter As Integer = 0
             Dim f As Integer
             For f = lf.Count - 1 To 0 Step -1
@@ -459,7 +459,7 @@ Public Class Form1
                 lf.Add(Replace(Mid(thefile, thefile.LastIndexOfAny("\/") + 2), "-", ""))
 
             Next
-            lf.Sort(Function(a, b) ((a Mod 10000) * 10000 + (a \ 10000 Mod 100) * 100 + a \ 1000000).CompareTo((b Mod 10000) * 10000 + (b \ 10000 Mod 100) * 100 + b \ 1000000))
+            lf.Sort(AddressOf bydate)
             Dim counter As Integer = 0
             Dim f As Integer
             For f = lf.Count - 1 To 0 Step -1
@@ -557,7 +557,7 @@ Public Class Form1
                 lf.Add(Replace(Mid(thefile, thefile.LastIndexOfAny("\/") + 2), "-", ""))
 
             Next
-            lf.Sort(Function(a, b) ((a Mod 10000) * 10000 + (a \ 10000 Mod 100) * 100 + a \ 1000000).CompareTo((b Mod 10000) * 10000 + (b \ 10000 Mod 100) * 100 + b \ 1000000))
+            lf.Sort(AddressOf bydate)
             Dim counter As Integer = 0
             Dim f As Integer
             For f = lf.Count - 1 To 0 Step -1
@@ -620,6 +620,13 @@ Public Class Form1
         Return False
 
 
+    End Function
+
+    ''' <summary>
+    ''' Orders two date folder numbers ddMMyyyy (as the folder names without dashes) by date.
+    ''' </summary>
+    Private Shared Function bydate(ByVal a As Integer, ByVal b As Integer) As Integer
+        Return ((a Mod 10000) * 10000 + (a \ 10000 Mod 100) * 100 + a \ 1000000).CompareTo((b Mod 10000) * 10000 + (b \ 10000 Mod 100) * 100 + b \ 1000000)
     End Function
 
     Private Sub Timer9_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer9.Tick
