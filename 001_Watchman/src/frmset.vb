@@ -216,6 +216,7 @@ Partial Public Class frmset
         vnote1.Text = ""
         vnote2.Text = ""
         TextBox8.Text = ""
+        f1.Dock = DockStyle.Fill
         f1.Visible = True
         f1.BringToFront()
     End Sub

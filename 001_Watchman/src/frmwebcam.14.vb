@@ -2103,40 +2103,38 @@ Partial Public Class frmwebcam
             todayvidnm = todayvidnm.Replace("/", "-")
             Try
                 If ListBox1.Items.Count = 1 Then
-                    ' Windows paths are case-insensitive by default, so "cam1" here and "CAM1"
-                    ' below name the same folder.
-                    If System.IO.Directory.Exists(recordingpath & "\cam1") = False Then
-                        System.IO.Directory.CreateDirectory(recordingpath & "\cam1")
+                    If System.IO.Directory.Exists(recordingpath & "\CAM1") = False Then
+                        System.IO.Directory.CreateDirectory(recordingpath & "\CAM1")
                     End If
                 ElseIf ListBox1.Items.Count = 2 Then
-                    If System.IO.Directory.Exists(recordingpath & "\cam1") = False Then
-                        System.IO.Directory.CreateDirectory(recordingpath & "\cam1")
+                    If System.IO.Directory.Exists(recordingpath & "\CAM1") = False Then
+                        System.IO.Directory.CreateDirectory(recordingpath & "\CAM1")
                     End If
-                    If System.IO.Directory.Exists(recordingpath & "\cam2") = False Then
-                        System.IO.Directory.CreateDirectory(recordingpath & "\cam2")
+                    If System.IO.Directory.Exists(recordingpath & "\CAM2") = False Then
+                        System.IO.Directory.CreateDirectory(recordingpath & "\CAM2")
                     End If
                 ElseIf ListBox1.Items.Count = 3 Then
-                    If System.IO.Directory.Exists(recordingpath & "\cam1") = False Then
-                        System.IO.Directory.CreateDirectory(recordingpath & "\cam1")
+                    If System.IO.Directory.Exists(recordingpath & "\CAM1") = False Then
+                        System.IO.Directory.CreateDirectory(recordingpath & "\CAM1")
                     End If
-                    If System.IO.Directory.Exists(recordingpath & "\cam2") = False Then
-                        System.IO.Directory.CreateDirectory(recordingpath & "\cam2")
+                    If System.IO.Directory.Exists(recordingpath & "\CAM2") = False Then
+                        System.IO.Directory.CreateDirectory(recordingpath & "\CAM2")
                     End If
-                    If System.IO.Directory.Exists(recordingpath & "\cam3") = False Then
-                        System.IO.Directory.CreateDirectory(recordingpath & "\cam3")
+                    If System.IO.Directory.Exists(recordingpath & "\CAM3") = False Then
+                        System.IO.Directory.CreateDirectory(recordingpath & "\CAM3")
                     End If
                 ElseIf ListBox1.Items.Count = 4 Then
-                    If System.IO.Directory.Exists(recordingpath & "\cam1") = False Then
-                        System.IO.Directory.CreateDirectory(recordingpath & "\cam1")
+                    If System.IO.Directory.Exists(recordingpath & "\CAM1") = False Then
+                        System.IO.Directory.CreateDirectory(recordingpath & "\CAM1")
                     End If
-                    If System.IO.Directory.Exists(recordingpath & "\cam2") = False Then
-                        System.IO.Directory.CreateDirectory(recordingpath & "\cam2")
+                    If System.IO.Directory.Exists(recordingpath & "\CAM2") = False Then
+                        System.IO.Directory.CreateDirectory(recordingpath & "\CAM2")
                     End If
-                    If System.IO.Directory.Exists(recordingpath & "\cam3") = False Then
-                        System.IO.Directory.CreateDirectory(recordingpath & "\cam3")
+                    If System.IO.Directory.Exists(recordingpath & "\CAM3") = False Then
+                        System.IO.Directory.CreateDirectory(recordingpath & "\CAM3")
                     End If
-                    If System.IO.Directory.Exists(recordingpath & "\cam4") = False Then
-                        System.IO.Directory.CreateDirectory(recordingpath & "\cam4")
+                    If System.IO.Directory.Exists(recordingpath & "\CAM4") = False Then
+                        System.IO.Directory.CreateDirectory(recordingpath & "\CAM4")
                     End If
                 End If
 

@@ -333,43 +333,41 @@ Partial Public Class frmwebcam
                         CamMonitor4.StopRecording()
                     End If
                     If ListBox1.Items.Count = 1 Then
-                        ' The folders are created as "cam1" to "cam4" but used below as "CAM1" to
-                        ' "CAM4". Windows paths ignore case, so they are the same folders.
-                        If Directory.Exists(recordingpath + "\cam1") = False Then
-                            Directory.CreateDirectory(recordingpath + "\cam1")
+                        If Directory.Exists(recordingpath + "\CAM1") = False Then
+                            Directory.CreateDirectory(recordingpath + "\CAM1")
                         End If
                     End If
                     If ListBox1.Items.Count = 2 Then
-                        If Directory.Exists(recordingpath + "\cam1") = False Then
-                            Directory.CreateDirectory(recordingpath + "\cam1")
+                        If Directory.Exists(recordingpath + "\CAM1") = False Then
+                            Directory.CreateDirectory(recordingpath + "\CAM1")
                         End If
-                        If Directory.Exists(recordingpath + "\cam2") = False Then
-                            Directory.CreateDirectory(recordingpath + "\cam2")
+                        If Directory.Exists(recordingpath + "\CAM2") = False Then
+                            Directory.CreateDirectory(recordingpath + "\CAM2")
                         End If
                     End If
                     If ListBox1.Items.Count = 3 Then
-                        If Directory.Exists(recordingpath + "\cam1") = False Then
-                            Directory.CreateDirectory(recordingpath + "\cam1")
+                        If Directory.Exists(recordingpath + "\CAM1") = False Then
+                            Directory.CreateDirectory(recordingpath + "\CAM1")
                         End If
-                        If Directory.Exists(recordingpath + "\cam2") = False Then
-                            Directory.CreateDirectory(recordingpath + "\cam2")
+                        If Directory.Exists(recordingpath + "\CAM2") = False Then
+                            Directory.CreateDirectory(recordingpath + "\CAM2")
                         End If
-                        If Directory.Exists(recordingpath + "\cam3") = False Then
-                            Directory.CreateDirectory(recordingpath + "\cam3")
+                        If Directory.Exists(recordingpath + "\CAM3") = False Then
+                            Directory.CreateDirectory(recordingpath + "\CAM3")
                         End If
                     End If
                     If ListBox1.Items.Count = 4 Then
-                        If Directory.Exists(recordingpath + "\cam1") = False Then
-                            Directory.CreateDirectory(recordingpath + "\cam1")
+                        If Directory.Exists(recordingpath + "\CAM1") = False Then
+                            Directory.CreateDirectory(recordingpath + "\CAM1")
                         End If
-                        If Directory.Exists(recordingpath + "\cam2") = False Then
-                            Directory.CreateDirectory(recordingpath + "\cam2")
+                        If Directory.Exists(recordingpath + "\CAM2") = False Then
+                            Directory.CreateDirectory(recordingpath + "\CAM2")
                         End If
-                        If Directory.Exists(recordingpath + "\cam3") = False Then
-                            Directory.CreateDirectory(recordingpath + "\cam3")
+                        If Directory.Exists(recordingpath + "\CAM3") = False Then
+                            Directory.CreateDirectory(recordingpath + "\CAM3")
                         End If
-                        If Directory.Exists(recordingpath + "\cam4") = False Then
-                            Directory.CreateDirectory(recordingpath + "\cam4")
+                        If Directory.Exists(recordingpath + "\CAM4") = False Then
+                            Directory.CreateDirectory(recordingpath + "\CAM4")
                         End If
                     End If
                     If Directory.Exists(recordingpath + "\CAM1\" + todayvidnm) = False Then

@@ -191,7 +191,7 @@ Public Class httpserver
         End Using
     End Function
     Private Sub writefileasrequest(ByVal req As String)
-        If req = "startrecording" Or req = "stoprecording" Or req = "startmotion" Or req = "startbroadcast" Or req = "stopbroadcast" Then
+        If req = "startrecording" Or req = "stoprecording" Or req = "startmotion" Or req = "stopmotion" Or req = "startbroadcast" Or req = "stopbroadcast" Then
             Dim sw As New StreamWriter(Application.StartupPath + "\index.html", False)
             sw.WriteLine("watchman:true")
             sw.Close()

@@ -285,10 +285,10 @@ Public Class playvideo
 
         ' This must come after imglist is filled, since calculateframerate reads it.
         Dim frate As Integer = calculateframerate(ListBox1.Text)
-        Dim flist As String() = IO.Directory.GetFiles(ListBox1.Text, imglist(0) & "-*")
         Dim cwidth As Integer
         Dim cheight As Integer
         If imglist.Count > 0 Then
+            Dim flist As String() = IO.Directory.GetFiles(ListBox1.Text, imglist(0) & "-*")
             ' The AVI is opened with the size of the lowest-numbered frame. The bitmap is disposed
             ' so the file is not held open.
             Dim img As Bitmap = Bitmap.FromFile(Replace(flist(0), "\", "/"))

@@ -189,10 +189,9 @@ Public Class vplayer
 
         Dim framerate As Integer = calculateframerate(playfilepath)
 
-        Dim aa1 As String() = System.IO.Directory.GetFiles(playfilepath, imglist(0) & "-*")
-
         Dim wid, hei As Integer
         If imglist.Count > 0 Then
+            Dim aa1 As String() = System.IO.Directory.GetFiles(playfilepath, imglist(0) & "-*")
             Dim mpic As Bitmap = Bitmap.FromFile(Replace(aa1(0), "\", "/"))
             wid = mpic.Width
             hei = mpic.Height

@@ -30,14 +30,12 @@ Public Class PlaybackTests
         form.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, args)
     End Sub
 
-    <Fact>
-    Public Sub ExportWritesEveryStillWithTheStamp()
+    ' Runs vplayer's export of session k of camera 1 into avi, tick by tick as its timers do.
+    Private Sub Export(ByVal k As Integer, ByVal avi As String)
         Watchman.My.MyProject.Forms.frmwebcam.CamMonitor1 = New Watchman.CameraMonitor1(Nothing, Nothing, "Camera1")
         Dim v As New Watchman.vplayer()
-        Session(1, 6)
-        v.playfilepath = output & "\CAM1\" & today & "\1" ' as videoplayer passes it
+        v.playfilepath = output & "\CAM1\" & today & "\" & k ' as videoplayer passes it
         v.camerano = 1 : v.curdate = today
-        Dim avi As String = Path.Combine(output, "export.avi")
         CType(GetType(Watchman.vplayer).GetField("save", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(v), SaveFileDialog).FileName = avi
         ' The last tick asks whether to open the file: answer it with No.
         Dim answer As New Timer With {.Interval = 200, .Enabled = True}
@@ -52,6 +50,13 @@ Public Class PlaybackTests
             Run(v, "Timer3_Tick", Nothing, EventArgs.Empty)
         Next
         answer.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ExportWritesEveryStillWithTheStamp()
+        Session(1, 6)
+        Dim avi As String = Path.Combine(output, "export.avi")
+        Export(1, avi)
 
         Dim r As New VideoFileReader()
         r.Open(avi)
@@ -70,6 +75,13 @@ Public Class PlaybackTests
             Next
         Next
         Assert.True(red, "no stamp on the first frame")
+    End Sub
+
+    <Fact>
+    Public Sub ExportOfASessionLeftAsVideoCompressorsAviGoesOn()
+        ' VideoCompressor replaces the stills of a session by one AVI: the export finds no still.
+        File.WriteAllText(Path.Combine(Session(1, 0), "10-00-01-AM to 10-00-06-AM.avi"), "")
+        Export(1, Path.Combine(output, "export.avi"))
     End Sub
 
     <Fact>
