@@ -185,10 +185,15 @@ Class AudioFrame
         Next
 
         ' render image
+        Dim oldImage As Image = pictureBox.Image
         pictureBox.Image = _canvasTimeDomain
+        If oldImage IsNot Nothing AndAlso oldImage IsNot _canvasTimeDomain Then oldImage.Dispose()
 
-        ' The bitmap is not disposed, because the picture box now shows it.
+        ' The new bitmap is not disposed, because the picture box now shows it.
         g.Dispose()
+        b.Dispose()
+        pen.Dispose()
+        _canvasTimeDomainTmp.Dispose()
 
     End Sub
 
