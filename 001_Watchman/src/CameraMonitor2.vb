@@ -195,7 +195,9 @@ Public Class CameraMonitor2
         Else
             ' The display gets its own copy, separate from btmp.
             Dim img As Bitmap = eventArgs.Frame.Clone()
+            Dim oldImg As Image = Me.display.Image
             Me.display.Image = img
+            If Not oldImg Is Nothing Then oldImg.Dispose()
         End If
 
     End Sub
@@ -352,6 +354,7 @@ fun1:
 
                         calc2.DrawString("DEMO", New Font("Verdana", 72, FontStyle.Bold), _
                         New SolidBrush(Color.Red), 140, 180)
+                        calc2.Dispose()
 
                     End If
                 Else
@@ -370,6 +373,7 @@ fun1:
 
                         calc2.DrawString("DEMO", New Font("Verdana", 24, FontStyle.Bold), _
                         New SolidBrush(Color.Red), 100, 100)
+                        calc2.Dispose()
                     End If
                 End If
 
@@ -397,6 +401,7 @@ fun1:
                 End If
 
 
+                If Not bmp Is img Then bmp.Dispose()
                 imgcnt = imgcnt + 1
 
                 ' After 11,699 images the last path segment is dropped and the first unused
@@ -450,6 +455,7 @@ fun1:
 
                                 calc.DrawString("DEMO", New Font("Verdana", 72, FontStyle.Bold), _
                                 New SolidBrush(Color.Red), 140, 180)
+                                calc.Dispose()
                             End If
                         Else
                             bmp = New Bitmap(img, 320, 240)
@@ -468,6 +474,7 @@ fun1:
 
                                 calc2.DrawString("DEMO", New Font("Verdana", 24, FontStyle.Bold), _
                                 New SolidBrush(Color.Red), 100, 100)
+                                calc2.Dispose()
 
                             End If
                         End If
@@ -497,6 +504,7 @@ fun1:
                         End If
 
 
+                        If Not bmp Is img Then bmp.Dispose()
                         imgcnt = imgcnt + 1
 
                         If imgcnt >= 11700 Then
