@@ -177,7 +177,11 @@ Public Class CameraMonitor3
         Else
             ' The clone gives the picture box its own bitmap, independent of the frame passed with
             ' the event.
+            Dim oldImage As Image = display.Image
             display.Image = CType(eventArgs.Frame.Clone(), Bitmap)
+            If oldImage IsNot Nothing Then
+                oldImage.Dispose()
+            End If
         End If
     End Sub
     Public btmp As Bitmap
@@ -332,8 +336,14 @@ erre:
                         End If
 
                         Dim blackBrush As SolidBrush = New SolidBrush(Color.Black)
+                        Dim demoFont As Font = New Font("Verdana", 72, FontStyle.Bold)
+                        Dim redBrush As SolidBrush = New SolidBrush(Color.Red)
                         gfx.FillRectangle(blackBrush, rect)
-                        gfx.DrawString("DEMO", New Font("Verdana", 72, FontStyle.Bold), New SolidBrush(Color.Red), 140, 180)
+                        gfx.DrawString("DEMO", demoFont, redBrush, 140, 180)
+                        redBrush.Dispose()
+                        demoFont.Dispose()
+                        blackBrush.Dispose()
+                        gfx.Dispose()
                     End If
                 Else
                     bmp = New Bitmap(tbmp, 320, 240)
@@ -350,6 +360,7 @@ erre:
                         Dim blackBrush As SolidBrush = New SolidBrush(Color.Black)
                         gfx.FillRectangle(blackBrush, rect)
                         gfx.DrawString("DEMO", New Font("Verdana", 24, FontStyle.Bold), New SolidBrush(Color.Red), 100, 100)
+                        gfx.Dispose()
                     End If
                 End If
 
@@ -375,6 +386,9 @@ erre:
                 End If
                 If jpgq <> "Original" Then
                     SaveJPGWithCompressionSetting(bmp, RecordingPath & "\" & imgcnt & "-" & timepart & ".jpg", Val(jpgLevel))
+                End If
+                If bmp IsNot tbmp Then
+                    bmp.Dispose()
                 End If
                 imgcnt = imgcnt + 1
 
@@ -426,6 +440,7 @@ erre:
                                 gfx.FillRectangle(blackBrush, rect)
 
                                 gfx.DrawString("DEMO", New Font("Verdana", 72, FontStyle.Bold), New SolidBrush(Color.Red), 140, 180)
+                                gfx.Dispose()
                             End If
 
                         Else
@@ -444,6 +459,7 @@ erre:
                                 gfx.FillRectangle(blackBrush, rect)
 
                                 gfx.DrawString("DEMO", New Font("Verdana", 24, FontStyle.Bold), New SolidBrush(Color.Red), 100, 100)
+                                gfx.Dispose()
                             End If
 
                         End If
@@ -467,6 +483,9 @@ erre:
                         End If
                         If jpgq <> "Original" Then
                             SaveJPGWithCompressionSetting(bmp, RecordingPath & "\" & imgcnt & "-" & timepart & ".jpg", Val(jpgLevel))
+                        End If
+                        If bmp IsNot tbmp Then
+                            bmp.Dispose()
                         End If
                         imgcnt = imgcnt + 1
 
@@ -553,7 +572,7 @@ erre:
         '----This is a simple error detection test to make sure we don't
         'perform this on two images of different size.
         If bm1.Width <> bm2.Width Then
-            Exit Function
+            GoTo erre
         End If
 
         Dim sensitivity As Integer = 90
