@@ -163,7 +163,9 @@ Public Class CameraMonitor4
             display.Invoke(d, New Object() {eventArgs})
         Else
             ' The picture box gets its own copy, separate from btmp.
+            Dim oldImage As System.Drawing.Image = display.Image
             display.Image = DirectCast(eventArgs.Frame.Clone(), Bitmap)
+            If oldImage IsNot Nothing Then oldImage.Dispose()
         End If
     End Sub
 
@@ -306,6 +308,7 @@ Error_Init:
                                      New Font("Verdana", 72, FontStyle.Bold),
                                     New SolidBrush(Color.Red),
                                     140, 180)
+                        g.Dispose()
                     End If
                 Else
                     ' Any resolution other than "640 X 480" is scaled to 320 x 240.
@@ -325,6 +328,7 @@ Error_Init:
                                      New Font("Verdana", 24, FontStyle.Bold),
                                     New SolidBrush(Color.Red),
                                     100, 100)
+                        g.Dispose()
                     End If
 
                 End If
@@ -351,6 +355,7 @@ Error_Init:
                 If Not jpgq = "Original" Then
                     SaveJPGWithCompressionSetting(bird, RecordingPath & "\" & CStr(imgcnt) & "-" & timp & ".jpg", Val(imgq))
                 End If
+                If bird IsNot frameBitmap Then bird.Dispose()
 
 
 
@@ -404,6 +409,7 @@ Error_Init:
                                              New Font("Verdana", 72, FontStyle.Bold),
                                             New SolidBrush(Color.Red),
                                             140, 180)
+                                g.Dispose()
                             End If
 
 
@@ -424,6 +430,7 @@ Error_Init:
                                              New Font("Verdana", 24, FontStyle.Bold),
                                             New SolidBrush(Color.Red),
                                             100, 100)
+                                g.Dispose()
                             End If
                         End If
 
@@ -447,6 +454,7 @@ Error_Init:
                         If Not jpgq = "Original" Then
                             SaveJPGWithCompressionSetting(bid, RecordingPath & "\" & CStr(imgcnt) & "-" & timp & ".jpg", Val(imgq))
                         End If
+                        If bid IsNot frameBitmap Then bid.Dispose()
 
                         imgcnt = imgcnt + 1
                         If imgcnt >= 11700 Then
