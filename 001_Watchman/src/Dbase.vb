@@ -98,6 +98,9 @@ Public Class Dbase
                 ElseIf Mid(LCase(ColDataType), 1, 4) = "byte" Then
                     Data = Data & "?,"
                     insCmd.Parameters.AddWithValue("?", Fields(i))
+                Else
+                    Data = Data & "?,"
+                    insCmd.Parameters.AddWithValue("?", Fields(i))
                 End If
             Next i
             Data = Mid(Data, 1, Len(Data) - 1)
@@ -143,6 +146,9 @@ Public Class Dbase
                         Data = Data & "`" & ColumnName & "` = ?,"
                         updCmd.Parameters.AddWithValue("?", SetValue(i))
                     ElseIf Mid(ColDataType, 1, 4) = "byte" Then
+                        Data = Data & "`" & ColumnName & "` = ?,"
+                        updCmd.Parameters.AddWithValue("?", SetValue(i))
+                    Else
                         Data = Data & "`" & ColumnName & "` = ?,"
                         updCmd.Parameters.AddWithValue("?", SetValue(i))
                     End If
@@ -453,6 +459,7 @@ Public Class Dbase
             If sChar = "." Then FileExtension = ""
             FileExtension = FileExtension & sChar
         Next
+        If InStr(FileName, ".") = 0 Then FileExtension = ""
         Return FileExtension
     End Function
     Public Function ByteArrayToString(ByVal str As Byte()) As String
@@ -678,14 +685,14 @@ Public Class Dbase
 
         For i = 0 To dg1.RowCount - 1
             For j = 0 To dg1.ColumnCount - 1
-                col = dg1.Item(j, i).Value.ToString.ToLower
+                col = Convert.ToString(dg1.Item(j, i).Value).ToLower
                 If InStr(col, LCase(keyword)) > 0 Then
                     match = True
                     Exit For
                 End If
             Next
             If Not match Then
-                dg1.Rows(i).Height = 0
+                dg1.Rows(i).Height = dg1.Rows(i).MinimumHeight
             Else
                 match = False
             End If
@@ -711,25 +718,27 @@ Public Class Dbase
             Dim dt As New DataTable
             SearchRecord(dt, "email_mst", "All", "No", "No")
             If dt.Rows.Count <= 0 Then Return ""
-            Dim smtp As New System.Net.Mail.SmtpClient(dt.Rows(0)(2).ToString, 587)
-            Dim addrFrom As New System.Net.Mail.MailAddress(dt.Rows(0)(0).ToString())
-            Dim addrTo As New System.Net.Mail.MailAddress(msgto)
-            Dim msg As New System.Net.Mail.MailMessage
-            msg.From = addrFrom
-            msg.To.Add(addrTo)
-            msg.Subject = msgsub
-            msg.Body = msgbody
-            For Each f In attachFile
-                If f <> "-" Then
-                    Dim attachFileName As New System.Net.Mail.Attachment(f)
-                    msg.Attachments.Add(attachFileName)
-                End If
-            Next
-            msg.IsBodyHtml = True
-            smtp.EnableSsl = True
-            smtp.Credentials = New System.Net.NetworkCredential(dt.Rows(0)(0).ToString(), dt.Rows(0)(1).ToString())
-            smtp.Send(msg)
-            Return "Email sent successfully."
+            Using smtp As New System.Net.Mail.SmtpClient(dt.Rows(0)(2).ToString, 587)
+                Dim addrFrom As New System.Net.Mail.MailAddress(dt.Rows(0)(0).ToString())
+                Dim addrTo As New System.Net.Mail.MailAddress(msgto)
+                Using msg As New System.Net.Mail.MailMessage
+                    msg.From = addrFrom
+                    msg.To.Add(addrTo)
+                    msg.Subject = msgsub
+                    msg.Body = msgbody
+                    For Each f In attachFile
+                        If f <> "-" Then
+                            Dim attachFileName As New System.Net.Mail.Attachment(f)
+                            msg.Attachments.Add(attachFileName)
+                        End If
+                    Next
+                    msg.IsBodyHtml = True
+                    smtp.EnableSsl = True
+                    smtp.Credentials = New System.Net.NetworkCredential(dt.Rows(0)(0).ToString(), dt.Rows(0)(1).ToString())
+                    smtp.Send(msg)
+                    Return "Email sent successfully."
+                End Using
+            End Using
         Catch ex As Exception
             Return ex.Message
         End Try
