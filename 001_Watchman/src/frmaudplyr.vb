@@ -24,8 +24,7 @@ Partial Public Class frmaudplyr
             disa(1)
             flist.Items.Add("File Not Found")
             flist.Enabled = False
-        End If
-        If Directory.Exists(recordingpath & "\audio") = False Then
+        ElseIf Directory.Exists(recordingpath & "\audio") = False Then
             disa(1)
             flist.Items.Add("File Not Found")
             flist.Enabled = False
@@ -63,10 +62,10 @@ Partial Public Class frmaudplyr
             ' backslash.
             rt.Add(Replace(Mid(x, x.LastIndexOfAny("\/") + 2), "-", ""))
         Next
-        rt.Sort()
+        rt.Sort(AddressOf cmpDay)
         fno = 0
         flist.Items.Clear()
-        ' The list is sorted by that integer and read from the end, so the largest number is
+        ' The list is sorted by date and read from the end, so the latest day is
         ' listed first.
         For i = rt.Count - 1 To 0 Step -1
             Dim rts As String = rt(i)
@@ -87,6 +86,11 @@ Partial Public Class frmaudplyr
         Next
         flist.Tag = camno
         filepath = recordingpath & "\audio"
+    End Function
+    Friend Shared Function cmpDay(ByVal a As Integer, ByVal b As Integer) As Integer
+        Dim ka As Integer = (a Mod 10000) * 10000 + ((a \ 10000) Mod 100) * 100 + a \ 1000000
+        Dim kb As Integer = (b Mod 10000) * 10000 + ((b \ 10000) Mod 100) * 100 + b \ 1000000
+        Return ka.CompareTo(kb)
     End Function
     Private Function getAllfile(ByVal camno As Integer, ByVal dt As String)
         Dim fname As String
