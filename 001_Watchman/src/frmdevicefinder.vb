@@ -78,10 +78,10 @@ Public Class frmdevicefinder
         TextBox1.Text = TextBox1.Text + vbCrLf + New UPnPDeviceListItemWrapper(pDevice).UPnPDevice.ManufacturerName
 
         Dim nrow As DataRow
-        ' InStr is 1-based and returns 0 when the text is absent, so "> 1" needs a match that
-        ' starts after the first character. Or does not short-circuit, so all three tests always
+        ' InStr is 1-based and returns 0 when the text is absent, so "> 0" accepts a match at
+        ' any position. Or does not short-circuit, so all three tests always
         ' run.
-        If InStr(New UPnPDeviceListItemWrapper(pDevice).UPnPDevice.Type, "Basic:1.0") > 1 Or InStr(New UPnPDeviceListItemWrapper(pDevice).UPnPDevice.Description, "Camera") > 1 Or InStr(New UPnPDeviceListItemWrapper(pDevice).UPnPDevice.Type, "DigitalSecurityCamera:1") > 1 Then
+        If InStr(New UPnPDeviceListItemWrapper(pDevice).UPnPDevice.Type, "Basic:1.0") > 0 Or InStr(New UPnPDeviceListItemWrapper(pDevice).UPnPDevice.Description, "Camera") > 0 Or InStr(New UPnPDeviceListItemWrapper(pDevice).UPnPDevice.Type, "DigitalSecurityCamera:1") > 0 Then
             nrow = rs1.NewRow()
             nrow.Item("c1") = New UPnPDeviceListItemWrapper(pDevice).UPnPDevice.PresentationURL
             nrow.Item("c2") = New UPnPDeviceListItemWrapper(pDevice).UPnPDevice.ManufacturerName
@@ -153,6 +153,8 @@ Public Class frmdevicefinder
             frmset.ComboBox1.Text = t2c19.Item(1, t2c19.CurrentRow.Index).Value
             frmset.ComboBox2.Text = t2c19.Item(3, t2c19.CurrentRow.Index).Value
             Dim sipcam As String = t2c19.Item(0, t2c19.CurrentRow.Index).Value.ToString
+            Dim camuri As Uri = Nothing
+            If Uri.TryCreate(sipcam, UriKind.Absolute, camuri) Then sipcam = camuri.Authority
             sipcam = sipcam.Replace("/", "")
             sipcam = sipcam.Replace("http:", "")
             frmset.t2c15.Text = sipcam
