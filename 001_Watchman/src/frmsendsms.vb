@@ -152,11 +152,32 @@ err_:
         MSComm1.InputLen = 0
         MSComm1.PortOpen = True
         MSComm1.Output = "AT" & vbCrLf
+        waitreply(MSComm1, "OK")
         MSComm1.Output = "AT+CMGF=1" & vbCrLf  'Sets the GSM Modem in Text Mode
+        waitreply(MSComm1, "OK")
         MSComm1.Output = "AT+CMGS=""" & mono & """" & vbCrLf  'Enter the mobile no to which the message is sent
+        waitreply(MSComm1, ">")
         ' Chr(26) is Ctrl+Z, which ends the text and sends the message.
         MSComm1.Output = t8.Text & Chr(26)
+        Do While MSComm1.OutBufferCount > 0
+            Application.DoEvents()
+        Loop
         MSComm1.PortOpen = False
 err_:
+    End Sub
+
+    ''' <summary>
+    ''' Reads the modem's answers until reply comes. An "ERROR", or no reply within ten seconds,
+    ''' throws, so the caller's error handler ends the message.
+    ''' </summary>
+    Friend Shared Sub waitreply(ByVal port As AxMSCommLib.AxMSComm, ByVal reply As String)
+        Dim buf As String = ""
+        Dim deadline As Date = Now.AddSeconds(10)
+        Do
+            Application.DoEvents()
+            buf = buf & CStr(port.Input)
+            If InStr(buf, reply) > 0 Then Exit Sub
+        Loop Until InStr(buf, "ERROR") > 0 Or Now > deadline
+        Throw New IO.IOException("The modem did not answer " & reply)
     End Sub
 End Class

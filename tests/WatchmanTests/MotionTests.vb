@@ -147,15 +147,36 @@ Public Class MotionTests
 
         Dim received As New Text.StringBuilder
         ' hold keeps the modem's side open between the sends, which open and close the port each time.
-        Using hold As New FileStream(modem, FileMode.Open, FileAccess.Read, FileShare.ReadWrite), reader As New FileStream(term, FileMode.Open, FileAccess.Read)
+        Using hold As New FileStream(modem, FileMode.Open, FileAccess.Read, FileShare.ReadWrite), reader As New FileStream(term, FileMode.Open, FileAccess.ReadWrite)
+            ' The modem answers each command after a moment, and what comes before its ">" prompt is lost.
+            Dim answer = Sub(s As String)
+                             reader.Write(Text.Encoding.ASCII.GetBytes(s), 0, s.Length)
+                             reader.Flush()
+                         End Sub
             Dim listener As New Threading.Thread(Sub()
                                            Dim buf(255) As Byte, n As Integer
                                            Try
                                                Do
                                                    n = reader.Read(buf, 0, buf.Length)
-                                                   SyncLock received
-                                                       received.Append(Text.Encoding.ASCII.GetString(buf, 0, n))
-                                                   End SyncLock
+                                                   Dim rest As String = Text.Encoding.ASCII.GetString(buf, 0, n)
+                                                   Do While rest <> ""
+                                                       Dim k As Integer = rest.IndexOf(vbCrLf)
+                                                       Dim part As String = If(k < 0, rest, rest.Substring(0, k + 2))
+                                                       SyncLock received
+                                                           received.Append(part)
+                                                       End SyncLock
+                                                       If k < 0 Then
+                                                           answer(vbCrLf & "+CMGS: 1" & vbCrLf & vbCrLf & "OK" & vbCrLf)
+                                                           Exit Do
+                                                       End If
+                                                       Threading.Thread.Sleep(300)
+                                                       If part.StartsWith("AT+CMGS") Then
+                                                           answer(vbCrLf & "> ")
+                                                           Exit Do
+                                                       End If
+                                                       answer(vbCrLf & "OK" & vbCrLf)
+                                                       rest = rest.Substring(k + 2)
+                                                   Loop
                                                Loop While n > 0
                                            Catch ex As Exception
                                            End Try
