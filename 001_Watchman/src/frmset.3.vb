@@ -99,10 +99,6 @@ Partial Public Class frmset
     End Sub
 
     Private Sub t4c17_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles t4c17.Click
-        t4c5.Text = "Area sensitivity (" & t4c6.Value & ")"
-        t4c7.Text = "Color sensitivity (" & t4c8.Value & ")"
-        t4c13.Text = "Area sensitivity (" & t4c14.Value & ")"
-        t4c15.Text = "Color sensitivity (" & t4c16.Value & ")"
         t4c1.Checked = True
         t4c2.Value = 30
         t4c3.Checked = True
@@ -114,6 +110,10 @@ Partial Public Class frmset
         t4c12.Checked = False
         t4c14.Value = 11
         t4c16.Value = 11
+        t4c5.Text = "Area sensitivity (" & t4c6.Value & ")"
+        t4c7.Text = "Color sensitivity (" & t4c8.Value & ")"
+        t4c13.Text = "Area sensitivity (" & t4c14.Value & ")"
+        t4c15.Text = "Color sensitivity (" & t4c16.Value & ")"
         t4c18.Value = 12
         t4c19.Checked = True
         t4c20.Checked = False
