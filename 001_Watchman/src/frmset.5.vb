@@ -78,6 +78,7 @@ Partial Public Class frmset
             Button18.Enabled = True
             Exit Sub
         Else
+            vnote2.Text = ""
             Button18.Enabled = True
         End If
     End Sub
