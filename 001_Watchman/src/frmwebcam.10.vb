@@ -422,6 +422,13 @@ Partial Public Class frmwebcam
             lb1demo1.BringToFront()
             lb1demo2.BringToFront()
             lb1demo3.BringToFront()
+            lbdemo1.Visible = False
+            lbdemo2.Visible = False
+            lbdemo3.Visible = False
+            lbdemo4.Visible = False
+            lb1demo1.Visible = False
+            lb1demo2.Visible = False
+            lb1demo3.Visible = False
 
             ' In the grid, one lbdemo label goes on each shown view and the side-strip set is
             ' hidden. The focus layout does the reverse, leaving lbdemo1 on the main view.
