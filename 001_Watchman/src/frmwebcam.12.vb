@@ -433,7 +433,7 @@ resetsettings:
     End Sub
     ''' <summary>
     ''' Pushes the current settings to as many monitors as ListBox1 has entries, capped at four.
-    ''' Every monitor receives t2c3 as getf, and tmpgetf is reset to 0. Errors are swallowed.
+    ''' Each monitor receives its own speed setting as getf, and tmpgetf is reset to 0. Errors are swallowed.
     ''' </summary>
     Private Sub campera()
         Try
@@ -453,7 +453,7 @@ resetsettings:
             End If
             If ListBox1.Items.Count >= 2 Then
                 CamMonitor2.drv = dmv
-                CamMonitor2.getf = t2c3.Value
+                CamMonitor2.getf = t2c6.Value
                 CamMonitor2.tmpgetf = 0
                 CamMonitor2.jpgq = t3c11.Text
                 CamMonitor2.recordonmotion = t3c14.Checked
@@ -462,7 +462,7 @@ resetsettings:
             End If
             If ListBox1.Items.Count >= 3 Then
                 CamMonitor3.drv = dmv
-                CamMonitor3.getf = t2c3.Value
+                CamMonitor3.getf = t2c9.Value
                 CamMonitor3.tmpgetf = 0
                 CamMonitor3.jpgq = t3c11.Text
                 CamMonitor3.recordonmotion = t3c14.Checked
@@ -471,7 +471,7 @@ resetsettings:
             End If
             If ListBox1.Items.Count >= 4 Then
                 CamMonitor4.drv = dmv
-                CamMonitor4.getf = t2c3.Value
+                CamMonitor4.getf = t2c12.Value
                 CamMonitor4.tmpgetf = 0
                 CamMonitor4.jpgq = t3c11.Text
                 CamMonitor4.recordonmotion = t3c14.Checked
@@ -501,7 +501,7 @@ resetsettings:
                 CamMonitor1.recpt = t3c2.Text
             ElseIf camno = 2 Then
                 CamMonitor2.drv = dmv
-                CamMonitor2.getf = t2c3.Value
+                CamMonitor2.getf = t2c6.Value
                 CamMonitor2.tmpgetf = 0
                 CamMonitor2.jpgq = t3c11.Text
                 CamMonitor2.recordonmotion = t3c14.Checked
@@ -509,7 +509,7 @@ resetsettings:
                 CamMonitor2.recpt = t3c2.Text
             ElseIf camno = 3 Then
                 CamMonitor3.drv = dmv
-                CamMonitor3.getf = t2c3.Value
+                CamMonitor3.getf = t2c9.Value
                 CamMonitor3.tmpgetf = 0
                 CamMonitor3.jpgq = t3c11.Text
                 CamMonitor3.recordonmotion = t3c14.Checked
@@ -517,7 +517,7 @@ resetsettings:
                 CamMonitor3.recpt = t3c2.Text
             ElseIf camno = 4 Then
                 CamMonitor4.drv = dmv
-                CamMonitor4.getf = t2c3.Value
+                CamMonitor4.getf = t2c12.Value
                 CamMonitor4.tmpgetf = 0
                 CamMonitor4.jpgq = t3c11.Text
                 CamMonitor4.recordonmotion = t3c14.Checked
