@@ -20,6 +20,8 @@ Imports AForge.Video.DirectShow
 Partial Public Class frmwebcam
     Inherits System.Windows.Forms.Form
 
+    Private audioRecordStarted As Boolean
+
 
     ''' <summary>
     ''' The start/stop toggle is driven by recordingon. Starting first runs the licence and file
@@ -2080,8 +2082,8 @@ Partial Public Class frmwebcam
             If dmv = True Then
                 flushalldata()
             End If
-            ' The button stays disabled until every monitor has started. A directory error returns
-            ' early with recordingon already True and bb1 still disabled.
+            ' The button stays disabled until every monitor has started. A directory error clears
+            ' recordingon and enables bb1 again before returning early.
             bb1.Enabled = False
             imgcnt = 0
 
@@ -2140,6 +2142,8 @@ Partial Public Class frmwebcam
 
             Catch ex As Exception
                 MsgBox("Please set proper recording path from settings.", vbCritical, "Recording")
+                recordingon = False
+                bb1.Enabled = True
                 Return
             End Try
 
@@ -2252,10 +2256,11 @@ Partial Public Class frmwebcam
 
             adjuscaption()
 
-            ' Audio starts only with t3c12 checked. The stop path checks the same box again, so
-            ' unchecking it while recording leaves the audio running.
+            ' Audio starts only with t3c12 checked. The stop path ends it whenever it was started,
+            ' even if the box has since been unchecked.
             If t3c12.Checked = True Then
                 startaudiorecord()
+                audioRecordStarted = True
             End If
 
             dvrspccounter = 200
@@ -2271,8 +2276,9 @@ Partial Public Class frmwebcam
         Else
             ' Stopping skips the licence check entirely and only ends audio and the active
             ' monitors.
-            If t3c12.Checked = True Then
+            If audioRecordStarted = True Then
                 stopaudiorecord()
+                audioRecordStarted = False
             End If
 
             lbrec1.Visible = False
