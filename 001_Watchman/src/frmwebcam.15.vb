@@ -58,6 +58,8 @@ Partial Public Class frmwebcam
 
         'Now draw the string
         gra.DrawString(dateString, gfont, gtrancparen, New Point(wmWidth, wmHeight))
+        gtrancparen.Dispose()
+        gra.Dispose()
         'Now change the BMP
         bmap = picContainer.Image
     End Function
@@ -148,7 +150,6 @@ Partial Public Class frmwebcam
                 motmr.Enabled = False
 
                 Dim scc As New ScreenShot.ScreenCapture
-wqq:
                 If motionmode = "day" Then
                     makeimg1("first")
                 Else
@@ -248,12 +249,13 @@ wqq:
 
         End If
 
-        Dim compareimgres As Boolean
+        Dim compareimgres As Boolean = True
         If motionmode = "day" Then
-            ' Without a "first" snapshot, go back and take one; this tick then compares against
-            ' the fresh snapshot.
+            ' Without a "first" snapshot, take one and end this tick; the next tick compares
+            ' against the fresh snapshot.
             If Not File.Exists(Application.StartupPath & "\first.jpg") Then
-                GoTo wqq
+                makeimg1("first")
+                Exit Sub
             End If
 
 
@@ -297,7 +299,8 @@ wqq:
                 If t4c19.Checked = True Then
 
                     If Not File.Exists(Application.StartupPath & "\first" & i + 1 & ".jpg") Then
-                        GoTo wqq
+                        makeimg("first" & i + 1, i)
+                        Exit Sub
                     End If
 
 
@@ -346,7 +349,8 @@ wqq:
                         End If
                     End If
                     If Not File.Exists(Application.StartupPath & "\first" & i + 1 & ".jpg") Then
-                        GoTo wqq
+                        makeimg("first" & i + 1, i)
+                        Exit Sub
                     End If
 
 

@@ -90,6 +90,38 @@ Public Class MotionTests
     End Sub
 
     <Fact>
+    Public Sub DayModeTickWithoutACameraFrameEnds()
+        Dim f As Watchman.frmwebcam = DayForm()
+        DirectCast(Member(f, "rsmcnt"), Reflection.FieldInfo).SetValue(f, 1)
+        File.Delete(Path.Combine(Application.StartupPath, "first.jpg"))
+        ' No camera has delivered a frame, so the "first" snapshot cannot be taken.
+        Dim tick As New Threading.Thread(Sub() Invoke(f, "motiontmr_Tick", f.motiontmr, EventArgs.Empty))
+        tick.IsBackground = True
+        tick.Start()
+        Assert.True(tick.Join(10000))
+    End Sub
+
+    <Fact>
+    Public Sub NightModeWithNoCameraCheckedRaisesNoAlert()
+        Dim f As Watchman.frmwebcam = DayForm()
+        For Each v In New Dictionary(Of String, Object) From {{"motionmode", "night"}, {"mcounter", 1000}, {"motonoff", "on"}}
+            DirectCast(Member(f, v.Key), Reflection.FieldInfo).SetValue(f, v.Value)
+        Next
+        ' Timer3 would drive the listed camera, which is not connected here.
+        f.Timer3.Enabled = False
+        f.recordingon = True
+        f.ListBox1.Items.Add(1)
+        For Each c As CheckBox In {f.t4c19, f.t4c20, f.t4c21, f.t4c22, f.t4c23}
+            c.Checked = False
+        Next
+        f.motiontmr.Enabled = True
+        Invoke(f, "motiontmr_Tick", f.motiontmr, EventArgs.Empty)
+        Dim monitoring As Boolean = f.motiontmr.Enabled
+        f.motiontmr.Enabled = False
+        Assert.True(monitoring)
+    End Sub
+
+    <Fact>
     Public Sub NightModeChangeStartsRecordingAndStopsMonitoring()
         Dim cam As String = Webcam()
         ' Settings saved by the program itself: its defaults, then night mode watching all cameras after 1 minute,
