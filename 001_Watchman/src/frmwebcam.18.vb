@@ -4,6 +4,8 @@ Imports vrecording
 Partial Public Class frmwebcam
     Inherits System.Windows.Forms.Form
 
+    Private previewStoppedOnMinimize As Boolean = False
+
     Private Sub Button4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button4.Click
     End Sub
 
@@ -18,11 +20,13 @@ Partial Public Class frmwebcam
                 NotifyIcon1.ShowBalloonTip(1, "Watchman", "Double click on icon to restore", ToolTipIcon.Info)
             End If
         End If
-        ' A return to Normal state neither starts nor stops preview. Only Maximized restarts it.
+        ' A return to Normal state restarts preview only after a minimize. Maximized always restarts it.
         If Me.WindowState = FormWindowState.Minimized Then
             stoppreview()
-        ElseIf Me.WindowState = FormWindowState.Maximized Then
+            previewStoppedOnMinimize = True
+        ElseIf Me.WindowState = FormWindowState.Maximized OrElse previewStoppedOnMinimize Then
             startpreview()
+            previewStoppedOnMinimize = False
         End If
 
         ' From here on, errors in this handler are skipped, so a failure inside adjus during a
