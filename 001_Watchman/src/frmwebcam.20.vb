@@ -249,7 +249,7 @@ Partial Public Class frmwebcam
         bb7.Image = b7a.Image
     End Sub
     ''' <summary>
-    ''' Counts ticks toward the hour set in t4c18. calhrmin climbs to 60 and then resets to 0 as
+    ''' Counts ticks toward the hour set in t4c18. calhrmin climbs to 59 and then resets to 0 as
     ''' calhour goes up by one. Once calhour equals t4c18, bb2_Click runs a single time and the
     ''' timer turns itself off.
     ''' </summary>
@@ -258,7 +258,7 @@ Partial Public Class frmwebcam
             bb2_Click(sender, e)
             tmrhour.Enabled = False
         Else
-            If calhrmin = 60 Then
+            If calhrmin = 59 Then
                 calhour = calhour + 1
                 calhrmin = 0
             Else
