@@ -230,8 +230,6 @@ Partial Public Class frmwebcam
                     Catch ex As Exception
 
                     End Try
-                Else
-                    Timer6.Enabled = False
                 End If
             End If
 
@@ -294,8 +292,6 @@ Partial Public Class frmwebcam
                     Catch ex As Exception
 
                     End Try
-                Else
-                    Timer6.Enabled = False
                 End If
             End If
 
@@ -385,8 +381,6 @@ Partial Public Class frmwebcam
                     Catch ex As Exception
 
                     End Try
-                Else
-                    Timer6.Enabled = False
                 End If
             End If
 
