@@ -176,6 +176,7 @@ Partial Public Class frmwebcam
                     mobileserver.cam1bmp = myMemoryStream.ToArray
                     myMemoryStream.Dispose()
                     mybitmp.Dispose()
+                    bmppic.Dispose()
                 End If
             Else
                 Dim imgfls() As String
@@ -211,7 +212,13 @@ Partial Public Class frmwebcam
                     Dim rect As New Rectangle(0, 0, 360, 30)
                     Dim bmp2 As SolidBrush = New SolidBrush(Color.FromArgb(128, 255, 255, 255))
                     gr.FillRectangle(bmp2, rect)
-                    gr.DrawString(imgnm, New Font("Verdana", 14, FontStyle.Bold), New SolidBrush(Color.Black), 2, 2)
+                    Dim fnt As New Font("Verdana", 14, FontStyle.Bold)
+                    Dim blkbr As New SolidBrush(Color.Black)
+                    gr.DrawString(imgnm, fnt, blkbr, 2, 2)
+                    fnt.Dispose()
+                    blkbr.Dispose()
+                    bmp2.Dispose()
+                    gr.Dispose()
 
                     Dim myMemoryStream As New MemoryStream
                     Dim mybitmp As New Bitmap(bmp1, 336, 256)
@@ -224,6 +231,7 @@ Partial Public Class frmwebcam
                     mobileserver.cam1bmp = myMemoryStream.ToArray
                     myMemoryStream.Dispose()
                     mybitmp.Dispose()
+                    bmp1.Dispose()
                 End If
                 ' The counter advances even when no file matched, so gaps in the list are skipped.
                 playbackimgcnt += 1
