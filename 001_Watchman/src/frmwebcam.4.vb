@@ -40,7 +40,7 @@ Application.StartupPath, "*.jpg")
 ''' number and the clock time of that second. If sttime is not before endtime, no file is created.
 ''' </summary>
 Private Function makesubfile(ByVal sttime As Date, ByVal endtime As Date, ByVal path As String, ByVal camno As Integer)
-        path = path.Replace("mpg", ".srt")
+        path = path.Replace(".mpg", ".srt")
         Dim cnt As Integer = 1
         Dim hour1 As String = "00"
         Dim min1 As String = "00"
@@ -61,15 +61,15 @@ Private Function makesubfile(ByVal sttime As Date, ByVal endtime As Date, ByVal 
             Do
                 ' Only the end time is computed. The next cue's start is copied from it below, so
                 ' cues never overlap or leave gaps.
-                sec2 = Val(sec1) + 1
+                sec2 = (Val(sec1) + 1).ToString("00")
                 If Val(sec2) = 60 Then
                     sec2 = "00"
-                    min2 = Val(min1) + 1
+                    min2 = (Val(min1) + 1).ToString("00")
                     If Val(min2) = 60 Then
                         min2 = "00"
                         ' hour2 still equals hour1 here, because they are kept in step at the end
                         ' of every pass.
-                        hour2 = Val(hour2) + 1
+                        hour2 = (Val(hour2) + 1).ToString("00")
 
                     End If
                 End If
