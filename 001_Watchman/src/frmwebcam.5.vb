@@ -42,21 +42,24 @@ Partial Public Class frmwebcam
 
         ' The window state is applied before its value is checked, so a negative first line still
         ' sets it briefly before falling back to maximized.
-        Me.WindowState = CInt(lin)
-        If Val(lin) < 0 Then GoTo er
-        lin = srread.ReadLine()
-        If Val(lin) < 0 Then GoTo er
-        Me.Left = CInt(lin)
-        lin = srread.ReadLine()
-        If Val(lin) < 0 Then GoTo er
-        Me.Top = CInt(lin)
-        lin = srread.ReadLine()
-        If Val(lin) < 0 Then GoTo er
-        Me.Height = CInt(lin)
-        lin = srread.ReadLine()
-        If Val(lin) < 0 Then GoTo er
-        Me.Width = CInt(lin)
-        GoTo done
+        Try
+            Me.WindowState = CInt(lin)
+            If Val(lin) < 0 Then GoTo er
+            lin = srread.ReadLine()
+            If Val(lin) < 0 Then GoTo er
+            Me.Left = CInt(lin)
+            lin = srread.ReadLine()
+            If Val(lin) < 0 Then GoTo er
+            Me.Top = CInt(lin)
+            lin = srread.ReadLine()
+            If Val(lin) < 0 Then GoTo er
+            Me.Height = CInt(lin)
+            lin = srread.ReadLine()
+            If Val(lin) < 0 Then GoTo er
+            Me.Width = CInt(lin)
+            GoTo done
+        Catch ex As Exception
+        End Try
 ' This falls through to done, so the reader is closed on every path that opens it.
 er:
         Me.WindowState = FormWindowState.Maximized
@@ -135,7 +138,7 @@ done:
 
         'setting the audio monitor function
         If sourcelist.Items.Count <= 0 Then Exit Function
-        If aryFi.Length = 0 Then
+        If namelis.Count = 0 Then
             filename = "1.wav"
             Dim num As Integer = 0
             ' Each checked index is passed as the device number. This relies on chlist being
