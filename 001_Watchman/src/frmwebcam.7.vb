@@ -129,7 +129,9 @@ Partial Public Class frmwebcam
         If InStr(port1, "externalipaddress") > 0 Then
             ' The address follows the "externalipaddress" marker, and the marker and commas are
             ' stripped.
-            ExternalIpAddress = Mid(port1, InStr(port1, "externalipaddress"), InStr(port1, ","))
+            Dim ipStart As Integer = InStr(port1, "externalipaddress")
+            Dim ipEnd As Integer = InStr(ipStart, port1, ",")
+            ExternalIpAddress = Mid(port1, ipStart, If(ipEnd > 0, ipEnd - ipStart, Len(port1)))
             ExternalIpAddress = Replace(ExternalIpAddress, "externalipaddress", "")
             ExternalIpAddress = Replace(ExternalIpAddress, ",", "")
 
@@ -150,10 +152,12 @@ Partial Public Class frmwebcam
     Function getdatafrompage(ByVal pagename As String) As String
         Try
             Dim request As WebRequest = WebRequest.Create(pagename)
-            Dim response As WebResponse = request.GetResponse()
-            Dim dataStream As System.IO.Stream = response.GetResponseStream
-            Dim reader As New System.IO.StreamReader(dataStream)
-            getdatafrompage = reader.ReadToEnd
+            Using response As WebResponse = request.GetResponse()
+                Dim dataStream As System.IO.Stream = response.GetResponseStream
+                Using reader As New System.IO.StreamReader(dataStream)
+                    getdatafrompage = reader.ReadToEnd
+                End Using
+            End Using
         Catch ex As Exception
             getdatafrompage = ""
         End Try
