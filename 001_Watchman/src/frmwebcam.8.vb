@@ -127,7 +127,7 @@ Partial Public Class frmwebcam
             Panel1.Tag = "webcam"
             Panel2.Tag = "webcam"
             Panel3.Tag = "webcam"
-        ElseIf webcam.Count = 4 Then
+        ElseIf webcam.Count >= 4 Then
             vidcap1 = New VideoCaptureDevice(webcam.Item(0).MonikerString)
             vidcap2 = New VideoCaptureDevice(webcam.Item(1).MonikerString)
             vidcap3 = New VideoCaptureDevice(webcam.Item(2).MonikerString)
@@ -179,309 +179,301 @@ Partial Public Class frmwebcam
 
                     ' The file is decrypted in place here and re-encrypted after the camera lines
                     ' are read. Any new exit between the two calls must also reach encrypt. An
-                    ' exception thrown in between leaves the file decrypted on disk.
+                    ' exception thrown in between still re-encrypts the file before it propagates.
                     decrypt(Application.StartupPath & "\ipcamera.mul")
+                    Try
 
-                    If ListBox1.Items.Count = 0 Then
-                        If encrypt_io = 1 Then
+                        If ListBox1.Items.Count = 0 Then
+                            If encrypt_io = 1 Then
 
-                            Dim IpPortCam1 As StreamReader
-                            IpPortCam1 = New StreamReader(Application.StartupPath & "\ipcamera.mul")
+                                Using IpPortCam1 As New StreamReader(Application.StartupPath & "\ipcamera.mul")
 
-                            Dim Strcam1 As String
-                            Dim splitStrcam1() As String
-                            Strcam1 = IpPortCam1.ReadLine
-                            splitStrcam1 = Split(Strcam1, ",")
+                                    Dim Strcam1 As String
+                                    Dim splitStrcam1() As String
+                                    Strcam1 = IpPortCam1.ReadLine
+                                    splitStrcam1 = Split(Strcam1, ",")
 
-                            ' Each line is url,login,password split on commas. A line with fewer
-                            ' than three fields throws IndexOutOfRangeException here. A comma
-                            ' inside any field shifts the fields after it.
-                            Dim AxisCamera1 As New AForge.Video.JPEGStream(splitStrcam1(0))
-                            AxisCamera1.Login = splitStrcam1(1)
-                            AxisCamera1.Password = splitStrcam1(2)
-                            CamMonitor1 = New CameraMonitor1(DisplayReference1, AxisCamera1, "Camera" & 1)
+                                    ' Each line is url,login,password split on commas. A line with fewer
+                                    ' than three fields throws IndexOutOfRangeException here. A comma
+                                    ' inside any field shifts the fields after it.
+                                    Dim AxisCamera1 As New AForge.Video.JPEGStream(splitStrcam1(0))
+                                    AxisCamera1.Login = splitStrcam1(1)
+                                    AxisCamera1.Password = splitStrcam1(2)
+                                    CamMonitor1 = New CameraMonitor1(DisplayReference1, AxisCamera1, "Camera" & 1)
 
-                            IpPortCam1.Close()
-                            MapNo = 1
-                        ElseIf encrypt_io = 2 Then
+                                End Using
+                                MapNo = 1
+                            ElseIf encrypt_io = 2 Then
 
-                            Dim IpPortCam1 As StreamReader
-                            IpPortCam1 = New StreamReader(Application.StartupPath & "\ipcamera.mul")
+                                Using IpPortCam1 As New StreamReader(Application.StartupPath & "\ipcamera.mul")
 
-                            Dim Strcam1 As String
-                            Dim splitStrcam1() As String
-                            Dim Strcam2 As String
-                            Dim splitStrcam2() As String
-                            Strcam1 = IpPortCam1.ReadLine
-                            splitStrcam1 = Split(Strcam1, ",")
+                                    Dim Strcam1 As String
+                                    Dim splitStrcam1() As String
+                                    Dim Strcam2 As String
+                                    Dim splitStrcam2() As String
+                                    Strcam1 = IpPortCam1.ReadLine
+                                    splitStrcam1 = Split(Strcam1, ",")
 
-                            Dim AxisCamera1 As New AForge.Video.JPEGStream(splitStrcam1(0))
-                            AxisCamera1.Login = splitStrcam1(1)
-                            AxisCamera1.Password = splitStrcam1(2)
-                            CamMonitor1 = New CameraMonitor1(DisplayReference1, AxisCamera1, "Camera" & 1)
+                                    Dim AxisCamera1 As New AForge.Video.JPEGStream(splitStrcam1(0))
+                                    AxisCamera1.Login = splitStrcam1(1)
+                                    AxisCamera1.Password = splitStrcam1(2)
+                                    CamMonitor1 = New CameraMonitor1(DisplayReference1, AxisCamera1, "Camera" & 1)
 
-                            Strcam2 = IpPortCam1.ReadLine
-                            splitStrcam2 = Split(Strcam2, ",")
+                                    Strcam2 = IpPortCam1.ReadLine
+                                    splitStrcam2 = Split(Strcam2, ",")
 
-                            Dim AxisCamera2 As New AForge.Video.JPEGStream(splitStrcam2(0))
-                            AxisCamera2.Login = splitStrcam2(1)
-                            AxisCamera2.Password = splitStrcam2(2)
-                            CamMonitor2 = New CameraMonitor2(DisplayReference2, AxisCamera2, "Camera" & 2)
+                                    Dim AxisCamera2 As New AForge.Video.JPEGStream(splitStrcam2(0))
+                                    AxisCamera2.Login = splitStrcam2(1)
+                                    AxisCamera2.Password = splitStrcam2(2)
+                                    CamMonitor2 = New CameraMonitor2(DisplayReference2, AxisCamera2, "Camera" & 2)
 
-                            IpPortCam1.Close()
-                            MapNo = 2
-                        ElseIf encrypt_io = 3 Then
+                                End Using
+                                MapNo = 2
+                            ElseIf encrypt_io = 3 Then
 
-                            Dim IpPortCam1 As StreamReader
-                            IpPortCam1 = New StreamReader(Application.StartupPath & "\ipcamera.mul")
+                                Using IpPortCam1 As New StreamReader(Application.StartupPath & "\ipcamera.mul")
 
-                            Dim Strcam1 As String
-                            Dim splitStrcam1() As String
-                            Dim Strcam2 As String
-                            Dim splitStrcam2() As String
-                            Dim Strcam3 As String
-                            Dim splitStrcam3() As String
-                            Strcam1 = IpPortCam1.ReadLine
-                            splitStrcam1 = Split(Strcam1, ",")
+                                    Dim Strcam1 As String
+                                    Dim splitStrcam1() As String
+                                    Dim Strcam2 As String
+                                    Dim splitStrcam2() As String
+                                    Dim Strcam3 As String
+                                    Dim splitStrcam3() As String
+                                    Strcam1 = IpPortCam1.ReadLine
+                                    splitStrcam1 = Split(Strcam1, ",")
 
-                            Dim AxisCamera1 As New AForge.Video.JPEGStream(splitStrcam1(0))
-                            AxisCamera1.Login = splitStrcam1(1)
-                            AxisCamera1.Password = splitStrcam1(2)
-                            CamMonitor1 = New CameraMonitor1(DisplayReference1, AxisCamera1, "Camera" & 1)
+                                    Dim AxisCamera1 As New AForge.Video.JPEGStream(splitStrcam1(0))
+                                    AxisCamera1.Login = splitStrcam1(1)
+                                    AxisCamera1.Password = splitStrcam1(2)
+                                    CamMonitor1 = New CameraMonitor1(DisplayReference1, AxisCamera1, "Camera" & 1)
 
-                            Strcam2 = IpPortCam1.ReadLine
-                            splitStrcam2 = Split(Strcam2, ",")
+                                    Strcam2 = IpPortCam1.ReadLine
+                                    splitStrcam2 = Split(Strcam2, ",")
 
-                            Dim AxisCamera2 As New AForge.Video.JPEGStream(splitStrcam2(0))
-                            AxisCamera2.Login = splitStrcam2(1)
-                            AxisCamera2.Password = splitStrcam2(2)
-                            CamMonitor2 = New CameraMonitor2(DisplayReference2, AxisCamera2, "Camera" & 2)
+                                    Dim AxisCamera2 As New AForge.Video.JPEGStream(splitStrcam2(0))
+                                    AxisCamera2.Login = splitStrcam2(1)
+                                    AxisCamera2.Password = splitStrcam2(2)
+                                    CamMonitor2 = New CameraMonitor2(DisplayReference2, AxisCamera2, "Camera" & 2)
 
 
-                            Strcam3 = IpPortCam1.ReadLine
-                            splitStrcam3 = Split(Strcam3, ",")
+                                    Strcam3 = IpPortCam1.ReadLine
+                                    splitStrcam3 = Split(Strcam3, ",")
 
-                            Dim AxisCamera3 As New AForge.Video.JPEGStream(splitStrcam3(0))
-                            AxisCamera3.Login = splitStrcam3(1)
-                            AxisCamera3.Password = splitStrcam3(2)
-                            CamMonitor3 = New CameraMonitor3(DisplayReference3, AxisCamera3, "Camera" & 3)
+                                    Dim AxisCamera3 As New AForge.Video.JPEGStream(splitStrcam3(0))
+                                    AxisCamera3.Login = splitStrcam3(1)
+                                    AxisCamera3.Password = splitStrcam3(2)
+                                    CamMonitor3 = New CameraMonitor3(DisplayReference3, AxisCamera3, "Camera" & 3)
 
-                            IpPortCam1.Close()
-                            MapNo = 3
-                        ElseIf encrypt_io >= 4 Then
-                            Dim IpPortCam1 As StreamReader
-                            IpPortCam1 = New StreamReader(Application.StartupPath & "\ipcamera.mul")
+                                End Using
+                                MapNo = 3
+                            ElseIf encrypt_io >= 4 Then
+                                Using IpPortCam1 As New StreamReader(Application.StartupPath & "\ipcamera.mul")
 
-                            Dim Strcam1 As String
-                            Dim splitStrcam1() As String
-                            Dim Strcam2 As String
-                            Dim splitStrcam2() As String
-                            Dim Strcam3 As String
-                            Dim splitStrcam3() As String
-                            Dim Strcam4 As String
-                            Dim splitStrcam4() As String
+                                    Dim Strcam1 As String
+                                    Dim splitStrcam1() As String
+                                    Dim Strcam2 As String
+                                    Dim splitStrcam2() As String
+                                    Dim Strcam3 As String
+                                    Dim splitStrcam3() As String
+                                    Dim Strcam4 As String
+                                    Dim splitStrcam4() As String
 
-                            Strcam1 = IpPortCam1.ReadLine
-                            splitStrcam1 = Split(Strcam1, ",")
+                                    Strcam1 = IpPortCam1.ReadLine
+                                    splitStrcam1 = Split(Strcam1, ",")
 
-                            Dim AxisCamera1 As New AForge.Video.JPEGStream(splitStrcam1(0))
-                            AxisCamera1.Login = splitStrcam1(1)
-                            AxisCamera1.Password = splitStrcam1(2)
-                            CamMonitor1 = New CameraMonitor1(DisplayReference1, AxisCamera1, "Camera" & 1)
+                                    Dim AxisCamera1 As New AForge.Video.JPEGStream(splitStrcam1(0))
+                                    AxisCamera1.Login = splitStrcam1(1)
+                                    AxisCamera1.Password = splitStrcam1(2)
+                                    CamMonitor1 = New CameraMonitor1(DisplayReference1, AxisCamera1, "Camera" & 1)
 
-                            Strcam2 = IpPortCam1.ReadLine
-                            splitStrcam2 = Split(Strcam2, ",")
+                                    Strcam2 = IpPortCam1.ReadLine
+                                    splitStrcam2 = Split(Strcam2, ",")
 
-                            Dim AxisCamera2 As New AForge.Video.JPEGStream(splitStrcam2(0))
-                            AxisCamera2.Login = splitStrcam2(1)
-                            AxisCamera2.Password = splitStrcam2(2)
-                            CamMonitor2 = New CameraMonitor2(DisplayReference2, AxisCamera2, "Camera" & 2)
+                                    Dim AxisCamera2 As New AForge.Video.JPEGStream(splitStrcam2(0))
+                                    AxisCamera2.Login = splitStrcam2(1)
+                                    AxisCamera2.Password = splitStrcam2(2)
+                                    CamMonitor2 = New CameraMonitor2(DisplayReference2, AxisCamera2, "Camera" & 2)
 
 
-                            Strcam3 = IpPortCam1.ReadLine
-                            splitStrcam3 = Split(Strcam3, ",")
+                                    Strcam3 = IpPortCam1.ReadLine
+                                    splitStrcam3 = Split(Strcam3, ",")
 
-                            Dim AxisCamera3 As New AForge.Video.JPEGStream(splitStrcam3(0))
-                            AxisCamera3.Login = splitStrcam3(1)
-                            AxisCamera3.Password = splitStrcam3(2)
-                            CamMonitor3 = New CameraMonitor3(DisplayReference3, AxisCamera3, "Camera" & 3)
+                                    Dim AxisCamera3 As New AForge.Video.JPEGStream(splitStrcam3(0))
+                                    AxisCamera3.Login = splitStrcam3(1)
+                                    AxisCamera3.Password = splitStrcam3(2)
+                                    CamMonitor3 = New CameraMonitor3(DisplayReference3, AxisCamera3, "Camera" & 3)
 
-                            Strcam4 = IpPortCam1.ReadLine
-                            splitStrcam4 = Split(Strcam4, ",")
+                                    Strcam4 = IpPortCam1.ReadLine
+                                    splitStrcam4 = Split(Strcam4, ",")
 
-                            Dim AxisCamera4 As New AForge.Video.JPEGStream(splitStrcam4(0))
-                            AxisCamera4.Login = splitStrcam4(1)
-                            AxisCamera4.Password = splitStrcam4(2)
-                            CamMonitor4 = New CameraMonitor4(DisplayReference4, AxisCamera4, "Camera" & 4)
-                            IpPortCam1.Close()
-                            MapNo = 4
+                                    Dim AxisCamera4 As New AForge.Video.JPEGStream(splitStrcam4(0))
+                                    AxisCamera4.Login = splitStrcam4(1)
+                                    AxisCamera4.Password = splitStrcam4(2)
+                                    CamMonitor4 = New CameraMonitor4(DisplayReference4, AxisCamera4, "Camera" & 4)
+                                End Using
+                                MapNo = 4
+                            End If
+
+                        ElseIf ListBox1.Items.Count = 1 Then
+
+                            If encrypt_io = 1 Then
+                                Using IpPortCam2 As New StreamReader(Application.StartupPath & "\ipcamera.mul")
+
+                                    Dim Strcam2 As String
+                                    Dim splitStrcam2() As String
+                                    Strcam2 = IpPortCam2.ReadLine
+                                    splitStrcam2 = Split(Strcam2, ",")
+
+                                    Dim AxisCamera2 As New AForge.Video.JPEGStream(splitStrcam2(0))
+                                    AxisCamera2.Login = splitStrcam2(1)
+                                    AxisCamera2.Password = splitStrcam2(2)
+                                    CamMonitor2 = New CameraMonitor2(DisplayReference2, AxisCamera2, "Camera" & 2)
+
+
+                                End Using
+
+                                MapNo = 1
+                            ElseIf encrypt_io = 2 Then
+                                Using IpPortCam2 As New StreamReader(Application.StartupPath & "\ipcamera.mul")
+
+
+                                    Dim Strcam2 As String
+                                    Dim splitStrcam2() As String
+                                    Dim Strcam3 As String
+                                    Dim splitStrcam3() As String
+                                    Strcam2 = IpPortCam2.ReadLine
+                                    splitStrcam2 = Split(Strcam2, ",")
+
+                                    Dim AxisCamera2 As New AForge.Video.JPEGStream(splitStrcam2(0))
+                                    AxisCamera2.Login = splitStrcam2(1)
+                                    AxisCamera2.Password = splitStrcam2(2)
+                                    CamMonitor2 = New CameraMonitor2(DisplayReference2, AxisCamera2, "Camera" & 2)
+
+
+                                    Strcam3 = IpPortCam2.ReadLine
+                                    splitStrcam3 = Split(Strcam3, ",")
+
+                                    Dim AxisCamera3 As New AForge.Video.JPEGStream(splitStrcam3(0))
+                                    AxisCamera3.Login = splitStrcam3(1)
+                                    AxisCamera3.Password = splitStrcam3(2)
+                                    CamMonitor3 = New CameraMonitor3(DisplayReference3, AxisCamera3, "Camera" & 3)
+
+                                End Using
+
+                                MapNo = 2
+
+                            ElseIf encrypt_io >= 3 Then
+                                Using IpPortCam2 As New StreamReader(Application.StartupPath & "\ipcamera.mul")
+
+
+                                    Dim Strcam2 As String
+                                    Dim splitStrcam2() As String
+                                    Dim Strcam3 As String
+                                    Dim splitStrcam3() As String
+                                    Dim Strcam4 As String
+                                    Dim splitStrcam4() As String
+                                    Strcam2 = IpPortCam2.ReadLine
+                                    splitStrcam2 = Split(Strcam2, ",")
+
+                                    Dim AxisCamera2 As New AForge.Video.JPEGStream(splitStrcam2(0))
+                                    AxisCamera2.Login = splitStrcam2(1)
+                                    AxisCamera2.Password = splitStrcam2(2)
+                                    CamMonitor2 = New CameraMonitor2(DisplayReference2, AxisCamera2, "Camera" & 2)
+
+
+                                    Strcam3 = IpPortCam2.ReadLine
+                                    splitStrcam3 = Split(Strcam3, ",")
+
+                                    Dim AxisCamera3 As New AForge.Video.JPEGStream(splitStrcam3(0))
+                                    AxisCamera3.Login = splitStrcam3(1)
+                                    AxisCamera3.Password = splitStrcam3(2)
+                                    CamMonitor3 = New CameraMonitor3(DisplayReference3, AxisCamera3, "Camera" & 3)
+
+                                    Strcam4 = IpPortCam2.ReadLine
+                                    splitStrcam4 = Split(Strcam4, ",")
+
+                                    Dim AxisCamera4 As New AForge.Video.JPEGStream(splitStrcam4(0))
+                                    AxisCamera4.Login = splitStrcam4(1)
+                                    AxisCamera4.Password = splitStrcam4(2)
+                                    CamMonitor4 = New CameraMonitor4(DisplayReference4, AxisCamera4, "Camera" & 4)
+                                End Using
+                                MapNo = 3
+                            End If
+
+                        ElseIf ListBox1.Items.Count = 2 Then
+                            If encrypt_io = 1 Then
+                                Using IpPortCam3 As New StreamReader(Application.StartupPath & "\ipcamera.mul")
+
+                                    Dim Strcam3 As String
+                                    Dim splitStrcam3() As String
+                                    Strcam3 = IpPortCam3.ReadLine
+                                    splitStrcam3 = Split(Strcam3, ",")
+
+                                    Dim AxisCamera3 As New AForge.Video.JPEGStream(splitStrcam3(0))
+                                    AxisCamera3.Login = splitStrcam3(1)
+                                    AxisCamera3.Password = splitStrcam3(2)
+                                    CamMonitor3 = New CameraMonitor3(DisplayReference3, AxisCamera3, "Camera" & 3)
+
+                                End Using
+
+                                MapNo = 1
+                            ElseIf encrypt_io >= 2 Then
+                                Using IpPortCam3 As New StreamReader(Application.StartupPath & "\ipcamera.mul")
+
+
+                                    Dim Strcam3 As String
+                                    Dim splitStrcam3() As String
+                                    Dim Strcam4 As String
+                                    Dim splitStrcam4() As String
+
+
+                                    Strcam3 = IpPortCam3.ReadLine
+                                    splitStrcam3 = Split(Strcam3, ",")
+
+                                    Dim AxisCamera3 As New AForge.Video.JPEGStream(splitStrcam3(0))
+                                    AxisCamera3.Login = splitStrcam3(1)
+                                    AxisCamera3.Password = splitStrcam3(2)
+                                    CamMonitor3 = New CameraMonitor3(DisplayReference3, AxisCamera3, "Camera" & 3)
+
+                                    Strcam4 = IpPortCam3.ReadLine
+                                    splitStrcam4 = Split(Strcam4, ",")
+
+                                    Dim AxisCamera4 As New AForge.Video.JPEGStream(splitStrcam4(0))
+                                    AxisCamera4.Login = splitStrcam4(1)
+                                    AxisCamera4.Password = splitStrcam4(2)
+                                    CamMonitor4 = New CameraMonitor4(DisplayReference4, AxisCamera4, "Camera" & 4)
+                                End Using
+                                MapNo = 2
+                            End If
+
+                        ElseIf ListBox1.Items.Count = 3 Then
+                            If encrypt_io >= 1 Then
+                                Using IpPortCam4 As New StreamReader(Application.StartupPath & "\ipcamera.mul")
+
+                                    Dim Strcam4 As String
+                                    Dim splitStrcam4() As String
+                                    Strcam4 = IpPortCam4.ReadLine
+                                    splitStrcam4 = Split(Strcam4, ",")
+
+                                    Dim AxisCamera4 As New AForge.Video.JPEGStream(splitStrcam4(0))
+                                    AxisCamera4.Login = splitStrcam4(1)
+                                    AxisCamera4.Password = splitStrcam4(2)
+                                    CamMonitor4 = New CameraMonitor4(DisplayReference4, AxisCamera4, "Camera" & 4)
+
+                                End Using
+                                MapNo = 1
+                            End If
                         End If
-
-                    ElseIf ListBox1.Items.Count = 1 Then
-
-                        If encrypt_io = 1 Then
-                            Dim IpPortCam2 As StreamReader
-                            IpPortCam2 = New StreamReader(Application.StartupPath & "\ipcamera.mul")
-
-                            Dim Strcam2 As String
-                            Dim splitStrcam2() As String
-                            Strcam2 = IpPortCam2.ReadLine
-                            splitStrcam2 = Split(Strcam2, ",")
-
-                            Dim AxisCamera2 As New AForge.Video.JPEGStream(splitStrcam2(0))
-                            AxisCamera2.Login = splitStrcam2(1)
-                            AxisCamera2.Password = splitStrcam2(2)
-                            CamMonitor2 = New CameraMonitor2(DisplayReference2, AxisCamera2, "Camera" & 2)
-
-
-                            IpPortCam2.Close()
-
-                            MapNo = 1
-                        ElseIf encrypt_io = 2 Then
-                            Dim IpPortCam2 As StreamReader
-                            IpPortCam2 = New StreamReader(Application.StartupPath & "\ipcamera.mul")
-
-
-                            Dim Strcam2 As String
-                            Dim splitStrcam2() As String
-                            Dim Strcam3 As String
-                            Dim splitStrcam3() As String
-                            Strcam2 = IpPortCam2.ReadLine
-                            splitStrcam2 = Split(Strcam2, ",")
-
-                            Dim AxisCamera2 As New AForge.Video.JPEGStream(splitStrcam2(0))
-                            AxisCamera2.Login = splitStrcam2(1)
-                            AxisCamera2.Password = splitStrcam2(2)
-                            CamMonitor2 = New CameraMonitor2(DisplayReference2, AxisCamera2, "Camera" & 2)
-
-
-                            Strcam3 = IpPortCam2.ReadLine
-                            splitStrcam3 = Split(Strcam3, ",")
-
-                            Dim AxisCamera3 As New AForge.Video.JPEGStream(splitStrcam3(0))
-                            AxisCamera3.Login = splitStrcam3(1)
-                            AxisCamera3.Password = splitStrcam3(2)
-                            CamMonitor3 = New CameraMonitor3(DisplayReference3, AxisCamera3, "Camera" & 3)
-
-                            IpPortCam2.Close()
-
-                            MapNo = 2
-
-                        ElseIf encrypt_io >= 3 Then
-                            Dim IpPortCam2 As StreamReader
-                            IpPortCam2 = New StreamReader(Application.StartupPath & "\ipcamera.mul")
-
-
-                            Dim Strcam2 As String
-                            Dim splitStrcam2() As String
-                            Dim Strcam3 As String
-                            Dim splitStrcam3() As String
-                            Dim Strcam4 As String
-                            Dim splitStrcam4() As String
-                            Strcam2 = IpPortCam2.ReadLine
-                            splitStrcam2 = Split(Strcam2, ",")
-
-                            Dim AxisCamera2 As New AForge.Video.JPEGStream(splitStrcam2(0))
-                            AxisCamera2.Login = splitStrcam2(1)
-                            AxisCamera2.Password = splitStrcam2(2)
-                            CamMonitor2 = New CameraMonitor2(DisplayReference2, AxisCamera2, "Camera" & 2)
-
-
-                            Strcam3 = IpPortCam2.ReadLine
-                            splitStrcam3 = Split(Strcam3, ",")
-
-                            Dim AxisCamera3 As New AForge.Video.JPEGStream(splitStrcam3(0))
-                            AxisCamera3.Login = splitStrcam3(1)
-                            AxisCamera3.Password = splitStrcam3(2)
-                            CamMonitor3 = New CameraMonitor3(DisplayReference3, AxisCamera3, "Camera" & 3)
-
-                            Strcam4 = IpPortCam2.ReadLine
-                            splitStrcam4 = Split(Strcam4, ",")
-
-                            Dim AxisCamera4 As New AForge.Video.JPEGStream(splitStrcam4(0))
-                            AxisCamera4.Login = splitStrcam4(1)
-                            AxisCamera4.Password = splitStrcam4(2)
-                            CamMonitor4 = New CameraMonitor4(DisplayReference4, AxisCamera4, "Camera" & 4)
-                            IpPortCam2.Close()
-                            MapNo = 3
-                        End If
-
-                    ElseIf ListBox1.Items.Count = 2 Then
-                        If encrypt_io = 1 Then
-                            Dim IpPortCam3 As StreamReader
-                            IpPortCam3 = New StreamReader(Application.StartupPath & "\ipcamera.mul")
-
-                            Dim Strcam3 As String
-                            Dim splitStrcam3() As String
-                            Strcam3 = IpPortCam3.ReadLine
-                            splitStrcam3 = Split(Strcam3, ",")
-
-                            Dim AxisCamera3 As New AForge.Video.JPEGStream(splitStrcam3(0))
-                            AxisCamera3.Login = splitStrcam3(1)
-                            AxisCamera3.Password = splitStrcam3(2)
-                            CamMonitor3 = New CameraMonitor3(DisplayReference3, AxisCamera3, "Camera" & 3)
-
-                            IpPortCam3.Close()
-
-                            MapNo = 1
-                        ElseIf encrypt_io >= 2 Then
-                            Dim IpPortCam3 As StreamReader
-                            IpPortCam3 = New StreamReader(Application.StartupPath & "\ipcamera.mul")
-
-
-                            Dim Strcam3 As String
-                            Dim splitStrcam3() As String
-                            Dim Strcam4 As String
-                            Dim splitStrcam4() As String
-
-
-                            Strcam3 = IpPortCam3.ReadLine
-                            splitStrcam3 = Split(Strcam3, ",")
-
-                            Dim AxisCamera3 As New AForge.Video.JPEGStream(splitStrcam3(0))
-                            AxisCamera3.Login = splitStrcam3(1)
-                            AxisCamera3.Password = splitStrcam3(2)
-                            CamMonitor3 = New CameraMonitor3(DisplayReference3, AxisCamera3, "Camera" & 3)
-
-                            Strcam4 = IpPortCam3.ReadLine
-                            splitStrcam4 = Split(Strcam4, ",")
-
-                            Dim AxisCamera4 As New AForge.Video.JPEGStream(splitStrcam4(0))
-                            AxisCamera4.Login = splitStrcam4(1)
-                            AxisCamera4.Password = splitStrcam4(2)
-                            CamMonitor4 = New CameraMonitor4(DisplayReference4, AxisCamera4, "Camera" & 4)
-                            IpPortCam3.Close()
-                            MapNo = 2
-                        End If
-
-                    ElseIf ListBox1.Items.Count = 3 Then
-                        If encrypt_io >= 1 Then
-                            Dim IpPortCam4 As StreamReader
-                            IpPortCam4 = New StreamReader(Application.StartupPath & "\ipcamera.mul")
-
-                            Dim Strcam4 As String
-                            Dim splitStrcam4() As String
-                            Strcam4 = IpPortCam4.ReadLine
-                            splitStrcam4 = Split(Strcam4, ",")
-
-                            Dim AxisCamera4 As New AForge.Video.JPEGStream(splitStrcam4(0))
-                            AxisCamera4.Login = splitStrcam4(1)
-                            AxisCamera4.Password = splitStrcam4(2)
-                            CamMonitor4 = New CameraMonitor4(DisplayReference4, AxisCamera4, "Camera" & 4)
-
-                            IpPortCam4.Close()
-                            MapNo = 1
-                        End If
-                    End If
-                    encrypt(Application.StartupPath & "\ipcamera.mul")
-                    ' IP camera numbers are appended after the local webcam numbers, so the
-                    ' entries repeat instead of continuing. For example, two webcams plus two IP
-                    ' cameras give 1, 2, 1, 2. This method reads only Items.Count, here 4. The
-                    ' loop also reuses the field i.
+                    Finally
+                        encrypt(Application.StartupPath & "\ipcamera.mul")
+                    End Try
+                    ' IP camera numbers are appended after the local webcam numbers and continue the
+                    ' numbering. For example, two webcams plus two IP cameras give 1, 2, 3, 4. This
+                    ' method reads only Items.Count, here 4. The loop also reuses the field i.
                     For i = 1 To MapNo
 
-                        ListBox1.Items.Add(i)
-                        ListBox2.Items.Add(i)
+                        ListBox1.Items.Add(ListBox1.Items.Count + 1)
+                        ListBox2.Items.Add(ListBox2.Items.Count + 1)
 
                     Next
 
