@@ -298,7 +298,9 @@ Public Class CameraMonitor1
             Me.display.Invoke(d, New Object() {eventArgs})
         Else
             ' The PictureBox gets its own copy rather than the frame passed to the handler.
+            Dim oldImage As Image = display.Image
             display.Image = DirectCast(eventArgs.Frame.Clone(), Bitmap)
+            If oldImage IsNot Nothing Then oldImage.Dispose()
         End If
 
     End Sub
@@ -462,6 +464,7 @@ L0:
                         g.FillRectangle(Blockcolor, nnfont)
 
                         g.DrawString("DEMO", New Font("Verdana", 72, FontStyle.Bold), New SolidBrush(Color.Red), 140, 180)
+                        g.Dispose()
 
 
                     End If
@@ -485,6 +488,7 @@ L0:
                         g.FillRectangle(Blockcolor, nnfont)
 
                         g.DrawString("DEMO", New Font("Verdana", 24, FontStyle.Bold), New SolidBrush(Color.Red), 100, 100)
+                        g.Dispose()
 
 
                     End If
@@ -520,6 +524,7 @@ L0:
                     SaveJPGWithCompressionSetting(nbitmap1, RecordingPath & "\" & CStr(imgcnt) & "-" & tmptime & ".jpg", Val(qq))
 
                 End If
+                If nbitmap1 IsNot frameImage Then nbitmap1.Dispose()
 
                 imgcnt = imgcnt + 1
 
@@ -572,6 +577,7 @@ L0:
                                 g.FillRectangle(Blockcolor, nnfont)
 
                                 g.DrawString("DEMO", New Font("Verdana", 72, FontStyle.Bold), New SolidBrush(Color.Red), 140, 180)
+                                g.Dispose()
 
 
                             End If
@@ -595,6 +601,7 @@ L0:
                                 g.FillRectangle(Blockcolor, nnfont)
 
                                 g.DrawString("DEMO", New Font("Verdana", 24, FontStyle.Bold), New SolidBrush(Color.Red), 100, 100)
+                                g.Dispose()
 
 
                             End If
@@ -612,6 +619,7 @@ L0:
                         g1.FillRectangle(Blockcolor2, nnfont3)
 
                         g1.DrawString("DEMO", New Font("Verdana", 14, FontStyle.Bold), New SolidBrush(Color.Black), 2, 2)
+                        g1.Dispose()
 
 
                         Dim qq1 As Integer
@@ -642,6 +650,7 @@ L0:
                             SaveJPGWithCompressionSetting(nbitmap, RecordingPath & "\" & CStr(imgcnt) & "-" & tmptime & ".jpg", Val(qq1))
 
                         End If
+                        If nbitmap IsNot frameImage Then nbitmap.Dispose()
 
                         imgcnt = imgcnt + 1
 
