@@ -118,13 +118,12 @@ Partial Public Class frmplyr
             ' must hold only digits and dashes.
             dirlist.Add(Replace(Mid(fn, fn.LastIndexOfAny("\/") + 2), "-", ""))
         Next
-        dirlist.Sort()
+        dirlist.Sort(AddressOf frmaudplyr.cmpDay)
         Dim i As Integer = 0
 
         flist.Items.Clear()
         Dim f As String
-        ' The list was sorted by numeric value and is walked backwards, so the largest value is
-        ' shown first.
+        ' The list was sorted by date and is walked backwards, so the latest day is shown first.
         For q = dirlist.Count - 1 To 0 Step -1
             f = dirlist.Item(q)
             ' Storing the name as a number drops a leading zero, so "05-12-2023" becomes 5122023.

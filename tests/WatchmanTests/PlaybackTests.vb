@@ -97,6 +97,17 @@ Public Class PlaybackTests
     End Sub
 
     <Fact>
+    Public Sub PlayerListsTheDaysLatestFirst()
+        For Each d In {"31-12-2025", "01-01-2026", "15-06-2026"}
+            Directory.CreateDirectory(Path.Combine(output, "CAM1", d, "1"))
+        Next
+        Dim p As New Watchman.frmplyr()
+        p.Show()
+        Assert.Equal({"15-06-2026", "01-01-2026", "31-12-2025"}, p.flist.Items.Cast(Of String)())
+        p.Close()
+    End Sub
+
+    <Fact>
     Public Sub GallerySearchFindsTheSnapshotsOfTheDate()
         Dim snaps As String = Path.Combine(output, "motiondetection")
         Directory.CreateDirectory(snaps)
