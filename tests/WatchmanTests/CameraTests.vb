@@ -1,5 +1,5 @@
 ''' <summary>
-''' Cameras (issue 4) and recording (issue 5): webcams come from the stand-in (WATCHMAN_WEBCAMS, one
+''' Cameras and recording: webcams come from the stand-in (WATCHMAN_WEBCAMS, one
 ''' subfolder of images per camera), IP cameras from ipcamera.mul beside the exe.
 ''' </summary>
 Public Class CameraTests
