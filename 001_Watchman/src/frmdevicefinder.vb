@@ -13,7 +13,7 @@ Public Class frmdevicefinder
     ''' (0 to 7), so adding, removing or reordering a column here shifts every index used in
     ''' SearchOperationCompleted and DoubleClick.
     ''' </summary>
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmdevicefinder_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.Width = 815
         Me.Height = 319
         Me.CenterToScreen()

@@ -1,10 +1,10 @@
 Public Class frmsendsms
 
-    Private Sub frmsettings_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
+    Private Sub frmsendsms_Disposed(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Disposed
 
     End Sub
 
-    Private Sub frmsettings_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub frmsendsms_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Zero size keeps the form unseen while it sends and closes itself.
         Me.Width = 0
         Me.Height = 0

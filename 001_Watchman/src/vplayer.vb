@@ -13,7 +13,7 @@ Public Class vplayer
     ''' imglist1 drives playback; imglist is rebuilt on export and read by calculateframerate.
     ''' </summary>
     Dim imglist, imglist1 As New List(Of Integer)
-    Private Sub playvideo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub vplayer_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Dim sr As New System.IO.StreamWriter(Application.StartupPath + "\close.txt", False)
             sr.Close()
@@ -99,7 +99,7 @@ Public Class vplayer
         End If
     End Sub
 
-    Private Sub playvideo_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
+    Private Sub vplayer_Resize(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Resize
         b2.Left = (Me.Width - 350) / 2
         b4.Left = b2.Left + b2.Width
         b5.Left = b4.Left + b4.Width
