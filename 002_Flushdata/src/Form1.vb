@@ -12,7 +12,7 @@ Public Class Form1
         Me.Width = 0
         Me.Height = 0
 
-        Dim speicher As String = ""
+        Dim outputpath As String = ""
 
         Dim i As Integer = 0
 
@@ -31,8 +31,8 @@ Public Class Form1
 
         day = day.Replace("/", "-")
 
-        If speicher = "" Then
-            speicher = Application.StartupPath & "\Watchmanoutput"
+        If outputpath = "" Then
+            outputpath = Application.StartupPath & "\Watchmanoutput"
         End If
 
         ' The settings file is stored shifted and is decoded in place here. It is re-encoded only
@@ -40,28 +40,28 @@ Public Class Form1
         decrypt(Application.StartupPath & "\settings.mul")
         Dim SR As New System.IO.StreamReader(Application.StartupPath & "\settings.mul", False)
 
-        Dim sktarcse As String
+        Dim settingsline As String
 
-        Dim behavior As Integer
+        Dim keepcount As Integer
 
 
         Try
-            sktarcse = SR.ReadLine
-            sktarcse = SR.ReadLine
-            sktarcse = SR.ReadLine
-            sktarcse = SR.ReadLine
-            sktarcse = SR.ReadLine
-            sktarcse = SR.ReadLine
-            sktarcse = SR.ReadLine
-            sktarcse = SR.ReadLine
-            sktarcse = SR.ReadLine
-            sktarcse = SR.ReadLine
-            sktarcse = SR.ReadLine
+            settingsline = SR.ReadLine
+            settingsline = SR.ReadLine
+            settingsline = SR.ReadLine
+            settingsline = SR.ReadLine
+            settingsline = SR.ReadLine
+            settingsline = SR.ReadLine
+            settingsline = SR.ReadLine
+            settingsline = SR.ReadLine
+            settingsline = SR.ReadLine
+            settingsline = SR.ReadLine
+            settingsline = SR.ReadLine
             ' Implicit conversion of the text. Non-numeric or missing text throws, and the Catch
             ' ends the program without deleting anything.
-            behavior = sktarcse
-            sktarcse = SR.ReadLine
-            speicher = sktarcse
+            keepcount = settingsline
+            settingsline = SR.ReadLine
+            outputpath = settingsline
         Catch ex As Exception
             SR.Close()
             End
@@ -69,54 +69,54 @@ Public Class Form1
         SR.Close()
         encrypt(Application.StartupPath & "\settings.mul")
 
-        Dim speichervar1 As New List(Of Long)
-        Dim speichervar2 As String
-        Dim speichervar3 As String
-        Dim speichervar4 As String
-        Dim speichervar5 As String
+        Dim audiokeys As New List(Of Long)
+        Dim audioname As String
+        Dim audioprefix As String
+        Dim camprefix As String
+        Dim camname As String
 
-        Dim speichervar6 As New List(Of Long)
+        Dim camkeys As New List(Of Long)
 
-        Dim speichervar7 As New List(Of String)
-        Dim speichervar8 As String
-        Dim speichervar9 As String
+        Dim cam3keys As New List(Of String)
+        Dim cam3name As String
+        Dim cam3prefix As String
 
 
         '##########################################################################
-        If Directory.Exists(speicher & "\audio") = True Then
+        If Directory.Exists(outputpath & "\audio") = True Then
 
             Dim s As String
 
-            For Each s In Directory.GetDirectories(speicher & "\audio")
+            For Each s In Directory.GetDirectories(outputpath & "\audio")
                 ' The folder name is taken without its path (LastIndexOf is zero-based, Mid is
                 ' one-based, so +2 skips the backslash or slash) and its dashes are removed. Every folder
                 ' name must reduce to digits, or the Long conversion in Add throws.
-                speichervar2 = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "")
+                audioname = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "")
                 ' The year and month (characters 5 to 8, then 3 to 4) of the dashless name are
                 ' put in front as a sort prefix, so the keys sort by date.
                 ' Example: "05-03-2024" gives "05032024", the prefix "202403", and the key
                 ' 20240305032024.
-                speichervar3 = Mid(speichervar2, 5) & Mid(speichervar2, 3, 2)
-                speichervar1.Add(speichervar3 & Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", ""))
+                audioprefix = Mid(audioname, 5) & Mid(audioname, 3, 2)
+                audiokeys.Add(audioprefix & Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", ""))
             Next
 
             ' The keys are sorted numerically, so the prefix digits decide the order first.
-            speichervar1.Sort()
+            audiokeys.Sort()
 
 
             ' The loop walks from the highest key down. i counts the keys already passed, so the
-            ' first behavior keys are kept and all later ones are deleted. When behavior is 0,
+            ' first keepcount keys are kept and all later ones are deleted. When keepcount is 0,
             ' every folder is deleted.
-            For i2 As Integer = speichervar1.Count - 1 To 0 Step -1
+            For i2 As Integer = audiokeys.Count - 1 To 0 Step -1
 
-                If i >= behavior Then
+                If i >= keepcount Then
 
-                    For Each s In Directory.GetDirectories(speicher & "\audio")
+                    For Each s In Directory.GetDirectories(outputpath & "\audio")
                         ' The last 8 characters of the key give back the dashless folder name.
                         ' Example: 20240305032024 gives "05032024".
-                        If Mid(speichervar1.Item(i2), Len(speichervar1.Item(i2).ToString) - 7) = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "") Then
+                        If Mid(audiokeys.Item(i2), Len(audiokeys.Item(i2).ToString) - 7) = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "") Then
                             Try
-                                Directory.Delete(speicher & "\audio\" & Mid(s, s.LastIndexOfAny("\/") + 2), True)
+                                Directory.Delete(outputpath & "\audio\" & Mid(s, s.LastIndexOfAny("\/") + 2), True)
                             Catch ex As Exception
                             End Try
                         End If
@@ -132,32 +132,32 @@ Public Class Form1
 
 
         '##########################################################################
-        If Directory.Exists(speicher & "\CAM1") = True Then
+        If Directory.Exists(outputpath & "\CAM1") = True Then
 
             Dim s As String
 
             ' A new list keeps keys from the previous channel out of this one.
-            speichervar6 = New List(Of Long)
+            camkeys = New List(Of Long)
 
-            For Each s In Directory.GetDirectories(speicher & "\CAM1")
-                speichervar5 = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "")
-                speichervar4 = Mid(speichervar5, 5) & Mid(speichervar5, 3, 2)
-                speichervar6.Add(speichervar4 & Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", ""))
+            For Each s In Directory.GetDirectories(outputpath & "\CAM1")
+                camname = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "")
+                camprefix = Mid(camname, 5) & Mid(camname, 3, 2)
+                camkeys.Add(camprefix & Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", ""))
             Next
 
-            speichervar6.Sort()
+            camkeys.Sort()
             ' i is reset because the previous channel's loop left it at that channel's folder
             ' count.
             i = 0
 
-            For i2 As Integer = speichervar6.Count - 1 To 0 Step -1
+            For i2 As Integer = camkeys.Count - 1 To 0 Step -1
 
-                If i >= behavior Then
+                If i >= keepcount Then
 
-                    For Each s In Directory.GetDirectories(speicher & "\CAM1")
-                        If Mid(speichervar6.Item(i2), Len(speichervar6.Item(i2).ToString) - 7) = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "") Then
+                    For Each s In Directory.GetDirectories(outputpath & "\CAM1")
+                        If Mid(camkeys.Item(i2), Len(camkeys.Item(i2).ToString) - 7) = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "") Then
                             Try
-                                Directory.Delete(speicher & "\CAM1\" & Mid(s, s.LastIndexOfAny("\/") + 2), True)
+                                Directory.Delete(outputpath & "\CAM1\" & Mid(s, s.LastIndexOfAny("\/") + 2), True)
                             Catch ex As Exception
                             End Try
                         End If
@@ -173,29 +173,29 @@ Public Class Form1
 
 
         '##########################################################################
-        If Directory.Exists(speicher & "\CAM2") = True Then
+        If Directory.Exists(outputpath & "\CAM2") = True Then
 
             Dim s As String
 
-            speichervar6 = New List(Of Long)
+            camkeys = New List(Of Long)
 
-            For Each s In Directory.GetDirectories(speicher & "\CAM2")
-                speichervar5 = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "")
-                speichervar4 = Mid(speichervar5, 5) & Mid(speichervar5, 3, 2)
-                speichervar6.Add(speichervar4 & Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", ""))
+            For Each s In Directory.GetDirectories(outputpath & "\CAM2")
+                camname = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "")
+                camprefix = Mid(camname, 5) & Mid(camname, 3, 2)
+                camkeys.Add(camprefix & Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", ""))
             Next
 
-            speichervar6.Sort()
+            camkeys.Sort()
             i = 0
 
-            For i2 As Integer = speichervar6.Count - 1 To 0 Step -1
+            For i2 As Integer = camkeys.Count - 1 To 0 Step -1
 
-                If i >= behavior Then
+                If i >= keepcount Then
 
-                    For Each s In Directory.GetDirectories(speicher & "\CAM2")
-                        If Mid(speichervar6.Item(i2), Len(speichervar6.Item(i2).ToString) - 7) = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "") Then
+                    For Each s In Directory.GetDirectories(outputpath & "\CAM2")
+                        If Mid(camkeys.Item(i2), Len(camkeys.Item(i2).ToString) - 7) = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "") Then
                             Try
-                                Directory.Delete(speicher & "\CAM2\" & Mid(s, s.LastIndexOfAny("\/") + 2), True)
+                                Directory.Delete(outputpath & "\CAM2\" & Mid(s, s.LastIndexOfAny("\/") + 2), True)
                             Catch ex As Exception
                             End Try
                         End If
@@ -210,30 +210,30 @@ Public Class Form1
 
 
         '##########################################################################
-        If Directory.Exists(speicher & "\CAM3") = True Then
+        If Directory.Exists(outputpath & "\CAM3") = True Then
 
             Dim s As String
 
-            For Each s In Directory.GetDirectories(speicher & "\CAM3")
-                speichervar8 = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "")
-                speichervar9 = Mid(speichervar8, 5) & Mid(speichervar8, 3, 2)
+            For Each s In Directory.GetDirectories(outputpath & "\CAM3")
+                cam3name = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "")
+                cam3prefix = Mid(cam3name, 5) & Mid(cam3name, 3, 2)
                 ' This channel's keys are kept as strings and sorted by text. The leading zero
                 ' stays, and the order matches the numeric order while all keys have the same
                 ' length.
-                speichervar7.Add(speichervar9 & Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", ""))
+                cam3keys.Add(cam3prefix & Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", ""))
             Next
 
-            speichervar7.Sort()
+            cam3keys.Sort()
             i = 0
 
-            For i2 As Integer = speichervar7.Count - 1 To 0 Step -1
+            For i2 As Integer = cam3keys.Count - 1 To 0 Step -1
 
-                If i >= behavior Then
+                If i >= keepcount Then
 
-                    For Each s In Directory.GetDirectories(speicher & "\CAM3")
-                        If Mid(speichervar7.Item(i2), Len(speichervar7.Item(i2).ToString) - 7) = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "") Then
+                    For Each s In Directory.GetDirectories(outputpath & "\CAM3")
+                        If Mid(cam3keys.Item(i2), Len(cam3keys.Item(i2).ToString) - 7) = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "") Then
                             Try
-                                Directory.Delete(speicher & "\CAM3\" & Mid(s, s.LastIndexOfAny("\/") + 2), True)
+                                Directory.Delete(outputpath & "\CAM3\" & Mid(s, s.LastIndexOfAny("\/") + 2), True)
                             Catch ex As Exception
                             End Try
                         End If
@@ -248,29 +248,29 @@ Public Class Form1
 
 
         '##########################################################################
-        If Directory.Exists(speicher & "\CAM4") = True Then
+        If Directory.Exists(outputpath & "\CAM4") = True Then
 
             Dim s As String
 
-            speichervar6 = New List(Of Long)
+            camkeys = New List(Of Long)
 
-            For Each s In Directory.GetDirectories(speicher & "\CAM4")
-                speichervar5 = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "")
-                speichervar4 = Mid(speichervar5, 5) & Mid(speichervar5, 3, 2)
-                speichervar6.Add(speichervar4 & Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", ""))
+            For Each s In Directory.GetDirectories(outputpath & "\CAM4")
+                camname = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "")
+                camprefix = Mid(camname, 5) & Mid(camname, 3, 2)
+                camkeys.Add(camprefix & Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", ""))
             Next
 
-            speichervar6.Sort()
+            camkeys.Sort()
             i = 0
 
-            For i2 As Integer = speichervar6.Count - 1 To 0 Step -1
+            For i2 As Integer = camkeys.Count - 1 To 0 Step -1
 
-                If i >= behavior Then
+                If i >= keepcount Then
 
-                    For Each s In Directory.GetDirectories(speicher & "\CAM4")
-                        If Mid(speichervar6.Item(i2), Len(speichervar6.Item(i2).ToString) - 7) = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "") Then
+                    For Each s In Directory.GetDirectories(outputpath & "\CAM4")
+                        If Mid(camkeys.Item(i2), Len(camkeys.Item(i2).ToString) - 7) = Replace(Mid(s, s.LastIndexOfAny("\/") + 2), "-", "") Then
                             Try
-                                Directory.Delete(speicher & "\CAM4\" & Mid(s, s.LastIndexOfAny("\/") + 2), True)
+                                Directory.Delete(outputpath & "\CAM4\" & Mid(s, s.LastIndexOfAny("\/") + 2), True)
                             Catch ex As Exception
                             End Try
                         End If
