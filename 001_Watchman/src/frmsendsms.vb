@@ -151,26 +151,34 @@ err_:
         MSComm1.Settings = t2.Text & ",n,8,1"
         MSComm1.InputLen = 0
         MSComm1.PortOpen = True
-        MSComm1.Output = "AT" & vbCrLf
-        waitreply(MSComm1, "OK")
-        MSComm1.Output = "AT+CMGF=1" & vbCrLf  'Sets the GSM Modem in Text Mode
-        waitreply(MSComm1, "OK")
-        MSComm1.Output = "AT+CMGS=""" & mono & """" & vbCrLf  'Enter the mobile no to which the message is sent
-        waitreply(MSComm1, ">")
-        ' Chr(26) is Ctrl+Z, which ends the text and sends the message.
-        MSComm1.Output = t8.Text & Chr(26)
-        Do While MSComm1.OutBufferCount > 0
-            Application.DoEvents()
-        Loop
+        sendtext(MSComm1, mono, t8.Text)
         MSComm1.PortOpen = False
 err_:
+    End Sub
+
+    ''' <summary>
+    ''' Sends text to mono through the modem on the open port, waiting for each of its answers, and
+    ''' returns once the text has gone out. The settings' test SMS sends through it too.
+    ''' </summary>
+    Friend Shared Sub sendtext(ByVal port As AxMSCommLib.AxMSComm, ByVal mono As String, ByVal text As String)
+        port.Output = "AT" & vbCrLf
+        waitreply(port, "OK")
+        port.Output = "AT+CMGF=1" & vbCrLf  'Sets the GSM Modem in Text Mode
+        waitreply(port, "OK")
+        port.Output = "AT+CMGS=""" & mono & """" & vbCrLf  'Enter the mobile no to which the message is sent
+        waitreply(port, ">")
+        ' Chr(26) is Ctrl+Z, which ends the text and sends the message.
+        port.Output = text & Chr(26)
+        Do While port.OutBufferCount > 0
+            Application.DoEvents()
+        Loop
     End Sub
 
     ''' <summary>
     ''' Reads the modem's answers until reply comes. An "ERROR", or no reply within ten seconds,
     ''' throws, so the caller's error handler ends the message.
     ''' </summary>
-    Friend Shared Sub waitreply(ByVal port As AxMSCommLib.AxMSComm, ByVal reply As String)
+    Private Shared Sub waitreply(ByVal port As AxMSCommLib.AxMSComm, ByVal reply As String)
         Dim buf As String = ""
         Dim deadline As Date = Now.AddSeconds(10)
         Do

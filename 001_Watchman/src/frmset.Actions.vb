@@ -41,16 +41,7 @@ Partial Public Class frmset
             MSComm1.Settings = t6c2.Text + ",n,8,1"
             MSComm1.InputLen = 0
             MSComm1.PortOpen = True
-            MSComm1.Output = "AT" + Chr(13) + Chr(10)
-            frmsendsms.waitreply(MSComm1, "OK")
-            MSComm1.Output = "AT+CMGF=1" + Chr(13) + Chr(10)
-            frmsendsms.waitreply(MSComm1, "OK")
-            MSComm1.Output = "AT+CMGS=" + Chr(34) + t6c3.Text + Chr(34) + Chr(13) + Chr(10)
-            frmsendsms.waitreply(MSComm1, ">")
-            MSComm1.Output = t6c8.Text + Chr(26)
-            Do While MSComm1.OutBufferCount > 0
-                Application.DoEvents()
-            Loop
+            frmsendsms.sendtext(MSComm1, t6c3.Text, t6c8.Text)
             MSComm1.PortOpen = False
             MsgBox("SMS sent successfully.", MsgBoxStyle.Information, "Send Test SMS")
         Catch ex As Exception
