@@ -57,13 +57,14 @@ Public Class Form1
             settingsline = SR.ReadLine
             settingsline = SR.ReadLine
             settingsline = SR.ReadLine
-            ' Implicit conversion of the text. Non-numeric or missing text throws, and the Catch
-            ' ends the program without deleting anything.
+            ' Implicit conversion of the text. Non-numeric text throws, and the Catch stores the
+            ' file encoded again and ends the program without deleting anything.
             keepcount = settingsline
             settingsline = SR.ReadLine
             outputpath = settingsline
         Catch ex As Exception
             SR.Close()
+            encrypt(Application.StartupPath & "\settings.mul")
             End
         End Try
         SR.Close()

@@ -51,7 +51,10 @@ Public Class ToolsTests
             Next
         Next
         WriteSettings(keep)
+        Dim settings As Byte() = File.ReadAllBytes(Path.Combine(exeDir, "settings.mul"))
         Assert.True(Start("Flushdata.exe").WaitForExit(60000))
+        ' Read and stored again as it was, also when the keep count is not a number.
+        Assert.Equal(settings, File.ReadAllBytes(Path.Combine(exeDir, "settings.mul")))
         For Each k As String In kinds
             Assert.Equal(expected, String.Join(",", Directory.GetDirectories(Path.Combine(outDir, k)).Select(Function(p) Path.GetFileName(p)).OrderBy(Function(n) n)))
         Next
