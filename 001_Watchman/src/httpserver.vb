@@ -18,7 +18,7 @@ Public Class httpserver
     Public b64cam2 As String
     Public b64cam3 As String
     Public b64cam4 As String
-    Dim timeout As Integer = 8
+    Dim timeout As Integer = 8000
     Dim charEncoder As Encoding = Encoding.UTF8
     Dim serverSocket As Socket
     Dim contentPath As String
@@ -137,6 +137,8 @@ Public Class httpserver
                 Else
                     notFound(clientSocket)
                 End If
+            Else
+                notFound(clientSocket)
             End If
         Else
             If Replace(requestUri, "\", "") = "startbroadcastallcam" Then

@@ -23,9 +23,12 @@ Public Class ServerTests
         CType(GetType(Watchman.frmwebcam).GetField("mobileserver", Priv).GetValue(f), Watchman.httpserver).stop()
     End Sub
 
-    ' GET as a browser sends it, in one write (the server reads a request with one Receive); gives the body and the head.
-    Private Shared Function Fetch(ByVal port As Integer, ByVal p As String, Optional ByRef head As String = Nothing) As Byte()
+    ' GET as a browser sends it, in one write (the server reads a request with one Receive), after wait ms; gives the
+    ' body and the head.
+    Private Shared Function Fetch(ByVal port As Integer, ByVal p As String, Optional ByRef head As String = Nothing, Optional ByVal wait As Integer = 0) As Byte()
         Using c As New Sockets.TcpClient(Dns.GetHostByName(Dns.GetHostName).AddressList(0).ToString, port), all As New MemoryStream
+            c.ReceiveTimeout = 20000
+            Threading.Thread.Sleep(wait)
             Dim req = Text.Encoding.ASCII.GetBytes("GET " & p & " HTTP/1.1" & vbCrLf & "Host: watchman" & vbCrLf & vbCrLf)
             c.GetStream.Write(req, 0, req.Length)
             c.GetStream.CopyTo(all)
@@ -62,7 +65,8 @@ Public Class ServerTests
     Public Sub StartBroadcastRequestIsCarriedOutByTimer3()
         Dim f = StartServer(8092)
         Try
-            Assert.Contains("watchman:true", Text.Encoding.UTF8.GetString(Fetch(8092, "/startbroadcast")))
+            ' A phone on a slow network: the request comes half a second after the connection.
+            Assert.Contains("watchman:true", Text.Encoding.UTF8.GetString(Fetch(8092, "/startbroadcast", Nothing, 500)))
             Assert.False(f.brdon)
             Run(f, "Timer3_Tick")
             Assert.True(f.brdon)
@@ -78,6 +82,9 @@ Public Class ServerTests
         Try
             Dim head As String = Nothing
             Fetch(8093, "/nosuchfile.jpg", head)
+            Assert.StartsWith("HTTP/1.1 404 Not Found", head)
+            ' A type the server does not serve, such as the icon a browser asks for.
+            Fetch(8093, "/favicon.ico", head)
             Assert.StartsWith("HTTP/1.1 404 Not Found", head)
         Finally
             StopServer(f)
