@@ -118,8 +118,13 @@ Public Class Frmphotogal
                 row1("c1") = i + 1
                 row1("c2") = spname(0)
                 ' Keeps only the first two characters of the third part. The rebuilt path finds
-                ' the file only when that part is two characters followed by ".jpg".
-                row1("c3") = spname(1) & " " & Mid(spname(2), 1, 2)
+                ' the file only when that part is two characters followed by ".jpg". A name with
+                ' fewer than three parts is still listed, as in the full list, here without a time.
+                Try
+                    row1("c3") = spname(1) & " " & Mid(spname(2), 1, 2)
+                Catch ex As Exception
+
+                End Try
                 rs1.Rows.Add(row1)
             End If
         Next

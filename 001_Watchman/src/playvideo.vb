@@ -11,6 +11,8 @@ Public Class playvideo
     Dim save As New SaveFileDialog
     Private fcnt As Integer = 0
     Dim imglist As New List(Of Integer)
+    ' The session being exported; playback may move ListBox1 on meanwhile.
+    Private exportfolder As String
 
     Private Sub playvideo_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Label5.Visible = True
@@ -271,6 +273,7 @@ Public Class playvideo
 
     Private Sub Timer2_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Timer2.Tick
         Timer2.Enabled = False
+        exportfolder = ListBox1.Text
 
         ' The number before the first dash gives the frame order. imglist holds Integers, so
         ' frames sort numerically (2 before 10), which string order would not give.
@@ -322,7 +325,7 @@ Public Class playvideo
             Exit Sub
         End If
         prob1.Value = fcnt
-        Dim flist As String() = IO.Directory.GetFiles(ListBox1.Text, imglist(fcnt) & "-*")
+        Dim flist As String() = IO.Directory.GetFiles(exportfolder, imglist(fcnt) & "-*")
 
         If flist.Length > 0 Then
 

@@ -43,10 +43,13 @@ Public Class vplayer
         ' Sorted as numbers so frame 10 follows frame 9.
         imglist1.Sort()
 
-        ' Trackbar values run from 1 to Count, so imglist1 is indexed with Value - 1.
+        ' Trackbar values run from 1 to Count, so imglist1 is indexed with Value - 1. A session
+        ' with no still (VideoCompressor made it an AVI) shows no frame.
         TrackBar1.Maximum = imglist1.Count
-        TrackBar1.Value = 1
-        TrackBar1_Scroll(sender, e)
+        If imglist1.Count > 0 Then
+            TrackBar1.Value = 1
+            TrackBar1_Scroll(sender, e)
+        End If
     End Sub
 
     Private Sub TrackBar1_Scroll(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TrackBar1.Scroll
@@ -78,8 +81,10 @@ Public Class vplayer
         ' At the end, playback stops and rewinds to the first frame.
         If TrackBar1.Value >= TrackBar1.Maximum Then
             Timer1.Enabled = False
-            TrackBar1.Value = 1
-            TrackBar1_Scroll(sender, e)
+            If imglist1.Count > 0 Then
+                TrackBar1.Value = 1
+                TrackBar1_Scroll(sender, e)
+            End If
             b2.Text = "Play"
         Else
             TrackBar1.Value = TrackBar1.Value + 1

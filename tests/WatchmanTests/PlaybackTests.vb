@@ -30,13 +30,18 @@ Public Class PlaybackTests
         form.GetType().GetMethod(name, BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(form, args)
     End Sub
 
-    ' Runs vplayer's export of session k of camera 1 into avi, tick by tick as its timers do.
-    Private Sub Export(ByVal k As Integer, ByVal avi As String)
-        Watchman.My.MyProject.Forms.frmwebcam.CamMonitor1 = New Watchman.CameraMonitor1(Nothing, Nothing, "Camera1")
+    ' vplayer on session k of camera 1, as videoplayer opens it.
+    Private Function Player(ByVal k As Integer) As Watchman.vplayer
         Dim v As New Watchman.vplayer()
-        v.playfilepath = output & "\CAM1\" & today & "\" & k ' as videoplayer passes it
+        v.playfilepath = output & "\CAM1\" & today & "\" & k
         v.camerano = 1 : v.curdate = today
-        CType(GetType(Watchman.vplayer).GetField("save", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(v), SaveFileDialog).FileName = avi
+        Return v
+    End Function
+
+    ' Runs a player's export into avi, tick by tick as its timers do (meanwhile runs after the first tick).
+    Private Sub Export(ByVal v As Form, ByVal timer3 As Timer, ByVal avi As String, Optional ByVal meanwhile As Action = Nothing)
+        Watchman.My.MyProject.Forms.frmwebcam.CamMonitor1 = New Watchman.CameraMonitor1(Nothing, Nothing, "Camera1")
+        CType(v.GetType().GetField("save", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(v), SaveFileDialog).FileName = avi
         ' The last tick asks whether to open the file: answer it with No.
         Dim answer As New Timer With {.Interval = 200, .Enabled = True}
         AddHandler answer.Tick, Sub()
@@ -45,8 +50,9 @@ Public Class PlaybackTests
                                     Next
                                 End Sub
         Run(v, "Timer2_Tick", Nothing, EventArgs.Empty)
+        If meanwhile IsNot Nothing Then meanwhile()
         For n As Integer = 1 To 20
-            If Not v.Timer3.Enabled Then Exit For
+            If Not timer3.Enabled Then Exit For
             Run(v, "Timer3_Tick", Nothing, EventArgs.Empty)
         Next
         answer.Dispose()
@@ -56,17 +62,11 @@ Public Class PlaybackTests
     Public Sub ExportWritesEveryStillWithTheStamp()
         Session(1, 6)
         Dim avi As String = Path.Combine(output, "export.avi")
-        Export(1, avi)
+        Dim v As Watchman.vplayer = Player(1)
+        Export(v, v.Timer3, avi)
 
-        Dim r As New VideoFileReader()
-        r.Open(avi)
-        Dim first As Bitmap = r.ReadVideoFrame()
-        Dim frames As Integer = 1
-        While r.ReadVideoFrame() IsNot Nothing
-            frames += 1
-        End While
-        r.Close()
-        Assert.Equal(6, frames)
+        Dim first As Bitmap = Nothing
+        Assert.Equal(6, Frames(avi, first))
         Dim red As Boolean = False
         For x As Integer = 0 To 150
             For y As Integer = 2 To 18
@@ -77,11 +77,43 @@ Public Class PlaybackTests
         Assert.True(red, "no stamp on the first frame")
     End Sub
 
+    Private Shared Function Frames(ByVal avi As String, Optional ByRef first As Bitmap = Nothing) As Integer
+        Dim r As New VideoFileReader()
+        r.Open(avi)
+        first = r.ReadVideoFrame()
+        Dim count As Integer = If(first Is Nothing, 0, 1)
+        While r.ReadVideoFrame() IsNot Nothing
+            count += 1
+        End While
+        r.Close()
+        Return count
+    End Function
+
     <Fact>
-    Public Sub ExportOfASessionLeftAsVideoCompressorsAviGoesOn()
-        ' VideoCompressor replaces the stills of a session by one AVI: the export finds no still.
+    Public Sub ASessionLeftAsVideoCompressorsAviOpensAndExports()
+        ' VideoCompressor replaces the stills of a session by one AVI: the player and its export find no still.
         File.WriteAllText(Path.Combine(Session(1, 0), "10-00-01-AM to 10-00-06-AM.avi"), "")
-        Export(1, Path.Combine(output, "export.avi"))
+        Dim v As Watchman.vplayer = Player(1)
+        v.Show()
+        Run(v, "Timer1_Tick", Nothing, EventArgs.Empty)
+        Export(v, v.Timer3, Path.Combine(output, "export.avi"))
+        v.Close()
+    End Sub
+
+    <Fact>
+    Public Sub DayPlayerExportKeepsToItsSessionWhilePlaybackMovesOn()
+        Session(1, 6)
+        Session(2, 3)
+        Dim p As New Watchman.playvideo()
+        p.playfilepath = output & "\CAM1\" & today ' as frmplyr opens it
+        p.camerano = 1 : p.curdate = today
+        p.Show()
+        Run(p, "Timer4_Tick", Nothing, EventArgs.Empty)
+        Dim avi As String = Path.Combine(output, "export.avi")
+        ' Playback reaches the end of session 1 and goes on to session 2 (b3_Click, as Timer1 does).
+        Export(p, p.Timer3, avi, Sub() Run(p, "b3_Click", Nothing, EventArgs.Empty))
+        Assert.Equal(6, Frames(avi))
+        p.Close()
     End Sub
 
     <Fact>
@@ -114,12 +146,14 @@ Public Class PlaybackTests
         Using b As New Bitmap(32, 24)
             b.Save(Path.Combine(snaps, today & " 10-5-3 AM.jpg"), ImageFormat.Jpeg)
             b.Save(Path.Combine(snaps, "01-02-2020 9-1-2 PM.jpg"), ImageFormat.Jpeg)
+            ' A picture of the day named otherwise, put there by hand: listed as the gallery lists it.
+            b.Save(Path.Combine(snaps, today & " door.jpg"), ImageFormat.Jpeg)
         End Using
         Dim g As New Watchman.Frmphotogal()
         g.Show()
         g.t8c2.Value = Date.Today
         g.Button2.PerformClick()
-        Assert.Equal(1, g.dg.Rows.Count)
+        Assert.Equal(2, g.dg.Rows.Count)
         Assert.Equal(today, g.dg.Rows(0).Cells(1).Value)
         g.t8c2.Value = New Date(2021, 1, 1)
         g.Button2.PerformClick()
