@@ -214,9 +214,8 @@ Partial Public Class frmset
             Dim ab() As String
             Dim newr1 As DataRow
             Do While b2.Peek <> -1
-                ' Fields are split on ",", so a link, user ID or password that contains a comma
-                ' shifts the columns of that row.
-                ab = Split(b2.ReadLine, ",")
+                ' Fields are split on "," outside quotes, as Saverecord1 writes them.
+                ab = frmwebcam.splitcameraline(b2.ReadLine)
                 newr1 = rs2.NewRow
                 newr1.Item("c1") = ab(0)
                 newr1.Item("c2") = ab(1)
@@ -568,8 +567,11 @@ Partial Public Class frmset
         For i = 0 To rs2.Rows.Count - 1
             For j = 0 To rs2.Columns.Count - 1
                 ' Each field is followed by ",". A three-column row therefore splits into four
-                ' parts on load, and only the first three are read.
-                st = st & rs2.Rows(i).Item(j) & ","
+                ' parts on load, and only the first three are read. A field with a comma or a
+                ' quote is put in quotes, its quotes doubled, so that it reads back whole.
+                Dim field As String = rs2.Rows(i).Item(j).ToString()
+                If InStr(field, ",") > 0 Or InStr(field, """") > 0 Then field = """" & Replace(field, """", """""") & """"
+                st = st & field & ","
             Next j
             a.WriteLine(st)
             st = ""

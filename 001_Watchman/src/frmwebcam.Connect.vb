@@ -191,11 +191,10 @@ Partial Public Class frmwebcam
                                     Dim Strcam1 As String
                                     Dim splitStrcam1() As String
                                     Strcam1 = IpPortCam1.ReadLine
-                                    splitStrcam1 = Split(Strcam1, ",")
+                                    splitStrcam1 = splitcameraline(Strcam1)
 
-                                    ' Each line is url,login,password split on commas. A line with fewer
-                                    ' than three fields throws IndexOutOfRangeException here. A comma
-                                    ' inside any field shifts the fields after it.
+                                    ' Each line is url,login,password split on commas outside quotes. A
+                                    ' line with fewer than three fields throws here.
                                     Dim AxisCamera1 As New AForge.Video.JPEGStream(splitStrcam1(0))
                                     AxisCamera1.Login = splitStrcam1(1)
                                     AxisCamera1.Password = splitStrcam1(2)
@@ -212,7 +211,7 @@ Partial Public Class frmwebcam
                                     Dim Strcam2 As String
                                     Dim splitStrcam2() As String
                                     Strcam1 = IpPortCam1.ReadLine
-                                    splitStrcam1 = Split(Strcam1, ",")
+                                    splitStrcam1 = splitcameraline(Strcam1)
 
                                     Dim AxisCamera1 As New AForge.Video.JPEGStream(splitStrcam1(0))
                                     AxisCamera1.Login = splitStrcam1(1)
@@ -220,7 +219,7 @@ Partial Public Class frmwebcam
                                     CamMonitor1 = New CameraMonitor1(DisplayReference1, AxisCamera1, "Camera" & 1)
 
                                     Strcam2 = IpPortCam1.ReadLine
-                                    splitStrcam2 = Split(Strcam2, ",")
+                                    splitStrcam2 = splitcameraline(Strcam2)
 
                                     Dim AxisCamera2 As New AForge.Video.JPEGStream(splitStrcam2(0))
                                     AxisCamera2.Login = splitStrcam2(1)
@@ -240,7 +239,7 @@ Partial Public Class frmwebcam
                                     Dim Strcam3 As String
                                     Dim splitStrcam3() As String
                                     Strcam1 = IpPortCam1.ReadLine
-                                    splitStrcam1 = Split(Strcam1, ",")
+                                    splitStrcam1 = splitcameraline(Strcam1)
 
                                     Dim AxisCamera1 As New AForge.Video.JPEGStream(splitStrcam1(0))
                                     AxisCamera1.Login = splitStrcam1(1)
@@ -248,7 +247,7 @@ Partial Public Class frmwebcam
                                     CamMonitor1 = New CameraMonitor1(DisplayReference1, AxisCamera1, "Camera" & 1)
 
                                     Strcam2 = IpPortCam1.ReadLine
-                                    splitStrcam2 = Split(Strcam2, ",")
+                                    splitStrcam2 = splitcameraline(Strcam2)
 
                                     Dim AxisCamera2 As New AForge.Video.JPEGStream(splitStrcam2(0))
                                     AxisCamera2.Login = splitStrcam2(1)
@@ -257,7 +256,7 @@ Partial Public Class frmwebcam
 
 
                                     Strcam3 = IpPortCam1.ReadLine
-                                    splitStrcam3 = Split(Strcam3, ",")
+                                    splitStrcam3 = splitcameraline(Strcam3)
 
                                     Dim AxisCamera3 As New AForge.Video.JPEGStream(splitStrcam3(0))
                                     AxisCamera3.Login = splitStrcam3(1)
@@ -279,7 +278,7 @@ Partial Public Class frmwebcam
                                     Dim splitStrcam4() As String
 
                                     Strcam1 = IpPortCam1.ReadLine
-                                    splitStrcam1 = Split(Strcam1, ",")
+                                    splitStrcam1 = splitcameraline(Strcam1)
 
                                     Dim AxisCamera1 As New AForge.Video.JPEGStream(splitStrcam1(0))
                                     AxisCamera1.Login = splitStrcam1(1)
@@ -287,7 +286,7 @@ Partial Public Class frmwebcam
                                     CamMonitor1 = New CameraMonitor1(DisplayReference1, AxisCamera1, "Camera" & 1)
 
                                     Strcam2 = IpPortCam1.ReadLine
-                                    splitStrcam2 = Split(Strcam2, ",")
+                                    splitStrcam2 = splitcameraline(Strcam2)
 
                                     Dim AxisCamera2 As New AForge.Video.JPEGStream(splitStrcam2(0))
                                     AxisCamera2.Login = splitStrcam2(1)
@@ -296,7 +295,7 @@ Partial Public Class frmwebcam
 
 
                                     Strcam3 = IpPortCam1.ReadLine
-                                    splitStrcam3 = Split(Strcam3, ",")
+                                    splitStrcam3 = splitcameraline(Strcam3)
 
                                     Dim AxisCamera3 As New AForge.Video.JPEGStream(splitStrcam3(0))
                                     AxisCamera3.Login = splitStrcam3(1)
@@ -304,7 +303,7 @@ Partial Public Class frmwebcam
                                     CamMonitor3 = New CameraMonitor3(DisplayReference3, AxisCamera3, "Camera" & 3)
 
                                     Strcam4 = IpPortCam1.ReadLine
-                                    splitStrcam4 = Split(Strcam4, ",")
+                                    splitStrcam4 = splitcameraline(Strcam4)
 
                                     Dim AxisCamera4 As New AForge.Video.JPEGStream(splitStrcam4(0))
                                     AxisCamera4.Login = splitStrcam4(1)
@@ -322,7 +321,7 @@ Partial Public Class frmwebcam
                                     Dim Strcam2 As String
                                     Dim splitStrcam2() As String
                                     Strcam2 = IpPortCam2.ReadLine
-                                    splitStrcam2 = Split(Strcam2, ",")
+                                    splitStrcam2 = splitcameraline(Strcam2)
 
                                     Dim AxisCamera2 As New AForge.Video.JPEGStream(splitStrcam2(0))
                                     AxisCamera2.Login = splitStrcam2(1)
@@ -342,7 +341,7 @@ Partial Public Class frmwebcam
                                     Dim Strcam3 As String
                                     Dim splitStrcam3() As String
                                     Strcam2 = IpPortCam2.ReadLine
-                                    splitStrcam2 = Split(Strcam2, ",")
+                                    splitStrcam2 = splitcameraline(Strcam2)
 
                                     Dim AxisCamera2 As New AForge.Video.JPEGStream(splitStrcam2(0))
                                     AxisCamera2.Login = splitStrcam2(1)
@@ -351,7 +350,7 @@ Partial Public Class frmwebcam
 
 
                                     Strcam3 = IpPortCam2.ReadLine
-                                    splitStrcam3 = Split(Strcam3, ",")
+                                    splitStrcam3 = splitcameraline(Strcam3)
 
                                     Dim AxisCamera3 As New AForge.Video.JPEGStream(splitStrcam3(0))
                                     AxisCamera3.Login = splitStrcam3(1)
@@ -373,7 +372,7 @@ Partial Public Class frmwebcam
                                     Dim Strcam4 As String
                                     Dim splitStrcam4() As String
                                     Strcam2 = IpPortCam2.ReadLine
-                                    splitStrcam2 = Split(Strcam2, ",")
+                                    splitStrcam2 = splitcameraline(Strcam2)
 
                                     Dim AxisCamera2 As New AForge.Video.JPEGStream(splitStrcam2(0))
                                     AxisCamera2.Login = splitStrcam2(1)
@@ -382,7 +381,7 @@ Partial Public Class frmwebcam
 
 
                                     Strcam3 = IpPortCam2.ReadLine
-                                    splitStrcam3 = Split(Strcam3, ",")
+                                    splitStrcam3 = splitcameraline(Strcam3)
 
                                     Dim AxisCamera3 As New AForge.Video.JPEGStream(splitStrcam3(0))
                                     AxisCamera3.Login = splitStrcam3(1)
@@ -390,7 +389,7 @@ Partial Public Class frmwebcam
                                     CamMonitor3 = New CameraMonitor3(DisplayReference3, AxisCamera3, "Camera" & 3)
 
                                     Strcam4 = IpPortCam2.ReadLine
-                                    splitStrcam4 = Split(Strcam4, ",")
+                                    splitStrcam4 = splitcameraline(Strcam4)
 
                                     Dim AxisCamera4 As New AForge.Video.JPEGStream(splitStrcam4(0))
                                     AxisCamera4.Login = splitStrcam4(1)
@@ -407,7 +406,7 @@ Partial Public Class frmwebcam
                                     Dim Strcam3 As String
                                     Dim splitStrcam3() As String
                                     Strcam3 = IpPortCam3.ReadLine
-                                    splitStrcam3 = Split(Strcam3, ",")
+                                    splitStrcam3 = splitcameraline(Strcam3)
 
                                     Dim AxisCamera3 As New AForge.Video.JPEGStream(splitStrcam3(0))
                                     AxisCamera3.Login = splitStrcam3(1)
@@ -428,7 +427,7 @@ Partial Public Class frmwebcam
 
 
                                     Strcam3 = IpPortCam3.ReadLine
-                                    splitStrcam3 = Split(Strcam3, ",")
+                                    splitStrcam3 = splitcameraline(Strcam3)
 
                                     Dim AxisCamera3 As New AForge.Video.JPEGStream(splitStrcam3(0))
                                     AxisCamera3.Login = splitStrcam3(1)
@@ -436,7 +435,7 @@ Partial Public Class frmwebcam
                                     CamMonitor3 = New CameraMonitor3(DisplayReference3, AxisCamera3, "Camera" & 3)
 
                                     Strcam4 = IpPortCam3.ReadLine
-                                    splitStrcam4 = Split(Strcam4, ",")
+                                    splitStrcam4 = splitcameraline(Strcam4)
 
                                     Dim AxisCamera4 As New AForge.Video.JPEGStream(splitStrcam4(0))
                                     AxisCamera4.Login = splitStrcam4(1)
@@ -453,7 +452,7 @@ Partial Public Class frmwebcam
                                     Dim Strcam4 As String
                                     Dim splitStrcam4() As String
                                     Strcam4 = IpPortCam4.ReadLine
-                                    splitStrcam4 = Split(Strcam4, ",")
+                                    splitStrcam4 = splitcameraline(Strcam4)
 
                                     Dim AxisCamera4 As New AForge.Video.JPEGStream(splitStrcam4(0))
                                     AxisCamera4.Login = splitStrcam4(1)
@@ -513,6 +512,18 @@ Partial Public Class frmwebcam
             li5.Visible = False
         End If
     End Sub
+
+    ''' <summary>
+    ''' One line of ipcamera.mul: link, user ID and password, each followed by ",". A field that
+    ''' holds a comma or a quote is written in quotes (frmset.Saverecord1), with its quotes doubled.
+    ''' </summary>
+    Friend Shared Function splitcameraline(ByVal line As String) As String()
+        Using parser As New FileIO.TextFieldParser(New StringReader(line))
+            parser.SetDelimiters(",")
+            parser.TrimWhiteSpace = False
+            Return parser.ReadFields()
+        End Using
+    End Function
     Private Sub startmobileserver()
         ' An unassigned String is Nothing, which VB treats as equal to "", so the first call
         ' passes. The flag set at the end makes later calls return without starting the server

@@ -78,7 +78,7 @@ Public Class CameraTests
                                     While server.IsListening
                                         Try
                                             Dim c As Net.HttpListenerContext = server.GetContext()
-                                            If c.Request.Headers("Authorization") = "Basic " & Convert.ToBase64String(Text.Encoding.UTF8.GetBytes("admin:pw")) Then
+                                            If c.Request.Headers("Authorization") = "Basic " & Convert.ToBase64String(Text.Encoding.UTF8.GetBytes("admin:p,w")) Then
                                                 c.Response.OutputStream.Write(jpeg.ToArray(), 0, CInt(jpeg.Length))
                                             Else
                                                 c.Response.StatusCode = 401
@@ -93,7 +93,7 @@ Public Class CameraTests
         Dim mul As String = Path.Combine(Application.StartupPath, "ipcamera.mul")
         Dim f As New Watchman.frmwebcam()
         Try
-            File.WriteAllText(mul, "http://127.0.0.1:" & port & "/cam.jpg,admin,pw," & vbCrLf)
+            File.WriteAllText(mul, "http://127.0.0.1:" & port & "/cam.jpg,admin,""p,w""," & vbCrLf)
             f.encrypt(mul)
             Dim blank As Image = f.Panel1.Image
             Connect(f)

@@ -90,13 +90,18 @@ Public Class SettingsTests
         f.TabControl2.SelectedTab = f.TabPage12
         f.t2c15.Text = "127.0.0.1:8301/a.jpg"
         f.t2c16.Text = "admin"
-        f.t2c17.Text = "pw"
+        f.t2c17.Text = "p,w"
         f.t2c18.PerformClick()
         f.t2c15.Text = "http://127.0.0.1:8302/b.jpg"
         f.t2c18.PerformClick()
         f.Button2.PerformClick()
 
-        Assert.Equal(New String() {"http://127.0.0.1:8301/a.jpg,admin,pw,", "http://127.0.0.1:8302/b.jpg,,,"}, Decoded("ipcamera.mul"))
+        ' A field with a comma is quoted, so it reads back whole.
+        Assert.Equal(New String() {"http://127.0.0.1:8301/a.jpg,admin,""p,w"",", "http://127.0.0.1:8302/b.jpg,,,"}, Decoded("ipcamera.mul"))
+        Dim g As New frmset()
+        g.Show()
+        Assert.Equal(New Object() {"http://127.0.0.1:8301/a.jpg", "admin", "p,w"}, g.t2c19.Rows(0).Cells.Cast(Of DataGridViewCell).Select(Function(c) c.Value).ToArray())
+        g.Close()
         Dim w As New frmwebcam()
         w.GetType().GetMethod("connectcam", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(w, Nothing)
         Assert.Equal(2, w.ListBox1.Items.Count)
