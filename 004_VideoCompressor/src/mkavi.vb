@@ -19,6 +19,7 @@ Public Class mkavi
     Dim totalframe As Integer
     Dim currentframe As Integer
     Dim imglist As New List(Of Integer)    ' To record all images in order
+    Dim unwritten As New List(Of String)   ' Images of the current folder whose frame could not be written
     ''' <summary>
     ''' Copies every frame of d:\1.avi into d:\2.avi at 640 x 480 and the same frame rate, stopping
     ''' once the reader closes at the end of the stream.
@@ -128,17 +129,21 @@ Public Class mkavi
                     currentframe = 0
                     Dim framewidth As Integer
                     Dim frameheight As Integer
-                    Try
-                        tmpimg = Directory.GetFiles(currentfolder, imglist(currentframe) & "-*.jpg")
-                        Dim timg As Bitmap = Bitmap.FromFile(tmpimg(0).Replace("\", "/"))
-                        framewidth = timg.Width
-                        frameheight = timg.Height
-                        timg.Dispose()
-                    Catch ex As Exception
-                        ' Falls back to 640 x 480 when the first image cannot be read.
-                        framewidth = 640 ' Sets at default size to avoid the error when getting the image size
-                        frameheight = 480
-                    End Try
+                    ' The size is that of the first image that can be read.
+                    For Each number As Integer In imglist
+                        Try
+                            tmpimg = Directory.GetFiles(currentfolder, number & "-*.jpg")
+                            Dim timg As Bitmap = Bitmap.FromFile(tmpimg(0).Replace("\", "/"))
+                            framewidth = timg.Width
+                            frameheight = timg.Height
+                            timg.Dispose()
+                            Exit For
+                        Catch ex As Exception
+                            ' Falls back to 640 x 480 when no image can be read.
+                            framewidth = 640 ' Sets at default size to avoid the error when getting the image size
+                            frameheight = 480
+                        End Try
+                    Next
                     ' Check if parts file exist
 Checkpartagain:
                     Dim tmppart() As String = Directory.GetFiles(foldertoconveravi & "\" & allfolder(k) & "\", "*.avi")
@@ -199,16 +204,17 @@ Checkpartagain:
     Public Function countinueavi()
         ' to check whether all image in current folder is process
         If totalframe - 1 < currentframe Then
-            ' all image in the folder is process, then try to delete them
+            ' all image in the folder is process, then try to delete them, except those whose frame was not written
             Dim allimage() As String = Directory.GetFiles(currentfolder, "*.jpg")
             For x As Integer = 0 To allimage.Length - 1
                 Try
-                    File.Delete(allimage(x))
+                    If Not unwritten.Contains(allimage(x)) Then File.Delete(allimage(x))
                 Catch ex As Exception
 
                 End Try
 
             Next
+            unwritten.Clear()
             ' Cleared before closing so the next dorecord call scans the folders again.
             currentfolder = ""
             closeavi()
@@ -247,7 +253,7 @@ Checkpartagain:
             g.DrawString(tmpname, New Font("Verdana", 14, FontStyle.Bold), New SolidBrush(Color.Black), 2, 2)
             Try
                 ' The source image is deleted only after its frame is written; a failed write
-                ' leaves it on disk but still moves on to the next image.
+                ' leaves it on disk, also at the end of the folder, and moves on to the next image.
                 writer1.WriteVideoFrame(timg)
                 g.Dispose()
                 tmpa.Dispose()
@@ -255,7 +261,7 @@ Checkpartagain:
                 File.Delete(tmpimg(0))
 
             Catch ex As Exception
-
+                unwritten.Add(tmpimg(0))
             End Try
 
             currentframe += 1
