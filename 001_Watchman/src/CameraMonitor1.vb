@@ -76,7 +76,7 @@ Public Class CameraMonitor1
     End Sub
 
     Public Function iscamerarunning() As Boolean
-        Return cam.IsRunning
+        Return cam IsNot Nothing AndAlso cam.IsRunning
     End Function
 
     Public Sub StopCapture()

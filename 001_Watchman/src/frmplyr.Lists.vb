@@ -209,11 +209,12 @@ Partial Public Class frmplyr
             'clear the output string
             TextOut = ""
         End While
-' Both the normal end of the loop and an error after On Error arrive here, so the copy replaces
-' the original either way.
+' Both the normal end of the loop and an error after On Error arrive here. Only a finished copy
+' replaces the original; after an error the original stays.
 efin:   'close the file
         w.Close()
         r.Close()
+        If Err.Number <> 0 Then Exit Sub
         File.Delete(fnm)
         File.Copy(fnm & 1, fnm)
         File.Delete(fnm & 1)
@@ -255,6 +256,7 @@ efin:   'close the file
 efin:   'close the file
         w.Close()
         r.Close()
+        If Err.Number <> 0 Then Exit Sub
         File.Delete(fnm)
         File.Copy(fnm & 1, fnm)
         File.Delete(fnm & 1)
