@@ -254,14 +254,17 @@ Checkpartagain:
             Try
                 ' The source image is deleted only after its frame is written; a failed write
                 ' leaves it on disk, also at the end of the folder, and moves on to the next image.
+                ' An image whose frame is written but whose delete fails is deleted at the end.
+                unwritten.Add(tmpimg(0))
                 writer1.WriteVideoFrame(timg)
+                unwritten.Remove(tmpimg(0))
                 g.Dispose()
                 tmpa.Dispose()
                 timg.Dispose()
                 File.Delete(tmpimg(0))
 
             Catch ex As Exception
-                unwritten.Add(tmpimg(0))
+
             End Try
 
             currentframe += 1
